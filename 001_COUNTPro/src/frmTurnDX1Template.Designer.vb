@@ -1,0 +1,1254 @@
+Partial Class frmTurnDX1Template
+    Inherits System.Windows.Forms.Form
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim TextCellType2 As FarPoint.Win.Spread.CellType.TextCellType = New FarPoint.Win.Spread.CellType.TextCellType
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmTurnDX1Template))
+        Me.txtFileName = New System.Windows.Forms.TextBox
+        Me.vaTurn2Data_Sheet1 = New FarPoint.Win.Spread.SheetView
+        Me.timUpdateVideo = New System.Windows.Forms.Timer(Me.components)
+        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
+        Me.frStartTime = New System.Windows.Forms.GroupBox
+        Me.lblStartSec = New System.Windows.Forms.Label
+        Me.lblStartMin = New System.Windows.Forms.Label
+        Me.lblStartHr = New System.Windows.Forms.Label
+        Me.lblDuration = New System.Windows.Forms.Label
+        Me.lblDurationT = New System.Windows.Forms.Label
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.txtStartSec = New System.Windows.Forms.TextBox
+        Me.txtStartMin = New System.Windows.Forms.TextBox
+        Me.txtStartHr = New System.Windows.Forms.TextBox
+        Me.lblStartTimeHr = New System.Windows.Forms.Label
+        Me.DateTimePicker1 = New System.Windows.Forms.DateTimePicker
+        Me.btnSave = New System.Windows.Forms.Button
+        Me.chkSB = New System.Windows.Forms.CheckBox
+        Me.chkWB = New System.Windows.Forms.CheckBox
+        Me.chkApprOpt1 = New System.Windows.Forms.CheckBox
+        Me.chkApprOpt2 = New System.Windows.Forms.CheckBox
+        Me.chkEB = New System.Windows.Forms.CheckBox
+        Me.btnStartStudy = New System.Windows.Forms.Button
+        Me.vaTurn2Data = New FarPoint.Win.Spread.FpSpread
+        Me.chkNB = New System.Windows.Forms.CheckBox
+        Me.sldrVideo = New System.Windows.Forms.TrackBar
+        Me.AxVLC = New AxAXVLC.AxVLCPlugin2
+        Me.lblStatus = New System.Windows.Forms.Label
+        Me.pnlVideo = New System.Windows.Forms.Panel
+        Me.frApproaches = New System.Windows.Forms.GroupBox
+        Me.chkNWB = New System.Windows.Forms.CheckBox
+        Me.chkNEB = New System.Windows.Forms.CheckBox
+        Me.chkSWB = New System.Windows.Forms.CheckBox
+        Me.chkSEB = New System.Windows.Forms.CheckBox
+        Me.btnPlayPause = New System.Windows.Forms.Button
+        Me.btnReset = New System.Windows.Forms.Button
+        Me.txtZoomFactor = New System.Windows.Forms.TextBox
+        Me.btnExport = New System.Windows.Forms.Button
+        Me.sldrZoom = New System.Windows.Forms.TrackBar
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox
+        Me.txtSetCurPos = New System.Windows.Forms.TextBox
+        Me.btnSetCurPos = New System.Windows.Forms.Button
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.diaSaveStudy = New System.Windows.Forms.SaveFileDialog
+        Me.frVideoControls = New System.Windows.Forms.GroupBox
+        Me.frTechStats = New System.Windows.Forms.GroupBox
+        Me.vaTechStats = New FarPoint.Win.Spread.FpSpread
+        Me.vaTechStats_Sheet1 = New FarPoint.Win.Spread.SheetView
+        Me.lblTechTime = New System.Windows.Forms.Label
+        Me.lblVideoTime = New System.Windows.Forms.Label
+        Me.frPlaybackSpeed = New System.Windows.Forms.GroupBox
+        Me.txtPlaybackSpeed = New System.Windows.Forms.TextBox
+        Me.lblMax = New System.Windows.Forms.Label
+        Me.lblMin = New System.Windows.Forms.Label
+        Me.sldrPlaybackSpeed = New System.Windows.Forms.TrackBar
+        Me.lblVideoTimeT = New System.Windows.Forms.Label
+        Me.lblIntWarning = New System.Windows.Forms.Label
+        Me.cmbStudyInterval = New System.Windows.Forms.ComboBox
+        Me.frTurnData = New System.Windows.Forms.GroupBox
+        Me.pnlButtons = New System.Windows.Forms.Panel
+        Me.lblKeyCode = New System.Windows.Forms.Label
+        Me.btnReport = New System.Windows.Forms.Button
+        Me.frApproachOptions = New System.Windows.Forms.GroupBox
+        Me.chkApprOpt4 = New System.Windows.Forms.CheckBox
+        Me.chkApprOpt3 = New System.Windows.Forms.CheckBox
+        Me.frCurrentTemplate = New System.Windows.Forms.GroupBox
+        Me.lblCurrentTemplate = New System.Windows.Forms.Label
+        Me.frBanks = New System.Windows.Forms.GroupBox
+        Me.chkBank0 = New System.Windows.Forms.CheckBox
+        Me.chkBank3 = New System.Windows.Forms.CheckBox
+        Me.chkBank2 = New System.Windows.Forms.CheckBox
+        Me.chkBank1 = New System.Windows.Forms.CheckBox
+        Me.frStudyInterval = New System.Windows.Forms.GroupBox
+        Me.btnExit = New System.Windows.Forms.Button
+        Me.lblVideoXofY = New System.Windows.Forms.Label
+        Me.btnPlaylistInfo = New System.Windows.Forms.Button
+        CType(Me.vaTurn2Data_Sheet1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.frStartTime.SuspendLayout()
+        CType(Me.vaTurn2Data, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.sldrVideo, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.AxVLC, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pnlVideo.SuspendLayout()
+        Me.frApproaches.SuspendLayout()
+        CType(Me.sldrZoom, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox2.SuspendLayout()
+        Me.GroupBox1.SuspendLayout()
+        Me.frVideoControls.SuspendLayout()
+        Me.frTechStats.SuspendLayout()
+        CType(Me.vaTechStats, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.vaTechStats_Sheet1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.frPlaybackSpeed.SuspendLayout()
+        CType(Me.sldrPlaybackSpeed, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.frTurnData.SuspendLayout()
+        Me.pnlButtons.SuspendLayout()
+        Me.frApproachOptions.SuspendLayout()
+        Me.frCurrentTemplate.SuspendLayout()
+        Me.frBanks.SuspendLayout()
+        Me.frStudyInterval.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'txtFileName
+        '
+        Me.txtFileName.Location = New System.Drawing.Point(2, 4)
+        Me.txtFileName.Name = "txtFileName"
+        Me.txtFileName.Size = New System.Drawing.Size(397, 20)
+        Me.txtFileName.TabIndex = 81
+        '
+        'vaTurn2Data_Sheet1
+        '
+        Me.vaTurn2Data_Sheet1.Reset()
+        Me.vaTurn2Data_Sheet1.SheetName = "Sheet1"
+        '  Formulas and custom names must be loaded with R1C1 reference style
+        Me.vaTurn2Data_Sheet1.ReferenceStyle = FarPoint.Win.Spread.Model.ReferenceStyle.R1C1
+        Me.vaTurn2Data_Sheet1.ColumnCount = 40
+        Me.vaTurn2Data_Sheet1.RowCount = 200
+        Me.vaTurn2Data_Sheet1.ColumnHeader.Cells.Get(0, 0).Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.vaTurn2Data_Sheet1.ColumnHeader.Cells.Get(0, 0).Value = "Time"
+        Me.vaTurn2Data_Sheet1.ColumnHeader.Cells.Get(0, 1).Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.vaTurn2Data_Sheet1.ColumnHeader.Rows.Get(0).Height = 50.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(0).BackColor = System.Drawing.Color.LightYellow
+        Me.vaTurn2Data_Sheet1.Columns.Get(0).CellType = TextCellType2
+        Me.vaTurn2Data_Sheet1.Columns.Get(0).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(0).Label = "Time"
+        Me.vaTurn2Data_Sheet1.Columns.Get(0).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(0).Width = 50.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(1).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(1).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(1).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(2).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(2).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(2).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(3).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(3).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(3).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(4).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(4).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(4).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(5).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(5).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(5).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(6).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(6).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(6).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(7).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(7).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(7).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(8).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(8).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(8).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(9).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(9).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(9).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(10).BackColor = System.Drawing.Color.CornflowerBlue
+        Me.vaTurn2Data_Sheet1.Columns.Get(10).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(10).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(10).Width = 8.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(11).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(11).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(11).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(12).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(12).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(12).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(13).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(13).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(13).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(14).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(14).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(14).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(15).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(15).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(15).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(16).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(16).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(16).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(17).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(17).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(17).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(18).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(18).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(18).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(19).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(19).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(19).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(20).BackColor = System.Drawing.Color.CornflowerBlue
+        Me.vaTurn2Data_Sheet1.Columns.Get(20).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(20).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(20).Width = 8.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(21).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(21).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(21).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(22).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(22).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(22).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(23).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(23).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(23).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(24).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(24).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(24).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(25).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(25).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(25).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(26).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(26).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(26).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(27).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(27).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(27).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(28).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(28).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(28).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(29).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(29).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(29).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(30).BackColor = System.Drawing.Color.CornflowerBlue
+        Me.vaTurn2Data_Sheet1.Columns.Get(30).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(30).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(30).Width = 8.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(31).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(31).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(31).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(32).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(32).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(32).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(33).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(33).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(33).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(34).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(34).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(34).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(35).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(35).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(35).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(36).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(36).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(36).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(37).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(37).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(37).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(38).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(38).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(38).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.Columns.Get(39).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(39).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTurn2Data_Sheet1.Columns.Get(39).Width = 40.0!
+        Me.vaTurn2Data_Sheet1.RowHeader.Columns.Default.Resizable = False
+        Me.vaTurn2Data_Sheet1.RowHeader.Visible = False
+        Me.vaTurn2Data_Sheet1.ReferenceStyle = FarPoint.Win.Spread.Model.ReferenceStyle.A1
+        '
+        'timUpdateVideo
+        '
+        Me.timUpdateVideo.Interval = 250
+        '
+        'Timer1
+        '
+        Me.Timer1.Interval = 1000
+        '
+        'frStartTime
+        '
+        Me.frStartTime.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.frStartTime.Controls.Add(Me.lblStartSec)
+        Me.frStartTime.Controls.Add(Me.lblStartMin)
+        Me.frStartTime.Controls.Add(Me.lblStartHr)
+        Me.frStartTime.Controls.Add(Me.lblDuration)
+        Me.frStartTime.Controls.Add(Me.lblDurationT)
+        Me.frStartTime.Controls.Add(Me.Label3)
+        Me.frStartTime.Controls.Add(Me.txtStartSec)
+        Me.frStartTime.Controls.Add(Me.txtStartMin)
+        Me.frStartTime.Controls.Add(Me.txtStartHr)
+        Me.frStartTime.Controls.Add(Me.lblStartTimeHr)
+        Me.frStartTime.Controls.Add(Me.DateTimePicker1)
+        Me.frStartTime.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.frStartTime.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.frStartTime.Location = New System.Drawing.Point(3, 669)
+        Me.frStartTime.Name = "frStartTime"
+        Me.frStartTime.Size = New System.Drawing.Size(148, 127)
+        Me.frStartTime.TabIndex = 85
+        Me.frStartTime.TabStop = False
+        Me.frStartTime.Text = "Video Start Date/Time"
+        Me.frStartTime.Visible = False
+        '
+        'lblStartSec
+        '
+        Me.lblStartSec.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.lblStartSec.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblStartSec.ForeColor = System.Drawing.Color.White
+        Me.lblStartSec.Location = New System.Drawing.Point(100, 74)
+        Me.lblStartSec.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
+        Me.lblStartSec.Name = "lblStartSec"
+        Me.lblStartSec.Size = New System.Drawing.Size(34, 13)
+        Me.lblStartSec.TabIndex = 56
+        Me.lblStartSec.Text = "Sec"
+        Me.lblStartSec.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'lblStartMin
+        '
+        Me.lblStartMin.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.lblStartMin.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblStartMin.ForeColor = System.Drawing.Color.White
+        Me.lblStartMin.Location = New System.Drawing.Point(51, 74)
+        Me.lblStartMin.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
+        Me.lblStartMin.Name = "lblStartMin"
+        Me.lblStartMin.Size = New System.Drawing.Size(34, 13)
+        Me.lblStartMin.TabIndex = 55
+        Me.lblStartMin.Text = "Min"
+        Me.lblStartMin.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'lblStartHr
+        '
+        Me.lblStartHr.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.lblStartHr.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblStartHr.ForeColor = System.Drawing.Color.White
+        Me.lblStartHr.Location = New System.Drawing.Point(5, 74)
+        Me.lblStartHr.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
+        Me.lblStartHr.Name = "lblStartHr"
+        Me.lblStartHr.Size = New System.Drawing.Size(34, 13)
+        Me.lblStartHr.TabIndex = 54
+        Me.lblStartHr.Text = "Hr"
+        Me.lblStartHr.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'lblDuration
+        '
+        Me.lblDuration.BackColor = System.Drawing.Color.LightYellow
+        Me.lblDuration.ForeColor = System.Drawing.Color.Black
+        Me.lblDuration.Location = New System.Drawing.Point(69, 96)
+        Me.lblDuration.Name = "lblDuration"
+        Me.lblDuration.Size = New System.Drawing.Size(63, 17)
+        Me.lblDuration.TabIndex = 53
+        Me.lblDuration.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'lblDurationT
+        '
+        Me.lblDurationT.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.lblDurationT.ForeColor = System.Drawing.Color.White
+        Me.lblDurationT.Location = New System.Drawing.Point(5, 96)
+        Me.lblDurationT.Name = "lblDurationT"
+        Me.lblDurationT.Size = New System.Drawing.Size(63, 17)
+        Me.lblDurationT.TabIndex = 52
+        Me.lblDurationT.Text = "Duration"
+        Me.lblDurationT.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'Label3
+        '
+        Me.Label3.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.Label3.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label3.ForeColor = System.Drawing.Color.Black
+        Me.Label3.Location = New System.Drawing.Point(88, 46)
+        Me.Label3.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(11, 26)
+        Me.Label3.TabIndex = 51
+        Me.Label3.Text = ":"
+        Me.Label3.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'txtStartSec
+        '
+        Me.txtStartSec.BackColor = System.Drawing.Color.LightYellow
+        Me.txtStartSec.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtStartSec.Location = New System.Drawing.Point(100, 46)
+        Me.txtStartSec.Margin = New System.Windows.Forms.Padding(2)
+        Me.txtStartSec.Name = "txtStartSec"
+        Me.txtStartSec.Size = New System.Drawing.Size(34, 26)
+        Me.txtStartSec.TabIndex = 3
+        Me.txtStartSec.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'txtStartMin
+        '
+        Me.txtStartMin.BackColor = System.Drawing.Color.LightYellow
+        Me.txtStartMin.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtStartMin.Location = New System.Drawing.Point(51, 46)
+        Me.txtStartMin.Margin = New System.Windows.Forms.Padding(2)
+        Me.txtStartMin.Name = "txtStartMin"
+        Me.txtStartMin.Size = New System.Drawing.Size(34, 26)
+        Me.txtStartMin.TabIndex = 2
+        Me.txtStartMin.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'txtStartHr
+        '
+        Me.txtStartHr.BackColor = System.Drawing.Color.LightYellow
+        Me.txtStartHr.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtStartHr.Location = New System.Drawing.Point(5, 46)
+        Me.txtStartHr.Margin = New System.Windows.Forms.Padding(2)
+        Me.txtStartHr.Name = "txtStartHr"
+        Me.txtStartHr.Size = New System.Drawing.Size(34, 26)
+        Me.txtStartHr.TabIndex = 1
+        Me.txtStartHr.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'lblStartTimeHr
+        '
+        Me.lblStartTimeHr.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.lblStartTimeHr.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblStartTimeHr.ForeColor = System.Drawing.Color.Black
+        Me.lblStartTimeHr.Location = New System.Drawing.Point(40, 46)
+        Me.lblStartTimeHr.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
+        Me.lblStartTimeHr.Name = "lblStartTimeHr"
+        Me.lblStartTimeHr.Size = New System.Drawing.Size(11, 26)
+        Me.lblStartTimeHr.TabIndex = 44
+        Me.lblStartTimeHr.Text = ":"
+        Me.lblStartTimeHr.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'DateTimePicker1
+        '
+        Me.DateTimePicker1.CalendarFont = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.DateTimePicker1.CustomFormat = "MM/dd/yy"
+        Me.DateTimePicker1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.DateTimePicker1.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.DateTimePicker1.Location = New System.Drawing.Point(6, 19)
+        Me.DateTimePicker1.Name = "DateTimePicker1"
+        Me.DateTimePicker1.Size = New System.Drawing.Size(127, 22)
+        Me.DateTimePicker1.TabIndex = 42
+        Me.DateTimePicker1.Value = New Date(2011, 3, 8, 0, 0, 0, 0)
+        '
+        'btnSave
+        '
+        Me.btnSave.BackColor = System.Drawing.Color.Teal
+        Me.btnSave.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnSave.ForeColor = System.Drawing.Color.White
+        Me.btnSave.Location = New System.Drawing.Point(110, 2)
+        Me.btnSave.Name = "btnSave"
+        Me.btnSave.Size = New System.Drawing.Size(61, 34)
+        Me.btnSave.TabIndex = 59
+        Me.btnSave.Text = "Save"
+        Me.btnSave.UseVisualStyleBackColor = False
+        Me.btnSave.Visible = False
+        '
+        'chkSB
+        '
+        Me.chkSB.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.chkSB.ForeColor = System.Drawing.Color.White
+        Me.chkSB.Location = New System.Drawing.Point(72, 16)
+        Me.chkSB.Name = "chkSB"
+        Me.chkSB.Size = New System.Drawing.Size(56, 23)
+        Me.chkSB.TabIndex = 44
+        Me.chkSB.Text = "SB"
+        Me.chkSB.UseVisualStyleBackColor = False
+        '
+        'chkWB
+        '
+        Me.chkWB.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.chkWB.ForeColor = System.Drawing.Color.White
+        Me.chkWB.Location = New System.Drawing.Point(136, 58)
+        Me.chkWB.Name = "chkWB"
+        Me.chkWB.Size = New System.Drawing.Size(56, 23)
+        Me.chkWB.TabIndex = 47
+        Me.chkWB.Text = "WB"
+        Me.chkWB.UseVisualStyleBackColor = False
+        '
+        'chkApprOpt1
+        '
+        Me.chkApprOpt1.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.chkApprOpt1.ForeColor = System.Drawing.Color.White
+        Me.chkApprOpt1.Location = New System.Drawing.Point(6, 15)
+        Me.chkApprOpt1.Name = "chkApprOpt1"
+        Me.chkApprOpt1.Size = New System.Drawing.Size(82, 23)
+        Me.chkApprOpt1.TabIndex = 47
+        Me.chkApprOpt1.Text = "Opt 1"
+        Me.chkApprOpt1.UseVisualStyleBackColor = False
+        '
+        'chkApprOpt2
+        '
+        Me.chkApprOpt2.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.chkApprOpt2.ForeColor = System.Drawing.Color.White
+        Me.chkApprOpt2.Location = New System.Drawing.Point(6, 44)
+        Me.chkApprOpt2.Name = "chkApprOpt2"
+        Me.chkApprOpt2.Size = New System.Drawing.Size(82, 23)
+        Me.chkApprOpt2.TabIndex = 46
+        Me.chkApprOpt2.Text = "Opt 2"
+        Me.chkApprOpt2.UseVisualStyleBackColor = False
+        '
+        'chkEB
+        '
+        Me.chkEB.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.chkEB.ForeColor = System.Drawing.Color.White
+        Me.chkEB.Location = New System.Drawing.Point(6, 58)
+        Me.chkEB.Name = "chkEB"
+        Me.chkEB.Size = New System.Drawing.Size(56, 23)
+        Me.chkEB.TabIndex = 46
+        Me.chkEB.Text = "EB"
+        Me.chkEB.UseVisualStyleBackColor = False
+        '
+        'btnStartStudy
+        '
+        Me.btnStartStudy.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.btnStartStudy.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnStartStudy.Location = New System.Drawing.Point(1, 3)
+        Me.btnStartStudy.Name = "btnStartStudy"
+        Me.btnStartStudy.Size = New System.Drawing.Size(61, 33)
+        Me.btnStartStudy.TabIndex = 48
+        Me.btnStartStudy.Text = "Start"
+        Me.btnStartStudy.UseVisualStyleBackColor = False
+        Me.btnStartStudy.Visible = False
+        '
+        'vaTurn2Data
+        '
+        Me.vaTurn2Data.AccessibleDescription = "vaTurn2Data, Sheet1, Row 0, Column 0, "
+        Me.vaTurn2Data.BackColor = System.Drawing.SystemColors.Control
+        Me.vaTurn2Data.HorizontalScrollBarPolicy = FarPoint.Win.Spread.ScrollBarPolicy.AsNeeded
+        Me.vaTurn2Data.Location = New System.Drawing.Point(8, 211)
+        Me.vaTurn2Data.Name = "vaTurn2Data"
+        Me.vaTurn2Data.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.vaTurn2Data_Sheet1})
+        Me.vaTurn2Data.Size = New System.Drawing.Size(500, 448)
+        Me.vaTurn2Data.TabIndex = 39
+        Me.vaTurn2Data.VerticalScrollBarPolicy = FarPoint.Win.Spread.ScrollBarPolicy.AsNeeded
+        Me.vaTurn2Data.Visible = False
+        '
+        'chkNB
+        '
+        Me.chkNB.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.chkNB.ForeColor = System.Drawing.Color.White
+        Me.chkNB.Location = New System.Drawing.Point(72, 101)
+        Me.chkNB.Name = "chkNB"
+        Me.chkNB.Size = New System.Drawing.Size(56, 23)
+        Me.chkNB.TabIndex = 45
+        Me.chkNB.Text = "NB"
+        Me.chkNB.UseVisualStyleBackColor = False
+        '
+        'sldrVideo
+        '
+        Me.sldrVideo.AutoSize = False
+        Me.sldrVideo.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.sldrVideo.Location = New System.Drawing.Point(3, 637)
+        Me.sldrVideo.Name = "sldrVideo"
+        Me.sldrVideo.Size = New System.Drawing.Size(793, 26)
+        Me.sldrVideo.TabIndex = 86
+        '
+        'AxVLC
+        '
+        Me.AxVLC.Enabled = True
+        Me.AxVLC.Location = New System.Drawing.Point(2, 2)
+        Me.AxVLC.Name = "AxVLC"
+        Me.AxVLC.OcxState = CType(resources.GetObject("AxVLC.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.AxVLC.Size = New System.Drawing.Size(792, 595)
+        Me.AxVLC.TabIndex = 0
+        '
+        'lblStatus
+        '
+        Me.lblStatus.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.lblStatus.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblStatus.Location = New System.Drawing.Point(808, 767)
+        Me.lblStatus.Name = "lblStatus"
+        Me.lblStatus.Size = New System.Drawing.Size(438, 29)
+        Me.lblStatus.TabIndex = 87
+        Me.lblStatus.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lblStatus.Visible = False
+        '
+        'pnlVideo
+        '
+        Me.pnlVideo.AutoScroll = True
+        Me.pnlVideo.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.pnlVideo.Controls.Add(Me.AxVLC)
+        Me.pnlVideo.Location = New System.Drawing.Point(2, 30)
+        Me.pnlVideo.Name = "pnlVideo"
+        Me.pnlVideo.Size = New System.Drawing.Size(802, 602)
+        Me.pnlVideo.TabIndex = 83
+        '
+        'frApproaches
+        '
+        Me.frApproaches.Controls.Add(Me.chkNWB)
+        Me.frApproaches.Controls.Add(Me.chkNEB)
+        Me.frApproaches.Controls.Add(Me.chkSWB)
+        Me.frApproaches.Controls.Add(Me.chkSEB)
+        Me.frApproaches.Controls.Add(Me.chkWB)
+        Me.frApproaches.Controls.Add(Me.chkEB)
+        Me.frApproaches.Controls.Add(Me.chkNB)
+        Me.frApproaches.Controls.Add(Me.chkSB)
+        Me.frApproaches.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.frApproaches.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.frApproaches.Location = New System.Drawing.Point(101, 71)
+        Me.frApproaches.Name = "frApproaches"
+        Me.frApproaches.Size = New System.Drawing.Size(200, 134)
+        Me.frApproaches.TabIndex = 44
+        Me.frApproaches.TabStop = False
+        Me.frApproaches.Text = "Select Approaches"
+        '
+        'chkNWB
+        '
+        Me.chkNWB.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.chkNWB.ForeColor = System.Drawing.Color.White
+        Me.chkNWB.Location = New System.Drawing.Point(136, 101)
+        Me.chkNWB.Name = "chkNWB"
+        Me.chkNWB.Size = New System.Drawing.Size(56, 23)
+        Me.chkNWB.TabIndex = 51
+        Me.chkNWB.Text = "NWB"
+        Me.chkNWB.UseVisualStyleBackColor = False
+        '
+        'chkNEB
+        '
+        Me.chkNEB.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.chkNEB.ForeColor = System.Drawing.Color.White
+        Me.chkNEB.Location = New System.Drawing.Point(6, 101)
+        Me.chkNEB.Name = "chkNEB"
+        Me.chkNEB.Size = New System.Drawing.Size(56, 23)
+        Me.chkNEB.TabIndex = 50
+        Me.chkNEB.Text = "NEB"
+        Me.chkNEB.UseVisualStyleBackColor = False
+        '
+        'chkSWB
+        '
+        Me.chkSWB.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.chkSWB.ForeColor = System.Drawing.Color.White
+        Me.chkSWB.Location = New System.Drawing.Point(136, 16)
+        Me.chkSWB.Name = "chkSWB"
+        Me.chkSWB.Size = New System.Drawing.Size(56, 23)
+        Me.chkSWB.TabIndex = 49
+        Me.chkSWB.Text = "SWB"
+        Me.chkSWB.UseVisualStyleBackColor = False
+        '
+        'chkSEB
+        '
+        Me.chkSEB.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.chkSEB.ForeColor = System.Drawing.Color.White
+        Me.chkSEB.Location = New System.Drawing.Point(6, 16)
+        Me.chkSEB.Name = "chkSEB"
+        Me.chkSEB.Size = New System.Drawing.Size(56, 23)
+        Me.chkSEB.TabIndex = 48
+        Me.chkSEB.Text = "SEB"
+        Me.chkSEB.UseVisualStyleBackColor = False
+        '
+        'btnPlayPause
+        '
+        Me.btnPlayPause.BackColor = System.Drawing.Color.Teal
+        Me.btnPlayPause.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnPlayPause.ForeColor = System.Drawing.Color.White
+        Me.btnPlayPause.Location = New System.Drawing.Point(233, 23)
+        Me.btnPlayPause.Name = "btnPlayPause"
+        Me.btnPlayPause.Size = New System.Drawing.Size(61, 35)
+        Me.btnPlayPause.TabIndex = 55
+        Me.btnPlayPause.Text = "PLAY"
+        Me.btnPlayPause.UseVisualStyleBackColor = False
+        '
+        'btnReset
+        '
+        Me.btnReset.BackColor = System.Drawing.Color.Teal
+        Me.btnReset.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnReset.ForeColor = System.Drawing.Color.White
+        Me.btnReset.Location = New System.Drawing.Point(323, 23)
+        Me.btnReset.Name = "btnReset"
+        Me.btnReset.Size = New System.Drawing.Size(59, 35)
+        Me.btnReset.TabIndex = 57
+        Me.btnReset.Text = "RESET"
+        Me.btnReset.UseVisualStyleBackColor = False
+        '
+        'txtZoomFactor
+        '
+        Me.txtZoomFactor.Location = New System.Drawing.Point(54, 49)
+        Me.txtZoomFactor.Margin = New System.Windows.Forms.Padding(2)
+        Me.txtZoomFactor.Name = "txtZoomFactor"
+        Me.txtZoomFactor.Size = New System.Drawing.Size(25, 20)
+        Me.txtZoomFactor.TabIndex = 37
+        Me.txtZoomFactor.Text = "1"
+        Me.txtZoomFactor.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'btnExport
+        '
+        Me.btnExport.BackColor = System.Drawing.Color.Teal
+        Me.btnExport.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnExport.ForeColor = System.Drawing.Color.White
+        Me.btnExport.Location = New System.Drawing.Point(201, 2)
+        Me.btnExport.Name = "btnExport"
+        Me.btnExport.Size = New System.Drawing.Size(61, 34)
+        Me.btnExport.TabIndex = 62
+        Me.btnExport.Text = "Export"
+        Me.btnExport.UseVisualStyleBackColor = False
+        Me.btnExport.Visible = False
+        '
+        'sldrZoom
+        '
+        Me.sldrZoom.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.sldrZoom.LargeChange = 1
+        Me.sldrZoom.Location = New System.Drawing.Point(6, 13)
+        Me.sldrZoom.Maximum = 30
+        Me.sldrZoom.Minimum = 10
+        Me.sldrZoom.Name = "sldrZoom"
+        Me.sldrZoom.Orientation = System.Windows.Forms.Orientation.Vertical
+        Me.sldrZoom.Size = New System.Drawing.Size(45, 83)
+        Me.sldrZoom.TabIndex = 27
+        Me.sldrZoom.TickStyle = System.Windows.Forms.TickStyle.Both
+        Me.sldrZoom.Value = 10
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.Controls.Add(Me.txtSetCurPos)
+        Me.GroupBox2.Controls.Add(Me.btnSetCurPos)
+        Me.GroupBox2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GroupBox2.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.GroupBox2.Location = New System.Drawing.Point(409, 75)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(149, 46)
+        Me.GroupBox2.TabIndex = 69
+        Me.GroupBox2.TabStop = False
+        Me.GroupBox2.Text = "Go To:"
+        '
+        'txtSetCurPos
+        '
+        Me.txtSetCurPos.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.txtSetCurPos.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtSetCurPos.Location = New System.Drawing.Point(4, 15)
+        Me.txtSetCurPos.Name = "txtSetCurPos"
+        Me.txtSetCurPos.Size = New System.Drawing.Size(80, 26)
+        Me.txtSetCurPos.TabIndex = 20
+        Me.txtSetCurPos.Text = "00:00:00"
+        Me.txtSetCurPos.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'btnSetCurPos
+        '
+        Me.btnSetCurPos.BackColor = System.Drawing.Color.Teal
+        Me.btnSetCurPos.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnSetCurPos.ForeColor = System.Drawing.Color.White
+        Me.btnSetCurPos.Location = New System.Drawing.Point(95, 15)
+        Me.btnSetCurPos.Name = "btnSetCurPos"
+        Me.btnSetCurPos.Size = New System.Drawing.Size(46, 26)
+        Me.btnSetCurPos.TabIndex = 22
+        Me.btnSetCurPos.Text = "GO"
+        Me.btnSetCurPos.UseVisualStyleBackColor = False
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.sldrZoom)
+        Me.GroupBox1.Controls.Add(Me.txtZoomFactor)
+        Me.GroupBox1.Controls.Add(Me.Label1)
+        Me.GroupBox1.Controls.Add(Me.Label2)
+        Me.GroupBox1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.GroupBox1.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.GroupBox1.Location = New System.Drawing.Point(6, 18)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(85, 103)
+        Me.GroupBox1.TabIndex = 63
+        Me.GroupBox1.TabStop = False
+        Me.GroupBox1.Text = "Zoom"
+        '
+        'Label1
+        '
+        Me.Label1.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.ForeColor = System.Drawing.Color.White
+        Me.Label1.Location = New System.Drawing.Point(56, 83)
+        Me.Label1.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(23, 13)
+        Me.Label1.TabIndex = 35
+        Me.Label1.Text = "1"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'Label2
+        '
+        Me.Label2.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.ForeColor = System.Drawing.Color.White
+        Me.Label2.Location = New System.Drawing.Point(56, 13)
+        Me.Label2.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(23, 13)
+        Me.Label2.TabIndex = 36
+        Me.Label2.Text = "3"
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'frVideoControls
+        '
+        Me.frVideoControls.Controls.Add(Me.frTechStats)
+        Me.frVideoControls.Controls.Add(Me.GroupBox1)
+        Me.frVideoControls.Controls.Add(Me.btnPlayPause)
+        Me.frVideoControls.Controls.Add(Me.btnReset)
+        Me.frVideoControls.Controls.Add(Me.GroupBox2)
+        Me.frVideoControls.Controls.Add(Me.lblVideoTime)
+        Me.frVideoControls.Controls.Add(Me.frPlaybackSpeed)
+        Me.frVideoControls.Controls.Add(Me.lblVideoTimeT)
+        Me.frVideoControls.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.frVideoControls.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.frVideoControls.Location = New System.Drawing.Point(157, 669)
+        Me.frVideoControls.Name = "frVideoControls"
+        Me.frVideoControls.Size = New System.Drawing.Size(564, 127)
+        Me.frVideoControls.TabIndex = 88
+        Me.frVideoControls.TabStop = False
+        Me.frVideoControls.Text = "Video Controls"
+        Me.frVideoControls.Visible = False
+        '
+        'frTechStats
+        '
+        Me.frTechStats.Controls.Add(Me.vaTechStats)
+        Me.frTechStats.Controls.Add(Me.lblTechTime)
+        Me.frTechStats.Location = New System.Drawing.Point(233, 78)
+        Me.frTechStats.Name = "frTechStats"
+        Me.frTechStats.Size = New System.Drawing.Size(149, 49)
+        Me.frTechStats.TabIndex = 125
+        Me.frTechStats.TabStop = False
+        Me.frTechStats.Text = "Tech Stats"
+        '
+        'vaTechStats
+        '
+        Me.vaTechStats.AccessibleDescription = "vaTechStats, Sheet1, Row 0, Column 0, "
+        Me.vaTechStats.BackColor = System.Drawing.SystemColors.Control
+        Me.vaTechStats.HorizontalScrollBarPolicy = FarPoint.Win.Spread.ScrollBarPolicy.AsNeeded
+        Me.vaTechStats.Location = New System.Drawing.Point(82, 16)
+        Me.vaTechStats.Name = "vaTechStats"
+        Me.vaTechStats.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.vaTechStats_Sheet1})
+        Me.vaTechStats.Size = New System.Drawing.Size(59, 27)
+        Me.vaTechStats.TabIndex = 125
+        Me.vaTechStats.VerticalScrollBarPolicy = FarPoint.Win.Spread.ScrollBarPolicy.AsNeeded
+        Me.vaTechStats.Visible = False
+        '
+        'vaTechStats_Sheet1
+        '
+        Me.vaTechStats_Sheet1.Reset()
+        Me.vaTechStats_Sheet1.SheetName = "Sheet1"
+        '  Formulas and custom names must be loaded with R1C1 reference style
+        Me.vaTechStats_Sheet1.ReferenceStyle = FarPoint.Win.Spread.Model.ReferenceStyle.R1C1
+        Me.vaTechStats_Sheet1.ColumnCount = 4
+        Me.vaTechStats_Sheet1.RowCount = 20
+        Me.vaTechStats_Sheet1.ColumnHeader.Cells.Get(0, 0).Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.vaTechStats_Sheet1.ColumnHeader.Cells.Get(0, 0).Value = "Name"
+        Me.vaTechStats_Sheet1.ColumnHeader.Cells.Get(0, 1).Value = "Date"
+        Me.vaTechStats_Sheet1.ColumnHeader.Cells.Get(0, 2).Value = "Video Name"
+        Me.vaTechStats_Sheet1.ColumnHeader.Cells.Get(0, 3).Value = "Time"
+        Me.vaTechStats_Sheet1.ColumnHeader.Rows.Get(0).Height = 30.0!
+        Me.vaTechStats_Sheet1.Columns.Get(0).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTechStats_Sheet1.Columns.Get(0).Label = "Name"
+        Me.vaTechStats_Sheet1.Columns.Get(0).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTechStats_Sheet1.Columns.Get(0).Width = 95.0!
+        Me.vaTechStats_Sheet1.Columns.Get(1).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTechStats_Sheet1.Columns.Get(1).Label = "Date"
+        Me.vaTechStats_Sheet1.Columns.Get(1).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTechStats_Sheet1.Columns.Get(1).Width = 62.0!
+        Me.vaTechStats_Sheet1.Columns.Get(2).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.vaTechStats_Sheet1.Columns.Get(2).Label = "Video Name"
+        Me.vaTechStats_Sheet1.Columns.Get(2).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.vaTechStats_Sheet1.Columns.Get(2).Width = 161.0!
+        Me.vaTechStats_Sheet1.Columns.Get(3).Label = "Time"
+        Me.vaTechStats_Sheet1.Columns.Get(3).Width = 92.0!
+        Me.vaTechStats_Sheet1.RowHeader.Columns.Default.Resizable = False
+        Me.vaTechStats_Sheet1.RowHeader.Visible = False
+        Me.vaTechStats_Sheet1.ReferenceStyle = FarPoint.Win.Spread.Model.ReferenceStyle.A1
+        '
+        'lblTechTime
+        '
+        Me.lblTechTime.BackColor = System.Drawing.Color.LightYellow
+        Me.lblTechTime.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblTechTime.ForeColor = System.Drawing.Color.Black
+        Me.lblTechTime.Location = New System.Drawing.Point(6, 18)
+        Me.lblTechTime.Name = "lblTechTime"
+        Me.lblTechTime.Size = New System.Drawing.Size(61, 23)
+        Me.lblTechTime.TabIndex = 124
+        Me.lblTechTime.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'lblVideoTime
+        '
+        Me.lblVideoTime.BackColor = System.Drawing.Color.LightYellow
+        Me.lblVideoTime.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblVideoTime.ForeColor = System.Drawing.Color.Black
+        Me.lblVideoTime.Location = New System.Drawing.Point(405, 42)
+        Me.lblVideoTime.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
+        Me.lblVideoTime.Name = "lblVideoTime"
+        Me.lblVideoTime.Size = New System.Drawing.Size(154, 28)
+        Me.lblVideoTime.TabIndex = 67
+        Me.lblVideoTime.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'frPlaybackSpeed
+        '
+        Me.frPlaybackSpeed.Controls.Add(Me.txtPlaybackSpeed)
+        Me.frPlaybackSpeed.Controls.Add(Me.lblMax)
+        Me.frPlaybackSpeed.Controls.Add(Me.lblMin)
+        Me.frPlaybackSpeed.Controls.Add(Me.sldrPlaybackSpeed)
+        Me.frPlaybackSpeed.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.frPlaybackSpeed.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.frPlaybackSpeed.Location = New System.Drawing.Point(97, 19)
+        Me.frPlaybackSpeed.Name = "frPlaybackSpeed"
+        Me.frPlaybackSpeed.Size = New System.Drawing.Size(130, 102)
+        Me.frPlaybackSpeed.TabIndex = 60
+        Me.frPlaybackSpeed.TabStop = False
+        Me.frPlaybackSpeed.Text = "Playback Speed"
+        '
+        'txtPlaybackSpeed
+        '
+        Me.txtPlaybackSpeed.Location = New System.Drawing.Point(41, 74)
+        Me.txtPlaybackSpeed.Margin = New System.Windows.Forms.Padding(2)
+        Me.txtPlaybackSpeed.Name = "txtPlaybackSpeed"
+        Me.txtPlaybackSpeed.Size = New System.Drawing.Size(34, 20)
+        Me.txtPlaybackSpeed.TabIndex = 36
+        Me.txtPlaybackSpeed.Text = "1x"
+        Me.txtPlaybackSpeed.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'lblMax
+        '
+        Me.lblMax.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.lblMax.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblMax.ForeColor = System.Drawing.Color.White
+        Me.lblMax.Location = New System.Drawing.Point(94, 79)
+        Me.lblMax.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
+        Me.lblMax.Name = "lblMax"
+        Me.lblMax.Size = New System.Drawing.Size(30, 13)
+        Me.lblMax.TabIndex = 35
+        Me.lblMax.Text = "20"
+        Me.lblMax.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'lblMin
+        '
+        Me.lblMin.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.lblMin.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblMin.ForeColor = System.Drawing.Color.White
+        Me.lblMin.Location = New System.Drawing.Point(2, 81)
+        Me.lblMin.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
+        Me.lblMin.Name = "lblMin"
+        Me.lblMin.Size = New System.Drawing.Size(23, 13)
+        Me.lblMin.TabIndex = 34
+        Me.lblMin.Text = "1"
+        Me.lblMin.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'sldrPlaybackSpeed
+        '
+        Me.sldrPlaybackSpeed.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.sldrPlaybackSpeed.LargeChange = 1
+        Me.sldrPlaybackSpeed.Location = New System.Drawing.Point(5, 18)
+        Me.sldrPlaybackSpeed.Margin = New System.Windows.Forms.Padding(2)
+        Me.sldrPlaybackSpeed.Maximum = 40
+        Me.sldrPlaybackSpeed.Minimum = 1
+        Me.sldrPlaybackSpeed.Name = "sldrPlaybackSpeed"
+        Me.sldrPlaybackSpeed.Size = New System.Drawing.Size(119, 45)
+        Me.sldrPlaybackSpeed.TabIndex = 33
+        Me.sldrPlaybackSpeed.TickStyle = System.Windows.Forms.TickStyle.Both
+        Me.sldrPlaybackSpeed.Value = 2
+        '
+        'lblVideoTimeT
+        '
+        Me.lblVideoTimeT.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.lblVideoTimeT.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblVideoTimeT.ForeColor = System.Drawing.Color.White
+        Me.lblVideoTimeT.Location = New System.Drawing.Point(405, 21)
+        Me.lblVideoTimeT.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
+        Me.lblVideoTimeT.Name = "lblVideoTimeT"
+        Me.lblVideoTimeT.Size = New System.Drawing.Size(154, 21)
+        Me.lblVideoTimeT.TabIndex = 66
+        Me.lblVideoTimeT.Text = "Video Time"
+        Me.lblVideoTimeT.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'lblIntWarning
+        '
+        Me.lblIntWarning.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.lblIntWarning.Font = New System.Drawing.Font("Arial Narrow", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblIntWarning.ForeColor = System.Drawing.Color.Black
+        Me.lblIntWarning.Location = New System.Drawing.Point(9, 47)
+        Me.lblIntWarning.Name = "lblIntWarning"
+        Me.lblIntWarning.Size = New System.Drawing.Size(72, 45)
+        Me.lblIntWarning.TabIndex = 70
+        Me.lblIntWarning.Text = "Note: Changing interval clears data from grid."
+        Me.lblIntWarning.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'cmbStudyInterval
+        '
+        Me.cmbStudyInterval.FormattingEnabled = True
+        Me.cmbStudyInterval.Items.AddRange(New Object() {"1", "5", "15", "30", "60"})
+        Me.cmbStudyInterval.Location = New System.Drawing.Point(11, 16)
+        Me.cmbStudyInterval.Name = "cmbStudyInterval"
+        Me.cmbStudyInterval.Size = New System.Drawing.Size(46, 21)
+        Me.cmbStudyInterval.TabIndex = 46
+        Me.cmbStudyInterval.Text = "1"
+        '
+        'frTurnData
+        '
+        Me.frTurnData.Controls.Add(Me.pnlButtons)
+        Me.frTurnData.Controls.Add(Me.frApproachOptions)
+        Me.frTurnData.Controls.Add(Me.frCurrentTemplate)
+        Me.frTurnData.Controls.Add(Me.frBanks)
+        Me.frTurnData.Controls.Add(Me.frApproaches)
+        Me.frTurnData.Controls.Add(Me.frStudyInterval)
+        Me.frTurnData.Controls.Add(Me.vaTurn2Data)
+        Me.frTurnData.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.frTurnData.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.frTurnData.Location = New System.Drawing.Point(802, 30)
+        Me.frTurnData.Name = "frTurnData"
+        Me.frTurnData.Size = New System.Drawing.Size(517, 721)
+        Me.frTurnData.TabIndex = 84
+        Me.frTurnData.TabStop = False
+        Me.frTurnData.Text = "Turning Movement Study"
+        Me.frTurnData.Visible = False
+        '
+        'pnlButtons
+        '
+        Me.pnlButtons.Controls.Add(Me.lblKeyCode)
+        Me.pnlButtons.Controls.Add(Me.btnReport)
+        Me.pnlButtons.Controls.Add(Me.btnStartStudy)
+        Me.pnlButtons.Controls.Add(Me.btnSave)
+        Me.pnlButtons.Controls.Add(Me.btnExport)
+        Me.pnlButtons.Location = New System.Drawing.Point(8, 683)
+        Me.pnlButtons.Name = "pnlButtons"
+        Me.pnlButtons.Size = New System.Drawing.Size(409, 38)
+        Me.pnlButtons.TabIndex = 87
+        '
+        'lblKeyCode
+        '
+        Me.lblKeyCode.BackColor = System.Drawing.Color.DarkGray
+        Me.lblKeyCode.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblKeyCode.ForeColor = System.Drawing.Color.Black
+        Me.lblKeyCode.Location = New System.Drawing.Point(368, 4)
+        Me.lblKeyCode.Name = "lblKeyCode"
+        Me.lblKeyCode.Size = New System.Drawing.Size(31, 24)
+        Me.lblKeyCode.TabIndex = 85
+        Me.lblKeyCode.Visible = False
+        '
+        'btnReport
+        '
+        Me.btnReport.BackColor = System.Drawing.Color.Silver
+        Me.btnReport.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnReport.ForeColor = System.Drawing.Color.White
+        Me.btnReport.Location = New System.Drawing.Point(287, 2)
+        Me.btnReport.Name = "btnReport"
+        Me.btnReport.Size = New System.Drawing.Size(61, 34)
+        Me.btnReport.TabIndex = 86
+        Me.btnReport.Text = "Report"
+        Me.btnReport.UseVisualStyleBackColor = False
+        Me.btnReport.Visible = False
+        '
+        'frApproachOptions
+        '
+        Me.frApproachOptions.Controls.Add(Me.chkApprOpt4)
+        Me.frApproachOptions.Controls.Add(Me.chkApprOpt3)
+        Me.frApproachOptions.Controls.Add(Me.chkApprOpt1)
+        Me.frApproachOptions.Controls.Add(Me.chkApprOpt2)
+        Me.frApproachOptions.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.frApproachOptions.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.frApproachOptions.Location = New System.Drawing.Point(413, 71)
+        Me.frApproachOptions.Name = "frApproachOptions"
+        Me.frApproachOptions.Size = New System.Drawing.Size(97, 134)
+        Me.frApproachOptions.TabIndex = 52
+        Me.frApproachOptions.TabStop = False
+        Me.frApproachOptions.Text = "Appr Options"
+        '
+        'chkApprOpt4
+        '
+        Me.chkApprOpt4.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.chkApprOpt4.ForeColor = System.Drawing.Color.White
+        Me.chkApprOpt4.Location = New System.Drawing.Point(6, 101)
+        Me.chkApprOpt4.Name = "chkApprOpt4"
+        Me.chkApprOpt4.Size = New System.Drawing.Size(82, 23)
+        Me.chkApprOpt4.TabIndex = 49
+        Me.chkApprOpt4.Text = "Opt 4"
+        Me.chkApprOpt4.UseVisualStyleBackColor = False
+        '
+        'chkApprOpt3
+        '
+        Me.chkApprOpt3.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.chkApprOpt3.ForeColor = System.Drawing.Color.White
+        Me.chkApprOpt3.Location = New System.Drawing.Point(6, 73)
+        Me.chkApprOpt3.Name = "chkApprOpt3"
+        Me.chkApprOpt3.Size = New System.Drawing.Size(82, 23)
+        Me.chkApprOpt3.TabIndex = 48
+        Me.chkApprOpt3.Text = "Opt 3"
+        Me.chkApprOpt3.UseVisualStyleBackColor = False
+        '
+        'frCurrentTemplate
+        '
+        Me.frCurrentTemplate.Controls.Add(Me.lblCurrentTemplate)
+        Me.frCurrentTemplate.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.frCurrentTemplate.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.frCurrentTemplate.Location = New System.Drawing.Point(8, 25)
+        Me.frCurrentTemplate.Name = "frCurrentTemplate"
+        Me.frCurrentTemplate.Size = New System.Drawing.Size(502, 44)
+        Me.frCurrentTemplate.TabIndex = 84
+        Me.frCurrentTemplate.TabStop = False
+        Me.frCurrentTemplate.Text = "Current Template"
+        '
+        'lblCurrentTemplate
+        '
+        Me.lblCurrentTemplate.BackColor = System.Drawing.Color.LightYellow
+        Me.lblCurrentTemplate.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblCurrentTemplate.ForeColor = System.Drawing.Color.Black
+        Me.lblCurrentTemplate.Location = New System.Drawing.Point(8, 16)
+        Me.lblCurrentTemplate.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
+        Me.lblCurrentTemplate.Name = "lblCurrentTemplate"
+        Me.lblCurrentTemplate.Size = New System.Drawing.Size(485, 21)
+        Me.lblCurrentTemplate.TabIndex = 84
+        Me.lblCurrentTemplate.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'frBanks
+        '
+        Me.frBanks.Controls.Add(Me.chkBank0)
+        Me.frBanks.Controls.Add(Me.chkBank3)
+        Me.frBanks.Controls.Add(Me.chkBank2)
+        Me.frBanks.Controls.Add(Me.chkBank1)
+        Me.frBanks.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.frBanks.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.frBanks.Location = New System.Drawing.Point(307, 71)
+        Me.frBanks.Name = "frBanks"
+        Me.frBanks.Size = New System.Drawing.Size(100, 134)
+        Me.frBanks.TabIndex = 63
+        Me.frBanks.TabStop = False
+        Me.frBanks.Text = "Bank Options"
+        '
+        'chkBank0
+        '
+        Me.chkBank0.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.chkBank0.Checked = True
+        Me.chkBank0.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.chkBank0.Enabled = False
+        Me.chkBank0.ForeColor = System.Drawing.Color.White
+        Me.chkBank0.Location = New System.Drawing.Point(6, 15)
+        Me.chkBank0.Name = "chkBank0"
+        Me.chkBank0.Size = New System.Drawing.Size(76, 23)
+        Me.chkBank0.TabIndex = 51
+        Me.chkBank0.Text = "Bank 0"
+        Me.chkBank0.UseVisualStyleBackColor = False
+        '
+        'chkBank3
+        '
+        Me.chkBank3.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.chkBank3.Enabled = False
+        Me.chkBank3.ForeColor = System.Drawing.Color.White
+        Me.chkBank3.Location = New System.Drawing.Point(6, 101)
+        Me.chkBank3.Name = "chkBank3"
+        Me.chkBank3.Size = New System.Drawing.Size(76, 23)
+        Me.chkBank3.TabIndex = 50
+        Me.chkBank3.Text = "Bank 3"
+        Me.chkBank3.UseVisualStyleBackColor = False
+        '
+        'chkBank2
+        '
+        Me.chkBank2.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.chkBank2.Enabled = False
+        Me.chkBank2.ForeColor = System.Drawing.Color.White
+        Me.chkBank2.Location = New System.Drawing.Point(6, 73)
+        Me.chkBank2.Name = "chkBank2"
+        Me.chkBank2.Size = New System.Drawing.Size(76, 23)
+        Me.chkBank2.TabIndex = 49
+        Me.chkBank2.Text = "Bank 2"
+        Me.chkBank2.UseVisualStyleBackColor = False
+        '
+        'chkBank1
+        '
+        Me.chkBank1.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.chkBank1.Checked = True
+        Me.chkBank1.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.chkBank1.Enabled = False
+        Me.chkBank1.ForeColor = System.Drawing.Color.White
+        Me.chkBank1.Location = New System.Drawing.Point(6, 44)
+        Me.chkBank1.Name = "chkBank1"
+        Me.chkBank1.Size = New System.Drawing.Size(76, 23)
+        Me.chkBank1.TabIndex = 48
+        Me.chkBank1.Text = "Bank 1"
+        Me.chkBank1.UseVisualStyleBackColor = False
+        '
+        'frStudyInterval
+        '
+        Me.frStudyInterval.Controls.Add(Me.lblIntWarning)
+        Me.frStudyInterval.Controls.Add(Me.cmbStudyInterval)
+        Me.frStudyInterval.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.frStudyInterval.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.frStudyInterval.Location = New System.Drawing.Point(8, 75)
+        Me.frStudyInterval.Name = "frStudyInterval"
+        Me.frStudyInterval.Size = New System.Drawing.Size(87, 130)
+        Me.frStudyInterval.TabIndex = 47
+        Me.frStudyInterval.TabStop = False
+        Me.frStudyInterval.Text = "Interval"
+        '
+        'btnExit
+        '
+        Me.btnExit.BackColor = System.Drawing.Color.Teal
+        Me.btnExit.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnExit.ForeColor = System.Drawing.Color.White
+        Me.btnExit.Location = New System.Drawing.Point(1252, 765)
+        Me.btnExit.Name = "btnExit"
+        Me.btnExit.Size = New System.Drawing.Size(61, 31)
+        Me.btnExit.TabIndex = 82
+        Me.btnExit.Text = "Exit"
+        Me.btnExit.UseVisualStyleBackColor = False
+        '
+        'lblVideoXofY
+        '
+        Me.lblVideoXofY.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.lblVideoXofY.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblVideoXofY.ForeColor = System.Drawing.Color.Black
+        Me.lblVideoXofY.Location = New System.Drawing.Point(415, 4)
+        Me.lblVideoXofY.Name = "lblVideoXofY"
+        Me.lblVideoXofY.Size = New System.Drawing.Size(100, 20)
+        Me.lblVideoXofY.TabIndex = 123
+        Me.lblVideoXofY.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.lblVideoXofY.Visible = False
+        '
+        'btnPlaylistInfo
+        '
+        Me.btnPlaylistInfo.BackColor = System.Drawing.Color.Teal
+        Me.btnPlaylistInfo.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnPlaylistInfo.ForeColor = System.Drawing.Color.White
+        Me.btnPlaylistInfo.Location = New System.Drawing.Point(530, 4)
+        Me.btnPlaylistInfo.Name = "btnPlaylistInfo"
+        Me.btnPlaylistInfo.Size = New System.Drawing.Size(46, 22)
+        Me.btnPlaylistInfo.TabIndex = 124
+        Me.btnPlaylistInfo.Text = "Info"
+        Me.btnPlaylistInfo.UseVisualStyleBackColor = False
+        Me.btnPlaylistInfo.Visible = False
+        '
+        'frmTurnDX1Template
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(224, Byte), Integer))
+        Me.ClientSize = New System.Drawing.Size(1322, 802)
+        Me.Controls.Add(Me.btnPlaylistInfo)
+        Me.Controls.Add(Me.lblVideoXofY)
+        Me.Controls.Add(Me.txtFileName)
+        Me.Controls.Add(Me.frStartTime)
+        Me.Controls.Add(Me.sldrVideo)
+        Me.Controls.Add(Me.lblStatus)
+        Me.Controls.Add(Me.pnlVideo)
+        Me.Controls.Add(Me.frVideoControls)
+        Me.Controls.Add(Me.frTurnData)
+        Me.Controls.Add(Me.btnExit)
+        Me.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.KeyPreview = True
+        Me.Name = "frmTurnDX1Template"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Turning Movement Count"
+        CType(Me.vaTurn2Data_Sheet1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.frStartTime.ResumeLayout(False)
+        Me.frStartTime.PerformLayout()
+        CType(Me.vaTurn2Data, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.sldrVideo, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.AxVLC, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pnlVideo.ResumeLayout(False)
+        Me.frApproaches.ResumeLayout(False)
+        CType(Me.sldrZoom, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox2.ResumeLayout(False)
+        Me.GroupBox2.PerformLayout()
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        Me.frVideoControls.ResumeLayout(False)
+        Me.frTechStats.ResumeLayout(False)
+        CType(Me.vaTechStats, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.vaTechStats_Sheet1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.frPlaybackSpeed.ResumeLayout(False)
+        Me.frPlaybackSpeed.PerformLayout()
+        CType(Me.sldrPlaybackSpeed, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.frTurnData.ResumeLayout(False)
+        Me.pnlButtons.ResumeLayout(False)
+        Me.frApproachOptions.ResumeLayout(False)
+        Me.frCurrentTemplate.ResumeLayout(False)
+        Me.frBanks.ResumeLayout(False)
+        Me.frStudyInterval.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+End Class
