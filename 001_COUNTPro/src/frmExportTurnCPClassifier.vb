@@ -515,10 +515,10 @@ Public Class frmExportTurnCPClassifier
         Dim filepath As String
 
 
-        If gProgramRunMode = RunMode.Demo Then
+        If gProgramRunMode = eProgramRunMode.DemoMode Then
             MsgBox("Exporting is disabled in Demo Mode.")
             Return
-        ElseIf gProgramRunMode = RunMode.Evaluation Then
+        ElseIf gProgramRunMode = eProgramRunMode.Evaluation Then
             MsgBox("Exporting is disabled in Evaluation Mode.")
             Return
         End If
@@ -618,5 +618,50 @@ Public Class frmExportTurnCPClassifier
         Else
             vaExpClassifier.Visible = False
         End If
+    End Sub
+    Private Sub Export2PetraPro()
+
+        Dim sFile As String
+        Dim iRow, iBank, iCol, LegIn, LegOut As Short
+
+        If gProgramRunMode = cDemoMode Then
+            MsgBox("Exporting is disabled in Demo Mode.")
+            Return
+        ElseIf gProgramRunMode = cEvalMode Then
+            MsgBox("Exporting is disabled in Evaluation Mode.")
+            Return
+        End If
+
+        SP.VideoFileName = Trim(txtFileName.Text)
+        SYS.PetraProFilePath = Trim(txtPetraProFilePath.Text)
+        sFile = SYS.PetraProFilePath & SP.VideoFileName & ".ppd"
+
+        Try
+            LoadGridToArray()
+            ' Header lines in Study Info order, then one line per movement: interval,class,leg in,leg out,volume
+            Using sw As New System.IO.StreamWriter(sFile)
+                sw.Write(txtStudyDate.Text & vbCrLf)
+                sw.Write(txtStartTime.Text & vbCrLf)
+                sw.Write(txtInterval.Text & vbCrLf)
+                sw.Write(txtSiteCode.Text & vbCrLf)
+                sw.Write(txtStreetNameNB.Text & vbCrLf)
+                sw.Write(txtStreetNameSB.Text & vbCrLf)
+                sw.Write(txtStreetNameEB.Text & vbCrLf)
+                sw.Write(txtStreetNameWB.Text & vbCrLf)
+                For iRow = 1 To UBound(gTMData, 1)
+                    For iBank = 1 To UBound(gTMData, 2)
+                        For iCol = 1 To 20
+                            LegNumbers(iCol, LegIn, LegOut)
+                            If fnUseThisMovement(LegIn, LegOut) Then sw.Write(iRow & "," & iBank & "," & LegIn & "," & LegOut & "," & gTMData(iRow, iBank, LegIn, LegOut) & vbCrLf)
+                        Next iCol
+                    Next iBank
+                Next iRow
+            End Using
+            MsgBox("PetraPro file exported successfully.")
+        Catch
+            Beep()
+            MsgBox("Problem exporting PetraPro file. Contact Tech Support.")
+        End Try
+
     End Sub
 End Class

@@ -655,6 +655,58 @@ Public Class frmExportTurnDX1Template
         End Select
     End Sub
 
+    Private Sub Export2PetraProCPFlex()
+        Call LoadGridToArrayTMCPFlex()
+        Call WritePetraProFile(True)
+    End Sub
+
+    Private Sub Export2PetraProStandardTM()
+        Call LoadGridToArrayTMStandard()
+        Call WritePetraProFile(False)
+    End Sub
+
+    Private Sub WritePetraProFile(ByVal bCPFlex As Boolean)
+        ' Header lines in Study Info order, then one line per movement: interval,bank,leg in,leg out,volume
+        Dim sFile As String
+        Dim iRow, iBank, iCol, LegIn, LegOut As Short
+
+        SP.VideoFileName = Trim(txtFileName.Text)
+        SYS.PetraProFilePath = Trim(txtPetraProFilePath.Text)
+        sFile = SYS.PetraProFilePath & SP.VideoFileName & ".ppd"
+
+        Try
+            Using sw As New System.IO.StreamWriter(sFile)
+                sw.Write(txtStudyDate.Text & vbCrLf)
+                sw.Write(txtStartTime.Text & vbCrLf)
+                sw.Write(txtInterval.Text & vbCrLf)
+                sw.Write(txtSiteCode.Text & vbCrLf)
+                sw.Write(txtStreetName1.Text & vbCrLf)
+                sw.Write(txtStreetName2.Text & vbCrLf)
+                sw.Write(txtStreetName3.Text & vbCrLf)
+                If bCPFlex Then sw.Write(vbCrLf) Else sw.Write(txtStreetName4.Text & vbCrLf)
+                For iRow = 1 To UBound(gTMData, 1)
+                    For iBank = 1 To UBound(gTMData, 2)
+                        If bCPFlex Then
+                            For iCol = 1 To 18
+                                Call LegNumbersTMCPFlex(iCol, LegIn, LegOut)
+                                sw.Write(iRow & "," & iBank & "," & LegIn & "," & LegOut & "," & gTMData(iRow, iBank, LegIn, LegOut) & vbCrLf)
+                            Next
+                        Else
+                            For iCol = 1 To 20
+                                Call LegNumbersTMStandard(iCol, LegIn, LegOut)
+                                If fnUseThisMovement(LegIn, LegOut) Then sw.Write(iRow & "," & iBank & "," & LegIn & "," & LegOut & "," & gTMData(iRow, iBank, LegIn, LegOut) & vbCrLf)
+                            Next
+                        End If
+                    Next
+                Next
+            End Using
+            MsgBox("PetraPro file exported successfully.")
+        Catch
+            Beep()
+            MsgBox("Problem exporting PetraPro file. Contact Tech Support.")
+        End Try
+    End Sub
+
     Private Sub LoadGridToArrayTMCPFlex()
         Dim LegIn, LegOut As Short
         Dim Row, Col, Appr, Bank, ColA, ColB As Short

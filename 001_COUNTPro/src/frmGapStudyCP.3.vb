@@ -34,9 +34,9 @@ Partial Public Class frmGapStudyCP
             Do While k <= PL.NumFilesInPlaylist
                 ' Playlist entries are numbered from 1, and each VLC item ID is stored so
                 ' StartVideo and the end-of-video handler can play that entry.
-                vidPath = SYS.VideoFilePath & PL.FileName.Item(k)
+                vidPath = SYS.VideoFilePath & PL.FileName(k)
                 If File.Exists(vidPath) Then
-                    PL.VideoID.Item(k) = AxVLC1.playlist.add("file:///" & vidPath)
+                    PL.VideoID(k) = AxVLC1.playlist.add("file:///" & vidPath)
                 Else
                     gbVideoIsPlaying = False
                     Timer1.Enabled = False
@@ -47,8 +47,8 @@ Partial Public Class frmGapStudyCP
                 k += 1
             Loop
 
-            Me.txtFileName.Text = PL.FileName.Item(1)
-            SP.VideoFileName = PL.FileName.Item(1)
+            Me.txtFileName.Text = PL.FileName(1)
+            SP.VideoFileName = PL.FileName(1)
             StartVideo()
             MuteAudio()
             UpdateVideoXofY(PL.CurVideoNum, PL.NumFilesInPlaylist)
@@ -93,7 +93,7 @@ Partial Public Class frmGapStudyCP
     Private Sub StartVideo()
 
         If PL.NumFilesInPlaylist > 1 Then
-            AxVLC1.playlist.playItem(PL.VideoID.Item(PL.CurVideoNum))
+            AxVLC1.playlist.playItem(PL.VideoID(PL.CurVideoNum))
         Else
             AxVLC1.playlist.playItem(SP.CurVideoID)
         End If
@@ -211,8 +211,8 @@ Partial Public Class frmGapStudyCP
             PL.CurVideoNum += 1
             If PL.CurVideoNum <= PL.NumFilesInPlaylist Then
                 DelayXSec(0.25)
-                Me.txtFileName.Text = PL.FileName.Item(PL.CurVideoNum)
-                AxVLC1.playlist.playItem(PL.VideoID.Item(PL.CurVideoNum))
+                Me.txtFileName.Text = PL.FileName(PL.CurVideoNum)
+                AxVLC1.playlist.playItem(PL.VideoID(PL.CurVideoNum))
                 UpdateVideoStartTime()
                 UpdateVideoXofY(PL.CurVideoNum, PL.NumFilesInPlaylist)
                 ' Speed returns to normal for the next file, because the near-end slowdown may

@@ -398,9 +398,9 @@ Partial Public Class frmReportOptions
             If EINT > 0 Then
                 TM = fnCellDta(vaGapData_Sheet1, RV, TCV)
                 If Mid(TM, 3, 1) = ":" Then
-                    ' Option Strict Off lets the HH:mm text convert to a Date here. For example,
+                    ' The HH:mm text is converted to a Date here. For example,
                     ' 16:30 plus a 15 minute interval gives 16:45.
-                    RT = DateAdd(DateInterval.Minute, SP.Interval, TM)
+                    RT = DateAdd(DateInterval.Minute, SP.Interval, CDate(TM))
                     Rep.ReportEndTime = Format(RT, "HH:mm")
                     txtReportEndTime.Text = Rep.ReportEndTime
                     Exit Do
@@ -630,7 +630,7 @@ Partial Public Class frmReportOptions
                 If Mid(TM, 3, 1) = ":" Then
                     ' The end time is the last counted interval's start plus one interval. For
                     ' example, 08:45 with a 15 minute interval gives 09:00.
-                    RT = DateAdd(DateInterval.Minute, SP.Interval, TM)
+                    RT = DateAdd(DateInterval.Minute, SP.Interval, CDate(TM))
                     Rep.ReportEndTime = Format(RT, "HH:mm")
                     txtReportEndTime.Text = Rep.ReportEndTime
                     Exit Do

@@ -81,13 +81,13 @@ Public Class frmReportTurn
 
         Dim tTitle As New RenderTable
         tTitle.Cells(0, 0).Text = "COUNTpro Turning Movement Report: Page [PageNo] of [PageCount]"
-        tTitle.Cells(0, 0).Style.TextAlignHorz = AlignHorzEnum.Near
+        tTitle.Cells(0, 0).Style.TextAlignHorz = AlignHorzEnum.Left
         tTitle.Cells(0, 0).Style.Font = New Font("Arial", 8, FontStyle.Regular)
         tTitle.Cells(0, 0).Style.Borders.Top = LineDef.DefaultBold
         tTitle.Cells(0, 0).Style.Spacing.Top = "2mm"
 
         tTitle.Cells(0, 1).Text = "trafficreports.example"
-        tTitle.Cells(0, 1).Style.TextAlignHorz = AlignHorzEnum.Far
+        tTitle.Cells(0, 1).Style.TextAlignHorz = AlignHorzEnum.Right
         tTitle.Cells(0, 1).Style.Font = New Font("Arial", 8, FontStyle.Regular)
         tTitle.Cells(0, 1).Style.Borders.Top = LineDef.DefaultBold
         tTitle.Cells(0, 1).Style.Spacing.Top = "2mm"
@@ -269,7 +269,7 @@ Public Class frmReportTurn
         Dim p As New RenderParagraph
         Dim t As New RenderTable
 
-        t.Style.TextAlignHorz = AlignHorzEnum.Near
+        t.Style.TextAlignHorz = AlignHorzEnum.Left
         t.Style.BackColor = Color.White
         t.Style.GridLines.All = Nothing
 

@@ -90,7 +90,7 @@ Partial Public Class frmTurnCPErgo
         SP.Interval = cmbStudyInterval.Text
         SP.OtherTitle = gsOtherMovementTitle
         SP.CurZoom = sldrZoom.Value
-        SP.PlaybackSpeed = sldrPlaybackSpeed.Value
+        SP.PlaybackSpeed = sldrPlaybackSpeed.Value / 2
         SP.CurVideoTime = lblVideoTime.Text
         SP.NBSelected = chkNB.Checked
         SP.SBSelected = chkSB.Checked
@@ -110,6 +110,7 @@ Partial Public Class frmTurnCPErgo
         SP.Bank2Selected = False
         SP.Bank3Selected = False
         SP.Bank4Selected = False
+        SP.ApprOpt1Selected = False : SP.ApprOpt2Selected = False : SP.ApprOpt3Selected = False : SP.ApprOpt4Selected = False
         SP.NumColsInGrid = vaTurnData.ActiveSheet.ColumnCount
         SP.NumRowsInGrid = vaTurnData.ActiveSheet.RowCount
         ' Each interval takes SP.NumBanks rows below the SP.NumBanks header rows. For example,
@@ -117,7 +118,7 @@ Partial Public Class frmTurnCPErgo
         SP.NumIntervals = (vaTurnData.ActiveSheet.RowCount - SP.NumBanks) / SP.NumBanks
 
         'code to write to text format STARTS HERE
-        objFStream = New System.IO.FileStream(sFileName, IO.FileMode.OpenOrCreate)
+        objFStream = New System.IO.FileStream(sFileName, IO.FileMode.Create)
         objWriter = New System.IO.StreamWriter(objFStream)
 
         ' The order of these writes is the file layout, so any reader of .pct files must take the
@@ -160,6 +161,10 @@ Partial Public Class frmTurnCPErgo
         objWriter.Write(CStr(SP.Bank2Selected) & vbCrLf)
         objWriter.Write(CStr(SP.Bank3Selected) & vbCrLf)
         objWriter.Write(CStr(SP.Bank4Selected) & vbCrLf)
+        objWriter.Write(CStr(SP.ApprOpt1Selected) & vbCrLf)
+        objWriter.Write(CStr(SP.ApprOpt2Selected) & vbCrLf)
+        objWriter.Write(CStr(SP.ApprOpt3Selected) & vbCrLf)
+        objWriter.Write(CStr(SP.ApprOpt4Selected) & vbCrLf)
         objWriter.Write(SP.CurrentTemplate & vbCrLf)
         objWriter.Write(CStr(SP.UTurnSelected) & vbCrLf)
         objWriter.Write(CStr(SP.BikesSelected) & vbCrLf)
@@ -262,7 +267,7 @@ Partial Public Class frmTurnCPErgo
 
     End Sub
 
-    Private Sub btnPlayPause_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnPlayPause_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPlayPause.Click
 
         TogglePauseVideo()
         ' The flag is flipped after the toggle, and the button then shows the action now
@@ -272,14 +277,14 @@ Partial Public Class frmTurnCPErgo
 
     End Sub
 
-    Private Sub btnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReset.Click
 
         ResetVideo()
         btnStartStudy.Focus()
 
     End Sub
 
-    Private Sub btndSetCurPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btndSetCurPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetCurPos.Click
 
         SetCurPosition(txtSetCurPos.Text)
 
@@ -309,31 +314,31 @@ Partial Public Class frmTurnCPErgo
 
     End Sub
 
-    Private Sub btnStartStudy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnStartStudy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStartStudy.Click
 
         UpdateStartStopStatus()
 
     End Sub
 
-    Private Sub btnExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExport.Click
 
         frmExportTurnDX1Template.ShowDialog()
 
     End Sub
 
-    Private Sub btnReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReport.Click
 
         frmReportOptions.ShowDialog()
 
     End Sub
 
-    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
 
         SavePCTASStudy(False)
 
     End Sub
 
-    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
 
         Me.Close()
 
@@ -354,7 +359,7 @@ Partial Public Class frmTurnCPErgo
 
     End Sub
 
-    Private Sub sldZoom_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub sldZoom_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sldrZoom.Scroll
 
         Dim sngFactor As Single, lWidth As Long, lHeight As Long
 
@@ -367,11 +372,11 @@ Partial Public Class frmTurnCPErgo
 
     End Sub
 
-    Private Sub sldrVideo_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub sldrVideo_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sldrVideo.Scroll
 
     End Sub
 
-    Private Sub sldrFrameRate_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub sldrFrameRate_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sldrPlaybackSpeed.Scroll
 
         Dim iWholeNum As Double, iFract As Double
 
@@ -383,25 +388,25 @@ Partial Public Class frmTurnCPErgo
 
     End Sub
 
-    Private Sub txtStartSec_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtStartSec_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtStartSec.TextChanged
 
         If gbProcessEvents = True Then CheckIfStartingTimeEntered()
 
     End Sub
 
-    Private Sub txtStartMin_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtStartMin_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtStartMin.TextChanged
 
         If gbProcessEvents = True Then CheckIfStartingTimeEntered()
 
     End Sub
 
-    Private Sub txtStartHr_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtStartHr_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtStartHr.TextChanged
 
         If gbProcessEvents = True Then CheckIfStartingTimeEntered()
 
     End Sub
 
-    Private Sub chkSB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkSB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSB.CheckedChanged
 
         ' Change handlers act only while gbProcessEvents is True, so controls set from code with
         ' it False do not trigger readiness checks.
@@ -409,37 +414,37 @@ Partial Public Class frmTurnCPErgo
 
     End Sub
 
-    Private Sub chkNB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkNB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkNB.CheckedChanged
 
         If gbProcessEvents = True Then CheckIfStudyReadyToStart()
 
     End Sub
 
-    Private Sub chkWB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkWB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkWB.CheckedChanged
 
         If gbProcessEvents = True Then CheckIfStudyReadyToStart()
 
     End Sub
 
-    Private Sub chkEB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkEB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkEB.CheckedChanged
 
         If gbProcessEvents = True Then CheckIfStudyReadyToStart()
 
     End Sub
 
-    Private Sub chkUTurns_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkUTurns_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkUTurns.CheckedChanged
 
         If gbProcessEvents = True Then CheckIfStudyReadyToStart()
 
     End Sub
 
-    Private Sub chkPeds_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkPeds_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkPeds.CheckedChanged
 
         If gbProcessEvents = True Then CheckIfStudyReadyToStart()
 
     End Sub
 
-    Private Sub chkBank1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkBank1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkBank1.CheckedChanged
         If gbProcessEvents = True Then
             If chkBank1.Checked = True Then
                 SP.NumBanks = SP.NumBanks + 1
@@ -453,7 +458,7 @@ Partial Public Class frmTurnCPErgo
         End If
     End Sub
 
-    Private Sub chkBank2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkBank2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkBank2.CheckedChanged
         If gbProcessEvents = True Then
             If chkBank2.Checked = True Then
                 ' SP.NumBanks is kept between 0 and 2.
@@ -469,7 +474,7 @@ Partial Public Class frmTurnCPErgo
         End If
     End Sub
 
-    Private Sub cmbStudyInterval_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbStudyInterval_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbStudyInterval.SelectedIndexChanged
 
         If gbProcessEvents = True Then CheckIfStudyReadyToStart()
 
@@ -510,7 +515,7 @@ Partial Public Class frmTurnCPErgo
 
     End Sub
 
-    Private Sub pnlVideo_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs)
+    Private Sub pnlVideo_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles pnlVideo.Scroll
 
         ResetVideo()
 
@@ -546,8 +551,8 @@ Partial Public Class frmTurnCPErgo
         ElseIf SYS.DataInputMode = cKeyboardInput Then
             ReadKBErgoKPTFile()
         Else
-            ' Any input mode other than the keypad or keyboard halts here under the debugger.
-            Stop
+            ' Any other input mode reads the keypad template, as frmTurnDX1Template does.
+            ReadCPErgoTPTFile()
         End If
 
     End Sub

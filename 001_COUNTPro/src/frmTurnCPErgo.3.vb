@@ -538,7 +538,7 @@ Partial Public Class frmTurnCPErgo
     End Sub
 #End Region
 
-    Private Sub lblStatus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblStatus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblStatus.Click
 
     End Sub
 End Class

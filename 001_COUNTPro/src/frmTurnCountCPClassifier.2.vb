@@ -235,7 +235,7 @@ Partial Public Class frmTurnCountCPClassifier
         SP.OtherTitle = gsOtherMovementTitle
 
         SP.CurZoom = sldrZoom.Value
-        SP.PlaybackSpeed = sldrPlaybackSpeed.Value
+        SP.PlaybackSpeed = sldrPlaybackSpeed.Value / 2
         SP.CurVideoTime = lblVideoTime.Text
 
         'Set each of the study variables equal to the corresponding
@@ -421,7 +421,7 @@ Partial Public Class frmTurnCountCPClassifier
 
     End Sub
 
-    Private Sub btnPlayPause_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnPlayPause_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPlayPause.Click
         'Toggle between play and pause...the status of the boolean variable controls which action is taken:
         '	bVideoIsPlaying = True when Video is currently playing
         '			= False when video is paused
@@ -438,12 +438,12 @@ Partial Public Class frmTurnCountCPClassifier
         btnStartStudy.Focus()
     End Sub
     'Code to reset the video back to starting position so that it can be studied, without re-starting the app.
-    Private Sub btnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReset.Click
         ResetVideo()
         btnStartStudy.Focus()
     End Sub
 
-    Private Sub btndSetCurPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btndSetCurPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetCurPos.Click
         SetCurPosition(txtSetCurPos.Text)
     End Sub
 
@@ -491,27 +491,27 @@ Partial Public Class frmTurnCountCPClassifier
         ' a 15-minute interval give 40 \ 15 = 2.
         lNumSecsFromStudytime = DateDiff(DateInterval.Minute, gdIntStartTime, dEnteredTime)
         lSecsInStudy = lNumSecsFromStudytime \ CInt(cmbStudyInterval.Text)
-        ' Each interval occupies gNumClasses rows, so this scrolls that interval's first row to
-        ' the top.
-        Dim topRow As Integer = lSecsInStudy * gNumClasses
+        ' Each interval occupies gNumClasses + 1 rows (header plus classes), so this scrolls that
+        ' interval's header row to the top.
+        Dim topRow As Integer = lSecsInStudy * (gNumClasses + 1)
         vaTurnClassData.SetViewportTopRow(0, topRow)
     End Sub
-    Private Sub btnStartStudy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnStartStudy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStartStudy.Click
         UpdateStartStopStatus()
 
     End Sub
 
-    Private Sub btnExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExport.Click
         frmExportTurnCPClassifier.ShowDialog()
     End Sub
 
-    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim bSaveTempMode As Boolean
         bSaveTempMode = False
         SavePCTASStudy(bSaveTempMode)
     End Sub
 
-    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click
         Me.Close()
     End Sub
 
@@ -529,7 +529,7 @@ Partial Public Class frmTurnCountCPClassifier
         frmStartupCP.ShowDialog()
     End Sub
 
-    Private Sub sldZoom_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub sldZoom_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sldrZoom.Scroll
         Dim lHeight As Long
         Dim lWidth As Long
         Dim sngZOOMFactor As Single
@@ -545,50 +545,50 @@ Partial Public Class frmTurnCountCPClassifier
     End Sub
 
 
-    Private Sub sldrVideo_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub sldrVideo_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sldrVideo.Scroll
     End Sub
 
-    Private Sub sldrFrameRate_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub sldrFrameRate_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles sldrPlaybackSpeed.Scroll
         SetPlaybackSpeed()
     End Sub
 
-    Private Sub txtStartSec_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtStartSec_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtStartSec.TextChanged
         If gbProcessEvents Then CheckIfStartingTimeEntered()
     End Sub
 
-    Private Sub txtStartMin_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtStartMin_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtStartMin.TextChanged
         If gbProcessEvents Then CheckIfStartingTimeEntered()
     End Sub
 
-    Private Sub txtStartHr_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtStartHr_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtStartHr.TextChanged
         If gbProcessEvents Then CheckIfStartingTimeEntered()
     End Sub
 
-    Private Sub chkSB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkSB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSB.CheckedChanged
         If gbProcessEvents Then CheckIfStudyReadyToStart()
     End Sub
 
-    Private Sub chkNB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkNB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkNB.CheckedChanged
         If gbProcessEvents Then CheckIfStudyReadyToStart()
     End Sub
 
-    Private Sub chkWB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkWB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkWB.CheckedChanged
         If gbProcessEvents Then CheckIfStudyReadyToStart()
     End Sub
 
-    Private Sub chkEB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkEB_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkEB.CheckedChanged
         If gbProcessEvents Then CheckIfStudyReadyToStart()
     End Sub
 
-    Private Sub chkUTurns_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkUTurns_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkUTurns.CheckedChanged
         If gbProcessEvents Then CheckIfStudyReadyToStart()
     End Sub
 
-    Private Sub chkPeds_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkPeds_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkPeds.CheckedChanged
         If gbProcessEvents Then CheckIfStudyReadyToStart()
     End Sub
 
-    Private Sub cmbStudyInterval_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbStudyInterval_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbStudyInterval.SelectedIndexChanged
         If gbProcessEvents Then CheckIfStudyReadyToStart()
     End Sub
     Private Sub frmTurnCountCPClassifier_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
@@ -629,7 +629,7 @@ Partial Public Class frmTurnCountCPClassifier
         End If
     End Sub
 
-    Private Sub pnlVideo_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs)
+    Private Sub pnlVideo_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles pnlVideo.Scroll
         'Reset the video if the user tries to scroll the panel...prevents problems with screen resizing.
         ResetVideo()
     End Sub

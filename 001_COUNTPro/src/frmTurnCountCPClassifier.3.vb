@@ -648,7 +648,7 @@ Partial Public Class frmTurnCountCPClassifier
         End With
     End Sub
 
-    Private Sub lblStatus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub lblStatus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblStatus.Click
 
     End Sub
 

@@ -812,7 +812,7 @@ Partial Public Class frmTurnCountPad3
         End Select
     End Function
 
-    Public Sub SetText(ByVal [text] As String) Implements PIEDataHandler.SetText
+    Public Sub SetText(ByVal [text] As String)
         ' InvokeRequired required compares the Thread ID of the
         ' calling Thread to the Thread ID of the creating Thread.
         ' If these threads are different, it returns true.
@@ -823,7 +823,7 @@ Partial Public Class frmTurnCountPad3
             c.Text = [text]
         End If
     End Sub
-    Public Sub ReadText(ByRef [text] As String) Implements PIEDataHandler.ReadText
+    Public Sub ReadText(ByRef [text] As String)
         ' InvokeRequired required compares the Thread ID of the
         ' calling Thread to the Thread ID of the creating Thread.
         ' If these threads are different, it returns true.
@@ -834,7 +834,7 @@ Partial Public Class frmTurnCountPad3
             [text] = c.Text
         End If
     End Sub
-    Public Sub SetVisible(ByVal [visible] As Boolean) Implements PIEDataHandler.SetVisible
+    Public Sub SetVisible(ByVal [visible] As Boolean)
         ' InvokeRequired required compares the Thread ID of the
         ' calling Thread to the Thread ID of the creating Thread.
         ' If these threads are different, it returns true.
@@ -845,7 +845,7 @@ Partial Public Class frmTurnCountPad3
             c.Visible = [visible]
         End If
     End Sub
-    Public Sub SetSliderValue(ByVal [value] As Double) Implements PIEDataHandler.SetSliderValue
+    Public Sub SetSliderValue(ByVal [value] As Double)
         ' InvokeRequired required compares the Thread ID of the
         ' calling Thread to the Thread ID of the creating Thread.
         ' If these threads are different, it returns true.

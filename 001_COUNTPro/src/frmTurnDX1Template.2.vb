@@ -185,7 +185,7 @@ Partial Public Class frmTurnDX1Template
         Else
             AxVLC.playlist.playItem(CInt(SP.CurVideoID))
         End If
-        If gbLicensedToNorleVio = True Then Call SetVideoTo16x9()
+        If gbLicensedToNORLAVEXAtlanta = True Then Call SetVideoTo16x9()
         gbVideoIsPlaying = True
     End Sub
     '====================================================================================================
@@ -328,7 +328,7 @@ Partial Public Class frmTurnDX1Template
             If PL.CurVideoNum <= PL.NumFilesInPlaylist Then
                 txtFileName.Text = PL.FileName(PL.CurVideoNum)
                 AxVLC.playlist.playItem(CInt(PL.VideoID(PL.CurVideoNum)))
-                If gbLicensedToNorleVio = True Then Call SetVideoTo16x9()
+                If gbLicensedToNORLAVEXAtlanta = True Then Call SetVideoTo16x9()
                 Call MuteAudio()
 
                 ' Gives the plugin 0.25 s after playItem before UpdateVideoStartTime reads the new

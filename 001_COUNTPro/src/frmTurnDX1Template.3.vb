@@ -229,7 +229,7 @@ Partial Public Class frmTurnDX1Template
             PL.CurVideoNum = i
             txtFileName.Text = PL.FileName(PL.CurVideoNum)
             AxVLC.playlist.playItem(CInt(PL.VideoID(PL.CurVideoNum)))
-            If gbLicensedToNorleVio Then SetVideoTo16x9()
+            If gbLicensedToNORLAVEXAtlanta Then SetVideoTo16x9()
             MuteAudio()
 
             DelayXSec(0.25)
@@ -323,7 +323,7 @@ Partial Public Class frmTurnDX1Template
     End Sub
 
     Private Sub btnExport_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnExport.Click
-        If gbLicensedToNorleVio Then
+        If gbLicensedToNORLAVEXAtlanta Then
             frmExportDualRowBank.ShowDialog()
         Else
             frmExportTurnDX1Template.ShowDialog()

@@ -510,7 +510,7 @@ Partial Public Class frmTurnDX1Template
 
         Call EndVideo()
 
-        If gbLicensedToNorleVio = True Then
+        If gbLicensedToNORLAVEXAtlanta = True Then
             Call UpdateTechStats()
         End If
 

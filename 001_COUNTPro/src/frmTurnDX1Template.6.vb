@@ -86,7 +86,7 @@ Partial Public Class frmTurnDX1Template
             R = Nothing
 
             'Save file
-            b = vaTechStats.SaveExcel(path, 0)  'IncludeHeaders.AllHeaders, IncludeHeaders.ColumnHeadersOnly, IncludeHeaders.RowHeadersOnly
+            b = vaTechStats.SaveExcel(path, FarPoint.Win.Spread.Model.IncludeHeaders.None)  'IncludeHeaders.AllHeaders, IncludeHeaders.ColumnHeadersOnly, IncludeHeaders.RowHeadersOnly
             If b Then
             Else
                 Beep()

@@ -84,6 +84,15 @@ Module modMain
         Dim ReportModeSelected As Boolean    ' when user clicks the summary reports button in prelim study form, ReportModeSelected = 1
         Dim ReturnFormMode As Short
 
+        Enum enumStudytype As Short
+            GAP_STUDY = cGap1
+        End Enum
+
+        ' ReturnFormMode: study forms set 0 (back to the study form); StartupPCT returns to the startup form.
+        Enum enumReturnForm As Short
+            StartupPCT = 1
+        End Enum
+
     End Structure
 
     Public gdOrigStartTime As Date    ' original start time when study was started - do not reset this value in middle of a study
@@ -104,6 +113,91 @@ Module modMain
     Public gProgramRunMode As Short ' 1 = demo, 2 = eval, 0 = regular
     Public Const cDemoMode As Short = 1
     Public Const cEvalMode As Short = 2
+
+    Public Enum eProgramRunMode As Short
+        Regular = 0
+        DemoMode = cDemoMode
+        Evaluation = cEvalMode
+    End Enum
+
+    ' Forms that SP.ReturnFormMode names; 0 returns to the study form that opened the report.
+    Public Enum FormId As Short
+        turnviewvideo = 0
+    End Enum
+
+    ' Message numbers of frmTurnCountPad3.ShowStatusMessage.
+    Public Enum StatusMsgs As Short
+        blank = 0
+    End Enum
+
+    ' Message numbers of frmExportTurnCountPad.ShowStatusMessage.
+    Public Enum eStatusMessage As Short
+        BlankMsg = 0
+        ExportingData = 1
+        ExportingDataComplete = 2
+    End Enum
+
+    ' Sheet indexes of the turn count export: Study Info, Cars, Trucks, Bank3, Bank4.
+    Public Enum eTurnMovementClass As Short
+        Cars = 1
+        Trucks = 2
+        PedBank1 = 3
+        PedBank2 = 4
+    End Enum
+
+    ''' <summary>
+    ''' XK-80 key numbers (column * 8 + row, 10 columns of 8 keys) that ParseKeyPress passes to
+    ''' fnParseXK80Key. Keys that frmGapStudyCP also reads keep its numbers (Q 4, W 12, [ 27,
+    ''' space 28, U 32, 7 33, G 38, B 39, ; 59, L 67, ] 0, - 71, + 79): SB on rows 0-1, NB on rows
+    ''' 6-7, EB in columns 0-1 and WB in columns 7-8, each approach's Thru key in line with those.
+    ''' </summary>
+    Public Enum CP2Keys
+        RIGHTSHIFTBUT = 0
+        SHIFTRT2BUT = 2
+        SHIFTLEFTBUT = 3
+        QBUT = 4
+        ABUT = 5
+        DBUT = 6
+        SHIFTRT1BUT = 10
+        SHIFTUPBUT = 11
+        WBUT = 12
+        SBUT = 13
+        EBUT = 14
+        BIKEBUT = 16
+        PEDBUT = 17
+        OPT8 = 22
+        OPT9 = 23
+        APUBUT = 24
+        OPT1 = 25
+        CONTROLBUT = 27
+        SPACEBUT = 28
+        NBUBUT = 30
+        NBUNTBUT = 31
+        AU1BUT = 32
+        OPT2 = 33
+        NBRTBUT = 38
+        NBLTBUT = 39
+        EXT1BUT = 40
+        OPT3 = 41
+        CAPSBUT = 46
+        CAPSLOCKBUT = 47
+        PENDBUT = 48
+        OPT4 = 49
+        EXT8BUT = 54
+        EXT3BUT = 55
+        ELEVENBUT = 57
+        XBUT = 58
+        COLONBUT = 59
+        SLASHBUT = 60
+        LBUT = 61
+        TWELVEBUT = 65
+        ZBUT = 66
+        OBUT = 67
+        PERIODBUT = 68
+        COMMABUT = 69
+        DASHBUT = 71
+        EQUALBUT = 79
+    End Enum
 
     Public gbTechLoggedIn As Boolean
 
@@ -876,7 +970,7 @@ Module modMain
             If bVersion12 Then
                 SPX.GridStartTime = CDate(oStreamReader.ReadLine)
             Else
-                SPX.GridStartTime = SP.StartTime
+                SPX.GridStartTime = SPX.StartTime
             End If
 
         End If

@@ -1,0 +1,249 @@
+// Cell, Row and Column objects are light handles onto the sheet's sparse storage: they hold
+// only (sheet, area, index), so asking for one costs nothing and many may point at one cell.
+using System;
+using System.Drawing;
+using FarPoint.Win.Spread.CellType;
+using FarPoint.Win.Spread.Model;
+
+namespace FarPoint.Win.Spread
+{
+    public class Cell
+    {
+        private readonly SheetView sheet;
+        private readonly SheetArea area;
+        private readonly int row, column;
+
+        internal Cell(SheetView sheet, SheetArea area, int row, int column)
+        {
+            this.sheet = sheet; this.area = area; this.row = row; this.column = column;
+        }
+
+        private CellData Data { get { return sheet.StoreOf(area).Get(row, column); } }
+        private void Set(Action<CellData> change) { sheet.ModifyCell(area, row, column, change); }
+        private EffectiveStyle Style { get { return sheet.GetStyle(area, row, column); } }
+
+        /// <summary>Row index of the cell.</summary>
+        public int Row { get { return row; } }
+        /// <summary>Column index of the cell.</summary>
+        public int Column { get { return column; } }
+        public SheetView Sheet { get { return sheet; } }
+
+        /// <summary>The stored value: Nothing when empty, otherwise what was put in (Text makes numbers Doubles in general cells).</summary>
+        public object Value
+        {
+            get { return sheet.GetAreaValue(area, row, column); }
+            set { sheet.SetAreaValue(area, row, column, value); }
+        }
+
+        /// <summary>The shown text of Value; setting it parses the text through the cell type.</summary>
+        public string Text
+        {
+            get { return sheet.GetAreaText(area, row, column); }
+            set { sheet.SetAreaText(area, row, column, value); }
+        }
+
+        public string Formula { get { return Data?.Formula ?? ""; } set { Set(d => d.Formula = value); } }
+        public string Note { get { return Data?.Note ?? ""; } set { Set(d => d.Note = value); } }
+        public object Tag { get { return Data?.Tag; } set { Set(d => d.Tag = value); } }
+
+        public Color BackColor { get { return Style.BackColor; } set { Set(d => d.BackColor = value); } }
+        public Color ForeColor { get { return Style.ForeColor; } set { Set(d => d.ForeColor = value); } }
+        public Font Font { get { return Style.Font; } set { Set(d => d.Font = value); } }
+        public CellHorizontalAlignment HorizontalAlignment { get { return Style.HAlign; } set { Set(d => d.HAlign = value); } }
+        public CellVerticalAlignment VerticalAlignment { get { return Style.VAlign; } set { Set(d => d.VAlign = value); } }
+        public ICellType CellType { get { return Style.CellType; } set { Set(d => d.CellType = value); } }
+        public FarPoint.Win.Border Border { get { return Style.Border; } set { Set(d => d.Border = value); } }
+        public bool Locked { get { return Data?.Locked ?? false; } set { Set(d => d.Locked = value); } }
+        public bool CanFocus { get { return Data?.CanFocus ?? true; } set { Set(d => d.CanFocus = value); } }
+        public object ParseFormatInfo { get { return Data?.ParseFormatInfo; } set { Set(d => d.ParseFormatInfo = value); } }
+        public string ParseFormatString { get { return Data?.ParseFormatString; } set { Set(d => d.ParseFormatString = value); } }
+        public FarPoint.Win.VisualStyles VisualStyles { get { return Data?.VisualStyles ?? FarPoint.Win.VisualStyles.Auto; } set { Set(d => d.VisualStyles = value); } }
+
+        /// <summary>Rows covered by the span anchored here (1 when none). Data cells only.</summary>
+        public int RowSpan
+        {
+            get { var s = sheet.spanModel.Find(row, column); return s != null && s.Row == row && s.Column == column ? s.RowCount : 1; }
+            set { if (area == SheetArea.Cells) sheet.AddSpanCell(row, column, Math.Max(1, value), ColumnSpan); }
+        }
+
+        public int ColumnSpan
+        {
+            get { var s = sheet.spanModel.Find(row, column); return s != null && s.Row == row && s.Column == column ? s.ColumnCount : 1; }
+            set { if (area == SheetArea.Cells) sheet.AddSpanCell(row, column, RowSpan, Math.Max(1, value)); }
+        }
+
+        public override string ToString() { return Text; }
+    }
+
+    /// <summary>The cells of a sheet area; Cells(r, c) and Cells.Get(r, c) give a Cell.</summary>
+    public class Cells
+    {
+        private readonly SheetView sheet;
+        private readonly SheetArea area;
+        internal Cells(SheetView sheet, SheetArea area) { this.sheet = sheet; this.area = area; }
+
+        public Cell this[int row, int column] { get { return new Cell(sheet, area, row, column); } }
+        public Cell Get(int row, int column) { return new Cell(sheet, area, row, column); }
+    }
+
+    public class Column
+    {
+        private readonly SheetView sheet;
+        private readonly SheetArea area;
+        private readonly int index; // -1: the Default column
+
+        internal Column(SheetView sheet, SheetArea area, int index) { this.sheet = sheet; this.area = area; this.index = index; }
+
+        /// <summary>Width, visibility and label belong to the sheet's column, whichever area the handle came from (row header columns have their own).</summary>
+        private AxisStore SharedStore { get { return area == SheetArea.RowHeader ? sheet.rhCols : sheet.cols; } }
+        private AxisStore StyleStore { get { return sheet.ColumnStoreOf(area); } }
+        private AxisInfo Shared { get { return SharedStore.Get(index); } }
+        private AxisInfo Own { get { return StyleStore.Get(index); } }
+        private void SetShared(Action<AxisInfo> f, bool layout) { if (index < -1) return; f(SharedStore.GetOrAdd(index)); sheet.OnChanged(layout); }
+        private void SetOwn(Action<AxisInfo> f) { if (index < -1) return; f(StyleStore.GetOrAdd(index)); sheet.OnChanged(false); }
+
+        public int Index { get { return index; } }
+
+        public float Width
+        {
+            get { return SharedStore.SizeOf(index, area == SheetArea.RowHeader ? SheetView.DefaultRowHeaderWidth : SheetView.DefaultColumnWidth); }
+            set { SetShared(a => a.Size = Math.Max(0, value), true); }
+        }
+
+        public bool Visible
+        {
+            get { return SharedStore.IsVisible(index); }
+            set { SetShared(a => a.Visible = value, true); }
+        }
+
+        /// <summary>Header text of the column: the custom label, or "" when none was set.</summary>
+        public string Label
+        {
+            get
+            {
+                if (area == SheetArea.RowHeader || index < 0) return "";
+                var v = sheet.GetAreaValue(SheetArea.ColumnHeader, Math.Max(0, sheet.chRowCount - 1), index);
+                return v == null ? "" : Convert.ToString(v);
+            }
+            set
+            {
+                if (area == SheetArea.RowHeader || index < 0) return;
+                sheet.SetAreaValue(SheetArea.ColumnHeader, Math.Max(0, sheet.chRowCount - 1), index, value);
+            }
+        }
+
+        public bool Resizable { get { return Shared?.Resizable ?? true; } set { SetShared(a => a.Resizable = value, false); } }
+        public bool AllowAutoSort { get { return Shared?.AllowAutoSort ?? false; } set { SetShared(a => a.AllowAutoSort = value, false); } }
+        public SortIndicator SortIndicator { get { return Shared?.SortIndicator ?? SortIndicator.None; } set { SetShared(a => a.SortIndicator = value, false); } }
+        public string DataField { get { return Shared?.DataField; } set { SetShared(a => a.DataField = value, false); } }
+        public object Tag { get { return Shared?.Tag; } set { SetShared(a => a.Tag = value, false); } }
+
+        public Color BackColor { get { return Own?.BackColor ?? Color.Empty; } set { SetOwn(a => a.BackColor = value); } }
+        public Color ForeColor { get { return Own?.ForeColor ?? Color.Empty; } set { SetOwn(a => a.ForeColor = value); } }
+        public Font Font { get { return Own?.Font; } set { SetOwn(a => a.Font = value); } }
+        public CellHorizontalAlignment HorizontalAlignment { get { return Own?.HAlign ?? CellHorizontalAlignment.General; } set { SetOwn(a => a.HAlign = value); } }
+        public CellVerticalAlignment VerticalAlignment { get { return Own?.VAlign ?? CellVerticalAlignment.General; } set { SetOwn(a => a.VAlign = value); } }
+        public ICellType CellType { get { return Own?.CellType; } set { SetOwn(a => a.CellType = value); } }
+        public FarPoint.Win.Border Border { get { return Own?.Border; } set { SetOwn(a => a.Border = value); } }
+        public bool Locked { get { return Own?.Locked ?? false; } set { SetOwn(a => a.Locked = value); } }
+    }
+
+    public class Columns
+    {
+        private readonly SheetView sheet;
+        private readonly SheetArea area;
+        internal Columns(SheetView sheet, SheetArea area) { this.sheet = sheet; this.area = area; }
+
+        public Column this[int index] { get { return new Column(sheet, area, index); } }
+        public Column Get(int index) { return new Column(sheet, area, index); }
+        public Column Default { get { return new Column(sheet, area, -1); } }
+
+        public int Count
+        {
+            get { return area == SheetArea.RowHeader ? sheet.RowHeader.ColumnCount : sheet.ColumnCount; }
+            set { if (area == SheetArea.RowHeader) sheet.RowHeader.ColumnCount = value; else sheet.ColumnCount = value; }
+        }
+
+        public void Add(int column, int count) { if (area != SheetArea.RowHeader) sheet.AddColumns(column, count); }
+        public void Remove(int column, int count) { if (area != SheetArea.RowHeader) sheet.RemoveColumns(column, count); }
+    }
+
+    public class Row
+    {
+        private readonly SheetView sheet;
+        private readonly SheetArea area;
+        private readonly int index; // -1: the Default row
+
+        internal Row(SheetView sheet, SheetArea area, int index) { this.sheet = sheet; this.area = area; this.index = index; }
+
+        /// <summary>Height and visibility belong to the sheet's row (column header rows have their own).</summary>
+        private AxisStore SharedStore { get { return area == SheetArea.ColumnHeader ? sheet.chRows : sheet.rows; } }
+        private AxisStore StyleStore { get { return sheet.RowStoreOf(area); } }
+        private AxisInfo Shared { get { return SharedStore.Get(index); } }
+        private AxisInfo Own { get { return StyleStore.Get(index); } }
+        private void SetShared(Action<AxisInfo> f, bool layout) { if (index < -1) return; f(SharedStore.GetOrAdd(index)); sheet.OnChanged(layout); }
+        private void SetOwn(Action<AxisInfo> f) { if (index < -1) return; f(StyleStore.GetOrAdd(index)); sheet.OnChanged(false); }
+
+        public int Index { get { return index; } }
+
+        public float Height
+        {
+            get { return SharedStore.SizeOf(index, SheetView.DefaultRowHeight); }
+            set { SetShared(a => a.Size = Math.Max(0, value), true); }
+        }
+
+        public bool Visible
+        {
+            get { return SharedStore.IsVisible(index); }
+            set { SetShared(a => a.Visible = value, true); }
+        }
+
+        /// <summary>Row header text: the custom label, or "" when none was set.</summary>
+        public string Label
+        {
+            get
+            {
+                if (area == SheetArea.ColumnHeader || index < 0) return "";
+                var v = sheet.GetAreaValue(SheetArea.RowHeader, index, Math.Max(0, sheet.rhColCount - 1));
+                return v == null ? "" : Convert.ToString(v);
+            }
+            set
+            {
+                if (area == SheetArea.ColumnHeader || index < 0) return;
+                sheet.SetAreaValue(SheetArea.RowHeader, index, Math.Max(0, sheet.rhColCount - 1), value);
+            }
+        }
+
+        public bool Resizable { get { return Shared?.Resizable ?? true; } set { SetShared(a => a.Resizable = value, false); } }
+        public object Tag { get { return Shared?.Tag; } set { SetShared(a => a.Tag = value, false); } }
+
+        public Color BackColor { get { return Own?.BackColor ?? Color.Empty; } set { SetOwn(a => a.BackColor = value); } }
+        public Color ForeColor { get { return Own?.ForeColor ?? Color.Empty; } set { SetOwn(a => a.ForeColor = value); } }
+        public Font Font { get { return Own?.Font; } set { SetOwn(a => a.Font = value); } }
+        public CellHorizontalAlignment HorizontalAlignment { get { return Own?.HAlign ?? CellHorizontalAlignment.General; } set { SetOwn(a => a.HAlign = value); } }
+        public CellVerticalAlignment VerticalAlignment { get { return Own?.VAlign ?? CellVerticalAlignment.General; } set { SetOwn(a => a.VAlign = value); } }
+        public ICellType CellType { get { return Own?.CellType; } set { SetOwn(a => a.CellType = value); } }
+        public FarPoint.Win.Border Border { get { return Own?.Border; } set { SetOwn(a => a.Border = value); } }
+        public bool Locked { get { return Own?.Locked ?? false; } set { SetOwn(a => a.Locked = value); } }
+    }
+
+    public class Rows
+    {
+        private readonly SheetView sheet;
+        private readonly SheetArea area;
+        internal Rows(SheetView sheet, SheetArea area) { this.sheet = sheet; this.area = area; }
+
+        public Row this[int index] { get { return new Row(sheet, area, index); } }
+        public Row Get(int index) { return new Row(sheet, area, index); }
+        public Row Default { get { return new Row(sheet, area, -1); } }
+
+        public int Count
+        {
+            get { return area == SheetArea.ColumnHeader ? sheet.ColumnHeader.RowCount : sheet.RowCount; }
+            set { if (area == SheetArea.ColumnHeader) sheet.ColumnHeader.RowCount = value; else sheet.RowCount = value; }
+        }
+
+        public void Add(int row, int count) { if (area != SheetArea.ColumnHeader) sheet.AddRows(row, count); }
+        public void Remove(int row, int count) { if (area != SheetArea.ColumnHeader) sheet.RemoveRows(row, count); }
+    }
+}
