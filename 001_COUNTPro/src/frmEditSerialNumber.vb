@@ -1,7 +1,8 @@
 ''' <summary>
 ''' Edits the registration name, company and serial kept in the registry under
-''' COUNTpro\Registration. Only Ok saves, and only a serial that fnValidateSerial accepts. The run
-''' mode and the licence state set at startup are not changed here.
+''' COUNTpro\Registration. Only Ok saves; a serial that fnValidateSerial refuses is saved with a
+''' warning and leaves the program in demo mode. The run mode and the licence state set at
+''' startup are not changed here.
 ''' </summary>
 Public Class frmEditSerialNumber
 
@@ -29,37 +30,17 @@ Public Class frmEditSerialNumber
     End Function
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
-        Dim sSerial As String
-        Dim sT As String
-        Dim bValid As Boolean
-        Dim bReported As Boolean
-        Dim dSaveExpireDate As Date
-        Dim bSaveNORLAVEXAtlanta As Boolean
-
-        sSerial = fnDashedSerial(txtSerial.Text)
-        txtSerial.Text = sSerial
+        Dim sSerial As String = fnDashedSerial(txtSerial.Text)
+        Dim dSaveExpireDate As Date = gdExpireDate
+        Dim bSaveNORLAVEXAtlanta As Boolean = gbLicensedToNORLAVEXAtlanta
 
         ' fnValidateSerial sets gdExpireDate and gbLicensedToNORLAVEXAtlanta as a side effect. The
         ' licence state stays as it was set at startup, so both are put back afterwards.
-        dSaveExpireDate = gdExpireDate
-        bSaveNORLAVEXAtlanta = gbLicensedToNORLAVEXAtlanta
-
-        bValid = fnValidateSerial(sSerial)
-
+        If Not fnValidateSerial(sSerial) Then
+            MsgBox("The serial number entered is not valid. COUNTpro stays in demo mode.", MsgBoxStyle.Exclamation, "Invalid Serial Number")
+        End If
         gdExpireDate = dSaveExpireDate
         gbLicensedToNORLAVEXAtlanta = bSaveNORLAVEXAtlanta
-
-        If bValid = False Then
-            ' A 20-character serial for another product (fourth character not "6") has already
-            ' been reported by fnValidateSerial itself, so it gets no second message.
-            sT = Replace(sSerial, "-", "")
-            bReported = (Len(sT) = 20 And Microsoft.VisualBasic.Left(sSerial, 4) <> "DEMO" And Mid(sT, 4, 1) <> "6")
-            If Not bReported Then
-                MsgBox("The serial number entered is not valid. Check the serial number and try again.", MsgBoxStyle.Critical, "Invalid Serial Number")
-            End If
-            txtSerial.Focus()
-            Exit Sub
-        End If
 
         SaveSetting("COUNTpro", "Registration", "Name", Trim(txtName.Text))
         SaveSetting("COUNTpro", "Registration", "Company", Trim(txtCompany.Text))

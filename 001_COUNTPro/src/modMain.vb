@@ -462,6 +462,7 @@ Module modMain
 
         Call ReadSystemSettings()
 
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then Application.AddMessageFilter(New clsModalChain)
         frmStartupCP.ShowDialog()
 
     End Sub

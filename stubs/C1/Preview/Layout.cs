@@ -186,18 +186,23 @@ namespace C1.C1Preview
                     continue;
                 }
 
-                if (_pendingBreak || (s.BreakBefore && _cur.Used)) NewPage();
-
                 // The slices that must stay together with this one.
                 int g = i;
                 var seen = new HashSet<object>();
                 double need = NeededHeight(s, seen);
+                bool content = s.Height > 0 || s.Draw != null;
                 while (slices[g].KeepWithNext && !slices[g].BreakAfter && g + 1 < n &&
                        slices[g + 1].AbsRun == 0 && !slices[g + 1].BreakBefore)
                 {
                     g++;
                     need += NeededHeight(slices[g], seen);
+                    content |= slices[g].Height > 0 || slices[g].Draw != null;
                 }
+
+                // A pending page break waits for something to show, so that the empty slices
+                // closing the document do not open a blank last page.
+                if (s.BreakBefore && _cur.Used) _pendingBreak = true;
+                if (content && _pendingBreak) NewPage();
                 if (_cur.Used && _y + need > _bottom + Eps) NewPage();
 
                 for (int k = i; k <= g; k++)
@@ -248,7 +253,7 @@ namespace C1.C1Preview
             }
             if (s.Owner != null) _ownerPage[s.Owner] = _cur.Index;
             _y += s.Height;
-            _cur.Used = true;
+            if (s.Height > 0 || s.Draw != null) _cur.Used = true;
             MaxY = Math.Max(MaxY, _y);
         }
 

@@ -222,7 +222,6 @@ namespace C1.C1Preview
             foreach (var line in block.Lines)
             {
                 var one = new TextBlock { LayoutWidth = block.LayoutWidth, Align = block.Align, Height = line.Height, MaxLineWidth = line.Width };
-                double lineTop = line.Y;
                 line.Y = 0;
                 one.Lines.Add(line);
                 output.Add(new Slice
