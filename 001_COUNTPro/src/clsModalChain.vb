@@ -5,8 +5,8 @@ Imports System.Reflection
 ''' disposing a modal form posts a quit message that is meant to end that form's message loop, but
 ''' the next form's ShowDialog, started from the same handler, takes it and closes at once. This
 ''' filter takes that quit message off the queue when a modal form's window is destroyed, and posts
-''' it again once the disposed form's own loop is the one running (the next message it sees there).
-''' Installed by Main on Mono only.
+''' it again once the disposed form's own loop is the one running (the next message it sees there;
+''' a closing form posts one, so that the loop below it wakes up). Installed by Main on Mono only.
 ''' </summary>
 Friend Class clsModalChain
     Implements IMessageFilter
@@ -19,7 +19,16 @@ Friend Class clsModalChain
 
     Private ReadOnly hooked As New HashSet(Of Form)
     Private ReadOnly owed As New Stack(Of Form)     ' disposed modal forms whose loops still wait for their quit message
-    Private ReadOnly poster As New Control          ' a live window to post the quit message through
+    Private ReadOnly poster As New Control          ' a live window to post the quit and wake-up messages through
+
+    Public Sub New()
+        Dim h As IntPtr = poster.Handle     ' the window is made now, on the thread that runs the forms
+    End Sub
+
+    Private Sub WakeUp()
+        poster.BeginInvoke(New MethodInvoker(Sub()
+                                             End Sub))
+    End Sub
 
     ' The form whose modal loop is running now.
     Private Function fnLoopForm() As Form
@@ -33,11 +42,13 @@ Friend Class clsModalChain
             owed.Pop()
             tXplatUI.GetMethod("PostMessage", AnyMember, Nothing, {GetType(IntPtr), tMsg, GetType(IntPtr), GetType(IntPtr)}, Nothing) _
                 .Invoke(Nothing, {poster.Handle, [Enum].ToObject(tMsg, WM_QUIT), IntPtr.Zero, IntPtr.Zero})
+            WakeUp()
         End If
 
         Dim c As Control = Control.FromHandle(m.HWnd)
         Dim f As Form = If(c Is Nothing, Nothing, c.FindForm())
         If f IsNot Nothing AndAlso hooked.Add(f) Then
+            AddHandler f.FormClosed, Sub() WakeUp()
             AddHandler f.HandleDestroyed, Sub()
                                               hooked.Remove(f)
                                               If f.Modal Then

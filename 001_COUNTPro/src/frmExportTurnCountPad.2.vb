@@ -401,8 +401,12 @@ Partial Public Class frmExportTurnCountPad
         End With
 
         Dim Source As New FarPoint.Win.Spread.SheetView
-        ' This routine always reads from frmTurnCountPad3, whatever the input mode.
-        Source = frmTurnCountPad3.vaTurn2Data_Sheet1
+        ' The source sheet depends on the input mode, as in InitDataGrid4Banks.
+        If SYS.DataInputMode = cCOUNTpadInput Then
+            Source = frmTurnCountPad2.vaTurn2Data_Sheet1
+        Else
+            Source = frmTurnCountPad3.vaTurn2Data_Sheet1
+        End If
 
         ''''with the new spreadsheet/bank formats, the conversion is prety simple.
         ''''copy the data from source to target... that's it... The source contains
@@ -635,6 +639,7 @@ Partial Public Class frmExportTurnCountPad
         RowCnt = Cars.RowCount
         ''''also, cannot start at row 0 in database.. RowIndex+1 sets the stage
         For RowIndex = 1 To RowCnt - 1
+            If RowIndex >= Cars.RowCount Then Exit For
 
             With Cars
                 Sum = 0
@@ -727,9 +732,9 @@ Partial Public Class frmExportTurnCountPad
 
         RowCnt = Cars.RowCount
 
-        ' The backward pass walks from the last row upward. Removing row N does not move rows
-        ' above it, so no index adjustment is needed here.
-        For RowIndex = RowCnt - 1 To 0 Step -1
+        ' The backward pass walks from the last row up to row 1, above which is the heading row.
+        ' Removing row N does not move rows above it, so no index adjustment is needed here.
+        For RowIndex = RowCnt - 1 To 1 Step -1
 
             With Cars
                 Sum = 0

@@ -338,7 +338,7 @@ Partial Public Class frmExportTurnCountPad
                     Exit Do
                 End If
                 CountPadRow += 1
-            Loop While CountPadRow <= .RowCount
+            Loop While CountPadRow < .RowCount
         End With
 
         ShowStatusMessage(eStatusMessage.BlankMsg)

@@ -322,7 +322,7 @@ Public Class frmExportTurnDX1Template
         SheetSpan.Clear(0, 0, vaSheet.RowCount, vaSheet.ColumnCount)
 
         Col = 0
-        If TP.NumBanks > 1 Then         'Note this creates group headers on excel sheet
+        If SP.NumBanks > 1 Then         'Note this creates group headers on excel sheet
             ' Each time label in column 0 spans NumBanks rows; with NumBanks 4 the spans cover
             ' rows 5 to 8, 9 to 12 and so on. Ending at RowCount - NumBanks keeps the last span
             ' inside the sheet.

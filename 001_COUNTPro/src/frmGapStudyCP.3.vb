@@ -408,7 +408,7 @@ Partial Public Class frmGapStudyCP
             Dim iApproach As Int16
 
             'Init gap flags (indicates whether counting or not counting)
-            For iApproach = 1 To 4
+            For iApproach = 0 To 3
                 gbGapEnabled(iApproach) = False
             Next
 

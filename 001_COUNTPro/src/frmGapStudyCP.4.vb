@@ -24,11 +24,11 @@ Partial Public Class frmGapStudyCP
             c.Value = c.Value + 1
             'These cases must end an in process gap.....
         Else
-            ' Order matters here. The gap value is read from the approach's status label before
-            ' the gap is closed and its end time is stamped.
-            UpdateGapValueInGrid(Appr) 'puts the gap value in the grid
-            gbGapEnabled(Appr) = False
+            ' Order matters here. The end time is stamped before the gap (end - start) goes into
+            ' the grid.
             gCurGapEndTime(Appr) = fnVideoTime() 'mark end of current gap
+            UpdateGapValueInGrid2(Appr) 'puts the gap value in the grid
+            gbGapEnabled(Appr) = False
         End If
         sv = Nothing
     End Sub
@@ -316,8 +316,7 @@ Partial Public Class frmGapStudyCP
             FileName = diaSaveStudy.FileName
         Else 'autosaving the file
             FileName = (SYS.PCTASFilePath & "Temp.pct") ' Create Temp File
-            ' FileMode.OpenOrCreate does not truncate, so the old temp file is deleted first.
-            ' Otherwise a shorter save would leave stale bytes after the new end.
+            ' The old temp file is deleted first (FileMode.Create below also truncates a file).
             If System.IO.File.Exists(FileName) Then
                 System.IO.File.Delete(FileName)
             End If
@@ -357,7 +356,7 @@ Partial Public Class frmGapStudyCP
 
         'write data
         Dim SW As IO.StreamWriter
-        Dim FS As IO.FileStream = New IO.FileStream(FileName, IO.FileMode.OpenOrCreate)
+        Dim FS As IO.FileStream = New IO.FileStream(FileName, IO.FileMode.Create)
         SW = New IO.StreamWriter(FS)
         SW.Write(SP.PCTVersion & vbCrLf)
         SW.Write(modMain.fnPathName(SP.VideoFileFullPath) & vbCrLf)
@@ -625,7 +624,7 @@ Partial Public Class frmGapStudyCP
     ''' <summary>
     ''' Recomputing the row keeps column 2 in step with hand-edited gap cells.
     ''' </summary>
-    Private Sub vaGapData_EditChange(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.EditorNotifyEventArgs)
+    Private Sub vaGapData_EditChange(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.ChangeEventArgs) Handles vaGapData.Change
         UpdateGapTotals(e.Row) 'total the row once the edit is complete
     End Sub
 
@@ -751,7 +750,7 @@ Partial Public Class frmGapStudyCP
         gbStudyStarted = False
         EndVideo()
         ' clean up XK-80
-        If devices.Length <> 0 Then devices(0).CloseInterface()
+        If devices.Length <> 0 Then devices(selecteddevice).CloseInterface()
         AxVLC1 = Nothing
 
         Me.Dispose()

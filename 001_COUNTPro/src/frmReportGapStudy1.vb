@@ -258,10 +258,11 @@ Public Class frmReportGapStudy1
             End If
         Next c
 
-        'Display column (time) subheadings
-        For rptr = 1 To mVolSets
-            tbl.Cells(rptr, 0).Text = fnCellDta(vaXX, rptr, 0)
-        Next rptr
+        'Display column (time) subheadings: the approach names of the rows the report prints
+        rptr = 0
+        For r = 0 To 3
+            If fnGapGridRowEnabled(vaXX, r) Then rptr = rptr + 1 : tbl.Cells(rptr, 0).Text = fnCellDta(vaXX, r + 1, 0)
+        Next r
 
         'Merge Cells for time column sub headings
         For rptr = mVolSets + 1 To Trow Step mVolSets

@@ -348,6 +348,14 @@ Partial Public Class frmReportOptions
         If chkSBPrint.Enabled And chkSBPrint.Checked Then Rep.NumGapApprSelected = Rep.NumGapApprSelected + 1
         If chkEBPrint.Enabled And chkEBPrint.Checked Then Rep.NumGapApprSelected = Rep.NumGapApprSelected + 1
         If chkWBPrint.Enabled And chkWBPrint.Checked Then Rep.NumGapApprSelected = Rep.NumGapApprSelected + 1
+        ' The report takes one approach per visible row, so only the printed approaches' rows
+        ' stay visible (order NB, EB, SB, WB in each group of four).
+        For RNB As Short = 0 To vaGapData_Sheet1.RowCount - 1 Step 4
+            vaGapData_Sheet1.SetRowVisible(RNB, chkNBPrint.Enabled And chkNBPrint.Checked)
+            vaGapData_Sheet1.SetRowVisible(RNB + 1, chkEBPrint.Enabled And chkEBPrint.Checked)
+            vaGapData_Sheet1.SetRowVisible(RNB + 2, chkSBPrint.Enabled And chkSBPrint.Checked)
+            vaGapData_Sheet1.SetRowVisible(RNB + 3, chkWBPrint.Enabled And chkWBPrint.Checked)
+        Next RNB
         ' ReDim gives elements 0 and 1, both False; only element 1 is set from the summary check
         ' box.
         ReDim Rep.PrintRep(1)

@@ -36,10 +36,10 @@ Partial Public Class frmReportOptions
             CC.Text = txtSiteCode.Text
             linv = 6
             CC = .Cells(linv, lcnt)
-            CC.Text = txtLocation1.Text
+            CC.Text = txtStreetNameNB.Text
             linv = 7
             CC = .Cells(linv, lcnt)
-            CC.Text = txtLocation2.Text
+            CC.Text = txtStreetNameSB.Text
             linv = 8
             CC = .Cells(linv, lcnt)
             CC.Text = txtStreetNameEB.Text
@@ -135,15 +135,15 @@ Partial Public Class frmReportOptions
             Next linv
             If Not SP.UTurnSelected Then
                 .SetColumnVisible(5, False)
-                .SetColumnVisible(10, False)
-                .SetColumnVisible(15, False)
-                .SetColumnVisible(20, False)
+                .SetColumnVisible(11, False)
+                .SetColumnVisible(17, False)
+                .SetColumnVisible(23, False)
             End If
             If Not SP.BikesSelected Then
                 .SetColumnVisible(1, False)
-                .SetColumnVisible(6, False)
-                .SetColumnVisible(11, False)
-                .SetColumnVisible(16, False)
+                .SetColumnVisible(7, False)
+                .SetColumnVisible(13, False)
+                .SetColumnVisible(19, False)
             End If
         End With
 
@@ -183,9 +183,9 @@ Partial Public Class frmReportOptions
             Next linv
             If Not SP.UTurnSelected Then
                 .SetColumnVisible(5, False)
-                .SetColumnVisible(10, False)
-                .SetColumnVisible(15, False)
-                .SetColumnVisible(20, False)
+                .SetColumnVisible(11, False)
+                .SetColumnVisible(17, False)
+                .SetColumnVisible(23, False)
             End If
         End With
 
@@ -240,10 +240,10 @@ Partial Public Class frmReportOptions
             CC.Text = txtSiteCode.Text
             linv = 6
             CC = .Cells(linv, lcnt)
-            CC.Text = txtLocation1.Text
+            CC.Text = txtStreetNameNB.Text
             linv = 7
             CC = .Cells(linv, lcnt)
-            CC.Text = txtLocation2.Text
+            CC.Text = txtStreetNameSB.Text
             linv = 8
             CC = .Cells(linv, lcnt)
             CC.Text = txtStreetNameEB.Text
@@ -288,15 +288,15 @@ Partial Public Class frmReportOptions
             Next linv
             If Not SP.UTurnSelected Then
                 .SetColumnVisible(5, False)
-                .SetColumnVisible(10, False)
-                .SetColumnVisible(15, False)
-                .SetColumnVisible(20, False)
+                .SetColumnVisible(11, False)
+                .SetColumnVisible(17, False)
+                .SetColumnVisible(23, False)
             End If
             If Not SP.PedsSelected Then
                 .SetColumnVisible(1, False)
-                .SetColumnVisible(6, False)
-                .SetColumnVisible(11, False)
-                .SetColumnVisible(16, False)
+                .SetColumnVisible(7, False)
+                .SetColumnVisible(13, False)
+                .SetColumnVisible(19, False)
             End If
         End With
 
@@ -330,15 +330,15 @@ Partial Public Class frmReportOptions
             Next linv
             If Not SP.UTurnSelected Then
                 .SetColumnVisible(5, False)
-                .SetColumnVisible(10, False)
-                .SetColumnVisible(15, False)
-                .SetColumnVisible(20, False)
+                .SetColumnVisible(11, False)
+                .SetColumnVisible(17, False)
+                .SetColumnVisible(23, False)
             End If
             If Not SP.BikesSelected Then
                 .SetColumnVisible(1, False)
-                .SetColumnVisible(6, False)
-                .SetColumnVisible(11, False)
-                .SetColumnVisible(16, False)
+                .SetColumnVisible(7, False)
+                .SetColumnVisible(13, False)
+                .SetColumnVisible(19, False)
             End If
         End With
 
@@ -402,9 +402,9 @@ Partial Public Class frmReportOptions
             Next linv
             If Not SP.UTurnSelected Then
                 .SetColumnVisible(5, False)
-                .SetColumnVisible(10, False)
-                .SetColumnVisible(15, False)
-                .SetColumnVisible(20, False)
+                .SetColumnVisible(11, False)
+                .SetColumnVisible(17, False)
+                .SetColumnVisible(23, False)
             End If
         End With
 
@@ -441,9 +441,9 @@ Partial Public Class frmReportOptions
             Next linv
             If Not SP.UTurnSelected Then
                 .SetColumnVisible(5, False)
-                .SetColumnVisible(10, False)
-                .SetColumnVisible(15, False)
-                .SetColumnVisible(20, False)
+                .SetColumnVisible(11, False)
+                .SetColumnVisible(17, False)
+                .SetColumnVisible(23, False)
             End If
         End With
 
@@ -484,19 +484,18 @@ mNXTb:      CC = .Cells(li, lc)
                 For lc1 = 1 To .ColumnCount - 1
 
                     intTot = 0
-                    ' A first hour cut short has fewer than four rows above it. If the study
-                    ' starts at 7:30, 8:00 is on row 3 and only rows 1 and 2 are summed.
-                    If li < 5 Then
+                    ' A first hour cut short has fewer than 60 / Interval rows above it. If the
+                    ' study starts at 7:30, 8:00 is on row 3 and only rows 1 and 2 are summed.
+                    If li <= 60 \ SP.Interval Then
                         For li1 = 1 To li - 1
                             CC = .Cells(li1, lc1)
                             If CC.Text <> "" Then intTot = intTot + CInt(CC.Text)
                         Next li1
                     Else
-                        ' Sums the four rows above, which assumes four intervals per hour.
-                        ' Starting at 7:00 on row 1, 8:00 sits on row 5, so rows 1 to 4 are
-                        ' summed; after the insert 8:00 moves to row 7, and 9:00 on row 11 sums
-                        ' rows 7 to 10. Any other spacing pulls the " " spacer row into CInt.
-                        For li1 = li - 4 To li - 1
+                        ' Sums the hour's 60 / Interval rows above. With 15 minutes, starting at
+                        ' 7:00 on row 1, 8:00 sits on row 5, so rows 1 to 4 are summed; after the
+                        ' insert 8:00 moves to row 7, and 9:00 on row 11 sums rows 7 to 10.
+                        For li1 = li - 60 \ SP.Interval To li - 1
                             CC = .Cells(li1, lc1)
                             If CC.Text <> "" Then intTot = intTot + CInt(CC.Text)
                         Next li1
@@ -524,13 +523,14 @@ mNXTb:      CC = .Cells(li, lc)
             CC = .Cells(li + 1, lc)
             CC.Text = " "
 
-            If li > 4 Then
+            If li > 1 Then
                 For lc1 = 1 To .ColumnCount - 1
                     intTot = 0
-                    For li1 = li - 4 To li - 1
+                    ' The last hour may be cut short: its interval rows go back to the previous
+                    ' hour's spacer row, or to row 1.
+                    For li1 = li - 1 To 1 Step -1
+                        If Mid(.Cells(li1, lc).Text, 3, 1) <> ":" Then Exit For
                         CC = .Cells(li1, lc1)
-                        ' IsNumeric skips blank and spacer cells here, where the loop above only
-                        ' skips empty text.
                         If IsNumeric(CC.Text) Then intTot = intTot + CInt(CC.Text)
                     Next li1
                     CC = .Cells(li, lc1)

@@ -409,6 +409,7 @@ Partial Public Class frmReportOptions
             ' rows. PkHrRow is the first row actually counted.
             For row = StartRow To EndRow
                 SumLast3 = 0
+                IntVol = 0
                 NumRows = 0
                 I = row
                 Do
@@ -526,11 +527,11 @@ NextRow:
 
             row = 6
             Cell = .Cells(row, Col)
-            Cell.Text = txtLocation1.Text
+            Cell.Text = txtStreetNameNB.Text
 
             row = 7
             Cell = .Cells(row, Col)
-            Cell.Text = txtLocation2.Text
+            Cell.Text = txtStreetNameSB.Text
 
             row = 8
             Cell = .Cells(row, Col)

@@ -419,7 +419,7 @@ Public Class frmReportTurn
             nData = 1
 
             ' Skips sheet row 0 and scans down to the row whose time matches Rep.ReportStartTime.
-            ' The loop has no other exit, so that time must appear in column 0 of the sheet.
+            ' A start time found in no row before the totals starts the table at row 1.
             Do
                 cData = 0
                 CurCell = .Cells(CurDataRow, cData)
@@ -428,6 +428,7 @@ Public Class frmReportTurn
                     Exit Do
                 End If
                 CurDataRow += 1
+                If CurDataRow >= Rep.TotalsRow - 1 Then CurDataRow = 1 : Exit Do
             Loop
 
             ' Copies rows up to, but not including, the row matching Rep.ReportEndTime, or until
@@ -1347,7 +1348,7 @@ Public Class frmReportTurn
 
         For aData As Short = 1 To 4
             For c As Short = 1 To 5   'add across approach for percentage basis
-                Dim cData As Short = CShort(aData * 6 + c)
+                Dim cData As Short = CShort((aData - 1) * 6 + c)
                 Dim strTemp As String = rt.Cells(RepRow, cData).Text
                 VolTot(aData) = VolTot(aData) + CInt(strTemp)
                 IntTot = IntTot + CInt(strTemp)

@@ -98,11 +98,11 @@ Public Class frmStartup2Old
     End Sub
 
     Private Sub picTurnCOUNTpad1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picTurnCOUNTpad1.Click
-
+        Call UpdateTemplate(frTurnCOUNTpad, "Turn Count COUNTpad")
     End Sub
 
     Private Sub lblTurnCOUNTpad1Desc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblTurnCOUNTpad1Desc.Click
-
+        Call UpdateTemplate(frTurnCOUNTpad, "Turn Count COUNTpad")
     End Sub
 
   
@@ -111,20 +111,20 @@ Public Class frmStartup2Old
     End Sub
 
     Private Sub lblTemCPFlexDesc_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblTemCPFlexDesc.Click
-
+        Call UpdateTemplate(frTurnCPFlex, "Turn Count CPFlex")
     End Sub
 
     Private Sub picTurnCountFlex_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picTurnCountFlex.Click
-
+        Call UpdateTemplate(frTurnCPFlex, "Turn Count CPFlex")
     End Sub
 
     Private Sub lblTurnCPClassifier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblTurnCPClassifier.Click
-
+        Call UpdateTemplate(frTurnCPClassifier, "Turn Count CPClassifier")
     End Sub
 
 
     Private Sub picTurnCPClassifier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picTurnCPClassifier.Click
-
+        Call UpdateTemplate(frTurnCPClassifier, "Turn Count CPClassifier")
     End Sub
 
     Private Sub frTurnCPClassifier_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles frTurnCPClassifier.Enter
@@ -133,11 +133,11 @@ Public Class frmStartup2Old
 
 
     Private Sub picVehCountCP14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picVehCountCP14.Click
-
+        Call UpdateTemplate(frVehCountCP14, "Vehicle Count CP14")
     End Sub
 
     Private Sub lblVehCountCP14Desc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblVehCountCP14Desc.Click
-
+        Call UpdateTemplate(frVehCountCP14, "Vehicle Count CP14")
     End Sub
 
     Private Sub frVehCountCP14_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles frVehCountCP14.Enter
@@ -150,11 +150,11 @@ Public Class frmStartup2Old
     End Sub
 
     Private Sub picTurnKBBasic1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picTurnKBBasic1.Click
-
+        Call UpdateTemplate(frTurnKBBasic1, "Turn Count KBBasic1")
     End Sub
 
     Private Sub lblTurnKBBasic1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblTurnKBBasic1.Click
-
+        Call UpdateTemplate(frTurnKBBasic1, "Turn Count KBBasic1")
     End Sub
 
     Private Sub frTurnKBErgo_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles frTurnKBErgo.Enter
@@ -162,11 +162,11 @@ Public Class frmStartup2Old
     End Sub
 
     Private Sub picTurnKBErgo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picTurnKBErgo.Click
-
+        Call UpdateTemplate(frTurnKBErgo, "Turn Count KBErgo")
     End Sub
 
     Private Sub lblTurnKBErgo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblTurnKBErgo.Click
-
+        Call UpdateTemplate(frTurnKBErgo, "Turn Count KBErgo")
     End Sub
 
     Private Sub frTurnKBQuattro_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles frTurnKBQuattro.Enter
@@ -174,11 +174,11 @@ Public Class frmStartup2Old
     End Sub
 
     Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
-
+        Call UpdateTemplate(frTurnKBQuattro, "Turn Count KBQuattro")
     End Sub
 
     Private Sub lblTurnKBQuattro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblTurnKBQuattro.Click
-
+        Call UpdateTemplate(frTurnKBQuattro, "Turn Count KBQuattro")
     End Sub
 
     Private Sub frSelectGapTemplate_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles frGapTemplateCP.Enter
@@ -186,11 +186,11 @@ Public Class frmStartup2Old
     End Sub
 
     Private Sub lblGapDesc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblGapDesc.Click
-
+        Call UpdateTemplate(frGapTemplateCP, "Gap Study CP")
     End Sub
 
     Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
-
+        Call UpdateTemplate(frGapTemplateCP, "Gap Study CP")
     End Sub
 
     Private Sub btnTurnCount_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTurnCount.Click

@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 
 Public Class frmStartupCP
 
@@ -305,7 +305,9 @@ Public Class frmStartupCP
                 PL.CurVideoNum = 1
                 ' The playlist is 1-based. ReDim (1) gives indices 0 and 1, and index 0 is unused.
                 ReDim PL.FileName(1)
+                ReDim PL.VideoLength(1)
                 PL.FileName(1) = SP.VideoFileName
+                PL.VideoLength(1) = fnGetDuration(fileName)
             Else
                 ' Process batch/playlist with multiple files
                 Dim i As Int16
@@ -369,9 +371,9 @@ Public Class frmStartupCP
             Me.Close()
             Me.Dispose()
 
-            ' Start turn counter pad
+            ' A turn count goes through the template choice, whose Ok opens the template's form
             If SP.StudyType = 2 Then
-                frmTurnCountPad3.ShowDialog()
+                frmStartup2Old.ShowDialog()
             ElseIf SP.StudyType = 22 Then
                 frmGapStudyCP.ShowDialog()
             End If
@@ -580,7 +582,7 @@ Public Class frmStartupCP
         Me.Close()
         Me.Dispose()
 
-        frmPreferences.ShowDialog()
+        frmPreferences2.ShowDialog()
     End Sub
 
     Private Sub btnEdit_Click(sender As System.Object, e As System.EventArgs) Handles btnEdit.Click

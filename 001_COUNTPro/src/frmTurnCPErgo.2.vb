@@ -79,7 +79,8 @@ Partial Public Class frmTurnCPErgo
         SP.PCTVersion = "1.2"
         SP.StudyType = 5
 
-        If SYS.DataInputMode = cCOUNTpadInput Then
+        ' The template DefineKeyboardMappings read: keyboard input reads KBErgo, every other mode CPErgo.
+        If SYS.DataInputMode <> cKeyboardInput Then
             SP.CurrentTemplate = "Turn Count CPErgo"
         Else
             SP.CurrentTemplate = "Turn Count KBErgo"
@@ -256,7 +257,7 @@ Partial Public Class frmTurnCPErgo
             ' Stopping pauses before writing Temp.pct, and every stop replaces the previous
             ' Temp.pct.
             TogglePauseVideo()
-            btnExport.Visible = True : btnReport.Visible = False : btnSave.Visible = True
+            btnExport.Visible = True : btnReport.Visible = True : btnSave.Visible = True
             btnStartStudy.Text = "Start"
             btnStartStudy.BackColor = Color.LightGreen
             btnPlayPause.Text = "PLAY"

@@ -130,7 +130,7 @@ Partial Public Class frmTurnCountCPClassifier
             ' Integer division rounds the start down to an interval boundary, so the grid begins
             ' on an even interval. For example, 07:43 with a 15-minute interval gives 463 \ 15 *
             ' 15 = 450 minutes, which is 7:30.
-            sRoundedStTime = CShort(sTotalMinStart \ IntLen * IntLen)
+            sRoundedStTime = CShort((sTotalMinStart \ IntLen) * IntLen)
             sStartHrRounded = sRoundedStTime \ 60
 
             'Get the number of minutes rounded up

@@ -690,9 +690,8 @@ Partial Public Class frmTurnCountPad2
             iNumMinsInStudy = SP.VideoDuration
         End If
 
-        ' Counts from the rounded grid start, so the minutes between the grid start and the actual
-        ' video start are not added to the length.
-        dEndTime = DateAdd(DateInterval.Second, iNumMinsInStudy, SP.GridStartTime)
+        ' The video ends its length after its own start, which may lie after the rounded grid start.
+        dEndTime = DateAdd(DateInterval.Second, iNumMinsInStudy, gdOrigStartTime)
         iNumMinsInStudy = DateDiff(DateInterval.Second, SP.GridStartTime, dEndTime)
 
         ' calculate the total number of intervals to show based upon the interval length

@@ -357,7 +357,7 @@ Partial Public Class frmTurnCountPad3
 
         ' End COUNTPad connection
         If devices.Length Then
-            devices(0).CloseInterface()
+            devices(selecteddevice).CloseInterface()
         End If
 
         AxVLC1 = Nothing
@@ -625,7 +625,12 @@ Partial Public Class frmTurnCountPad3
             For i = 3 To 12
                 sdata2 = sdata2 + BinToHex(data(i)).ToString + " "
             Next
-            ParseKeyPress(data)
+            ' Reports come on the library's thread; the grid and the video are the form's.
+            If Me.InvokeRequired Then
+                Me.Invoke(New Action(Of Byte())(AddressOf ParseKeyPress), data)
+            Else
+                ParseKeyPress(data)
+            End If
         End If
     End Sub
     Public Sub ParseKeyPress(ByVal Data() As Byte)

@@ -323,8 +323,6 @@ Partial Public Class frmTurnDX1Template
         If PL.NumFilesInPlaylist > 1 Then
             ' Moves to the next playlist file and continues timing from where the last one ended.
             PL.CurVideoNum += 1S
-            ' Keeps the video number within the playlist after moving past the last file.
-            If PL.CurVideoNum > PL.NumFilesInPlaylist Then PL.CurVideoNum = CShort(PL.NumFilesInPlaylist)
             If PL.CurVideoNum <= PL.NumFilesInPlaylist Then
                 txtFileName.Text = PL.FileName(PL.CurVideoNum)
                 AxVLC.playlist.playItem(CInt(PL.VideoID(PL.CurVideoNum)))
@@ -340,6 +338,8 @@ Partial Public Class frmTurnDX1Template
 
                 Exit Sub
             End If
+            ' Keeps the video number within the playlist after moving past the last file.
+            If PL.CurVideoNum > PL.NumFilesInPlaylist Then PL.CurVideoNum = CShort(PL.NumFilesInPlaylist)
         End If
         Beep()
         Application.DoEvents()

@@ -16,10 +16,12 @@ Partial Public Class frmTurnDX1Template
 
         With vaTurn2Data.ActiveSheet
 
-            ' Codes above 2000 belong to bank 2 and codes above 1000 to bank 1, and the offset is
-            ' removed to get the key index. For example, 2065 gives bank 2 and index 65. Lower
-            ' codes take their bank from GridRowCol.
-            If gLastKeyPressed > 2000 Then
+            ' Codes above 3000 belong to bank 3, above 2000 to bank 2 and above 1000 to bank 1, and
+            ' the offset is removed to get the key index. For example, 2065 gives bank 2 and index
+            ' 65. Lower codes take their bank from GridRowCol.
+            If gLastKeyPressed > 3000 Then
+                Bank = 3 : i = gLastKeyPressed - 3000 : Col = gArrayCol(i)
+            ElseIf gLastKeyPressed > 2000 Then
                 Bank = 2 : i = gLastKeyPressed - 2000 : Col = gArrayCol(i)
             ElseIf gLastKeyPressed > 1000 Then
                 Bank = 1 : i = gLastKeyPressed - 1000 : Col = gArrayCol(i)

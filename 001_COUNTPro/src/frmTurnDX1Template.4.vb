@@ -119,10 +119,9 @@ Partial Public Class frmTurnDX1Template
         myMinutes = IIf(SP.Interval <> 0, SP.Interval, 15)
         intNum = fnNumIntervals(myMinutes)
         If gProgramRunMode = 1 Then
-            ' Run mode 1 limits the grid to 30 minutes. For example, 15-minute intervals give 2
-            ' rows of intervals and 5-minute intervals give 6. CShort rounds, so 7 minutes gives
-            ' 4.
-            intNum = CShort(30 / myMinutes)
+            ' Run mode 1 limits the grid to 30 minutes plus the partial first interval. For
+            ' example, 15-minute intervals give 3 rows of intervals and 60-minute intervals give 1.
+            intNum = CShort(30 / myMinutes) + 1
         End If
 
         With vaTurn2Data

@@ -80,11 +80,7 @@ Partial Public Class frmTurnDX1Template
 
         SP.NumColsInGrid = CShort(vaTurn2Data.ActiveSheet.ColumnCount)
         SP.NumRowsInGrid = CShort(vaTurn2Data.ActiveSheet.RowCount)
-        If SP.CurrentTemplate = "Turn Count CPFlex" Then
-            SP.NumBanks = 3
-        Else
-            SP.NumBanks = 4 '**** may NOT always be 4!!!!
-        End If
+        SP.NumBanks = TP.NumBanks
 
         ' Peds and Bikes are only updated when the option boxes carry those captions; otherwise
         ' the SP values already held are written unchanged.

@@ -297,7 +297,7 @@ Partial Public Class frmVehCount1a
         'For single files or playlists that are complete, stop playing the videos
         If PL.NumFilesInPlaylist > 1 Then
             PL.CurVideoNum = PL.CurVideoNum + 1
-            If PL.CurVideoNum < PL.NumFilesInPlaylist Then
+            If PL.CurVideoNum <= PL.NumFilesInPlaylist Then
                 txtFileName.Text = PL.FileName(PL.CurVideoNum)
                 AxVLC.playlist.playItem(CInt(PL.VideoID(PL.CurVideoNum)))
                 UpdateVideoStartTime()
@@ -306,6 +306,7 @@ Partial Public Class frmVehCount1a
                 SetPlaybackSpeed()
                 Exit Sub
             End If
+            PL.CurVideoNum = PL.NumFilesInPlaylist  ' keep it at last video in playlist
         End If
         Beep()
         Application.DoEvents()
@@ -524,10 +525,11 @@ Partial Public Class frmVehCount1a
         dSDStrTime = CDate(String.Concat(ArSDate))
         dEndTime = DateAdd(DateInterval.Second, nVidLen, dSDStrTime)
         nEndSec = DateDiff(DateInterval.Second, SP.GridStartTime, dEndTime)
-        ' The Double result is rounded on assignment. For example, a 07:08:00 start with 3600 s
-        ' ends at 08:08:00, which is 4080 s after 07:00. 4080 / 60 / 15 = 4.53, stored as 5.
-        NumInts = nEndSec / 60 / IntLen
-        If nEndSec Mod IntLen <> 0 Then NumInts = NumInts + 1
+        ' Whole intervals, plus one for a partial interval left over. For example, a 07:08:00
+        ' start with 3600 s ends at 08:08:00, which is 4080 s after 07:00: 4 whole 15-minute
+        ' intervals and a partial one, 5.
+        NumInts = nEndSec \ (60 * IntLen)
+        If nEndSec Mod (60 * IntLen) <> 0 Then NumInts = NumInts + 1
         fnNumIntervals = NumInts
     End Function
 

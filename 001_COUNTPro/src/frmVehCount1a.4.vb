@@ -437,10 +437,10 @@ Partial Public Class frmVehCount1a
         End If
         numIntervals = fnNumIntervals(Interval)     'this is total # in 24 hrs
         If gProgramRunMode = 1 Then
-            ' Short-run mode covers 30 minutes only. The / operator divides in floating point and
-            ' the Short assignment rounds to even, so an interval of 20 gives 1.5 and then 2, and
-            ' an interval of 60 gives 0.5 and then 0.
-            numIntervals = 30 / Interval
+            ' Short-run mode covers 30 minutes only, plus one interval as the sibling forms give.
+            ' The / operator divides in floating point and the Short assignment rounds to even, so
+            ' an interval of 20 gives 2.5 and then 2, and an interval of 60 gives 1.5 and then 2.
+            numIntervals = 30 / Interval + 1
         End If
 
 

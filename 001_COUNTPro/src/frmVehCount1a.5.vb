@@ -369,7 +369,7 @@ Partial Public Class frmVehCount1a
         'set video path name in app
         txtFileName.Text = SP.VideoFileFullPath
 
-        DateTimePicker1.Text = SP.StartDate
+        DateTimePicker1.Value = SP.StartDate
         gdOrigStartTime = SP.StartTime
         txtStartHr.Text = DatePart("h", gdOrigStartTime)
         txtStartMin.Text = DatePart("n", gdOrigStartTime)
@@ -450,9 +450,9 @@ Partial Public Class frmVehCount1a
             ' Each step starts one interval band, and VehDta row 1 maps to grid row NumVehClasses
             ' + 1. Example: with 4 classes, grid row 9 reads VehDta row 5.
             For CurRow = ((TP.NumVehClasses) + 1) To (.RowCount - 1) Step TP.NumVehClasses
-                If Mid(SP.ClassSelectedList, CurNumAppr, 1) = "1" Then
-                    'set total cells without add factor
-                    For CurClass = 0 To SP.NumActiveVehClasses - 1
+                'set total cells without add factor
+                For CurClass = 0 To TP.NumVehClasses - 1
+                    If Mid(SP.ClassSelectedList, CurClass + 1, 1) = "1" Then
                         'get movement data
                         For CurCol = 1 To SP.NumColsPerAppr
                             TmpCell = .Cells((CurRow + CurClass), CurCol)
@@ -473,11 +473,8 @@ Partial Public Class frmVehCount1a
                             TmpCell = .Cells((CurRow + CurClass), CurCol)
                             TmpCell.Text = CStr(VehDta(CurRow - TP.NumVehClasses + CurClass, CurCol))
                         Next CurCol
-                    Next CurClass
-
-                Else
-
-                End If
+                    End If
+                Next CurClass
                 CurNumAppr = CurNumAppr + 1
             Next CurRow
         End With

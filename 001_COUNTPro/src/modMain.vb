@@ -593,7 +593,7 @@ Module modMain
             ' cXK80CPInput and cGenovationInput are both 4, so this default cannot be told apart
             ' from Genovation input.
             SYS.DataInputMode = cXK80CPInput
-            SYS.CurrentTemplateName = "Turn Count COUNTpad1"
+            SYS.CurrentTemplateName = "Turn Count COUNTpad"
             SYS.CurrentKBAssigmentTable = "Turn Count KBBasic1"
             SYS.SaveTempFileAfterInterval = True
 

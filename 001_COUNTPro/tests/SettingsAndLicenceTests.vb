@@ -29,6 +29,7 @@ Public Class SettingsAndLicenceTests
         Assert.True(SYS.TemCPLiteEnabled)
         Assert.Equal(1.78, SYS.VideoAspectRatio, 3)
         Assert.Equal("DD/MM/YY", SYS.DateFormat)
+        File.Delete(BinPath)
     End Sub
 
     ''' <summary>A serial in the code's own form: checksum of characters 4 to 20 in front.</summary>

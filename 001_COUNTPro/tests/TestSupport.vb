@@ -36,4 +36,27 @@ Module TestSupport
         Return d & Path.DirectorySeparatorChar
     End Function
 
+    ''' <summary>Writes the headers of an AVI file of the given length (25 frames a second, no frames).</summary>
+    Sub MakeAvi(file As String, seconds As Integer)
+        Using w As New BinaryWriter(IO.File.Create(file))
+            Dim ascii = Sub(t As String) w.Write(Text.Encoding.ASCII.GetBytes(t))
+            ascii("RIFF") : w.Write(4 + 12 + 64 + 12) : ascii("AVI ")
+            ascii("LIST") : w.Write(4 + 64) : ascii("hdrl")
+            ascii("avih") : w.Write(56)
+            For Each v In {40000, 0, 0, 0, seconds * 25, 0, 1, 0, 320, 240, 0, 0, 0, 0}
+                w.Write(v)
+            Next
+            ascii("LIST") : w.Write(4) : ascii("movi")
+        End Using
+    End Sub
+
+    ''' <summary>Lets the form's timers and events run for the given time.</summary>
+    Sub Pump(milliseconds As Integer)
+        Dim until = Date.Now.AddMilliseconds(milliseconds)
+        Do While Date.Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
+
 End Module

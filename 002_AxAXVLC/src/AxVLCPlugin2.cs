@@ -124,41 +124,6 @@ namespace AxAXVLC {
 			get { return ocx.VersionInfo; }
 		}
 
-		public virtual string getVersionInfo() {
-			return ocx.getVersionInfo();
-		}
-
-		[DefaultValue(false)]
-		public virtual bool AutoPlay {
-			get { return ocx.AutoPlay; }
-			set { ocx.AutoPlay = value; }
-		}
-
-		[DefaultValue(false)]
-		public virtual bool AutoLoop {
-			get { return ocx.AutoLoop; }
-			set { ocx.AutoLoop = value; }
-		}
-
-		[DefaultValue(false)]
-		public virtual bool Toolbar {
-			get { return ocx.Toolbar; }
-			set { ocx.Toolbar = value; }
-		}
-
-		[Browsable(false)]
-		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
-		public virtual string MRL {
-			get { return ocx.MRL; }
-			set { ocx.MRL = value; }
-		}
-
-		[DefaultValue(100)]
-		public virtual int Volume {
-			get { return ocx.Volume; }
-			set { ocx.Volume = value; }
-		}
-
 		#endregion
 
 		#region Events

@@ -12,10 +12,6 @@ namespace AXVLC
         /// <summary>Frame size from the header, 0 when unknown.</summary>
         public int Width { get; internal set; }
         public int Height { get; internal set; }
-        /// <summary>Frames per second from the header, 0 when unknown.</summary>
-        public double Fps { get; internal set; }
-        /// <summary>"AVI", "MP4" or "" when the container was not recognised.</summary>
-        public string Container { get; internal set; } = "";
     }
 
     /// <summary>
@@ -80,18 +76,15 @@ namespace AXVLC
                 pos += 8 + size + (size & 1);
             }
 
-            info.Container = "AVI";
             uint frames = Math.Max(totalFrames, odmlFrames);
             if (haveAvih && microPerFrame > 0 && frames > 0)
             {
                 info.LengthMs = (double)microPerFrame * frames / 1000.0;
-                info.Fps = 1000000.0 / microPerFrame;
             }
             else if (vScale > 0 && vRate > 0 && vLength > 0)
             {
                 // No usable main header: the video stream header's own rate and length.
                 info.LengthMs = (double)vLength * vScale * 1000.0 / vRate;
-                info.Fps = (double)vRate / vScale;
             }
         }
 
@@ -206,7 +199,6 @@ namespace AXVLC
                         bool unknown = (b[0] == 1 && duration == ulong.MaxValue) || (b[0] != 1 && duration == uint.MaxValue);
                         if (timescale > 0 && !unknown)
                             info.LengthMs = duration * 1000.0 / timescale;
-                        info.Container = "MP4";
                     }
                 }
                 else if (type == "trak" && info.Width == 0)

@@ -5,7 +5,7 @@ using System.IO;
 
 namespace AXVLC
 {
-    /// <summary>libvlc's player states, as IVLCInput.state reports them.</summary>
+    /// <summary>libvlc's player states.</summary>
     public enum VLCState
     {
         NothingSpecial = 0,
@@ -33,7 +33,7 @@ namespace AXVLC
     /// it returns.
     /// </para>
     /// </summary>
-    public class VLCPlugin2Class : IVLCControl2
+    public class VLCPlugin2Class
     {
         /// <summary>What VersionInfo returns; the forms need its first digit to be 3 or more.</summary>
         public const string StandInVersion = "3.0.0 stand-in";
@@ -41,8 +41,6 @@ namespace AXVLC
         private sealed class Item
         {
             public string Mrl;
-            public string Name;
-            public object Options;
         }
 
         private static readonly Stopwatch Wall = Stopwatch.StartNew();
@@ -62,9 +60,7 @@ namespace AXVLC
         private double rate = 1.0;
         private int lastTimeSent = int.MinValue;
         private bool mute;
-        private int volume = 100;
         private string aspect = "";
-        private bool fullscreen;
         private Func<double> clock = () => Wall.Elapsed.TotalMilliseconds;
 
         private readonly PlaylistImpl playlistObj;
@@ -97,35 +93,14 @@ namespace AXVLC
             lock (sync) { sinks.Remove(sink); }
         }
 
-        // ---- IVLCControl2 ---------------------------------------------------------------------
+        // ---- the plug-in's own members ---------------------------------------------------------
 
-        public bool AutoLoop { get; set; }
-        public bool AutoPlay { get; set; }
-        public bool Toolbar { get; set; }
-        public bool Visible { get; set; } = true;
+        /// <summary>VLC's version string; the stand-in says "3.0.0 stand-in".</summary>
         public string VersionInfo => StandInVersion;
-        public string getVersionInfo() => StandInVersion;
         public IVLCAudio audio => audioObj;
         public IVLCInput input => inputObj;
         public IVLCPlaylist playlist => playlistObj;
         public IVLCVideo video => videoObj;
-
-        /// <summary>The MRL of the current item; setting it adds the MRL and plays it when AutoPlay is on.</summary>
-        public string MRL
-        {
-            get { lock (sync) return current >= 0 && current < items.Count ? items[current].Mrl : ""; }
-            set
-            {
-                int id = playlistObj.add(value);
-                if (AutoPlay) playlistObj.playItem(id);
-            }
-        }
-
-        public int Volume
-        {
-            get => audioObj.volume;
-            set => audioObj.volume = value;
-        }
 
         // ---- for the host (the AxAXVLC control) and for tests ---------------------------------
 
@@ -153,9 +128,6 @@ namespace AXVLC
 
         /// <summary>The file the current item resolved to ("" when none).</summary>
         public string MediaPath { get { lock (sync) return mediaPath; } }
-
-        /// <summary>Header facts of the current item's file.</summary>
-        public MediaInfo Media { get { lock (sync) return media; } }
 
         /// <summary>
         /// Advances the play clock: raises TimeChanged and PositionChanged when the time moved,
@@ -236,10 +208,10 @@ namespace AXVLC
 
         // ---- playlist operations (all called under the lock) --------------------------------------
 
-        private int Add(string uri, object name, object options)
+        private int Add(string uri)
         {
             if (uri == null) throw new ArgumentNullException(nameof(uri));
-            items.Add(new Item { Mrl = uri, Name = name as string, Options = options });
+            items.Add(new Item { Mrl = uri });
             return items.Count - 1;
         }
 
@@ -329,14 +301,6 @@ namespace AXVLC
             current = -1;
         }
 
-        private void Remove(int id)
-        {
-            if (id < 0 || id >= items.Count) throw new ArgumentException("No playlist item with id " + id + ".", nameof(id));
-            if (id == current) { Stop(); current = -1; }
-            else if (id < current) current--;
-            items.RemoveAt(id);
-        }
-
         private void Seek(double ms)
         {
             if (state != VLCState.Playing && state != VLCState.Paused &&
@@ -404,8 +368,6 @@ namespace AXVLC
             private readonly VLCPlugin2Class p;
             public PlaylistImpl(VLCPlugin2Class p) { this.p = p; }
 
-            public int itemCount { get { lock (p.sync) return p.items.Count; } }
-
             public bool isPlaying
             {
                 get
@@ -415,10 +377,7 @@ namespace AXVLC
                 }
             }
 
-            public int currentItem { get { lock (p.sync) return p.current; } }
-
-            public int add(string uri, object name = null, object options = null) =>
-                p.Do(() => p.Add(uri, name, options));
+            public int add(string uri) => p.Do(() => p.Add(uri));
 
             public void play() => p.Do(p.Play);
 
@@ -429,8 +388,6 @@ namespace AXVLC
                 p.Open(itemId);
             });
 
-            public void pause() => p.Do(p.Pause);
-
             public void togglePause() => p.Do(() =>
             {
                 if (p.state == VLCState.Playing) p.Pause();
@@ -438,20 +395,6 @@ namespace AXVLC
             });
 
             public void stop() => p.Do(p.Stop);
-
-            public void next() => p.Do(() =>
-            {
-                if (p.current + 1 < p.items.Count) p.Open(p.current + 1);
-            });
-
-            public void prev() => p.Do(() =>
-            {
-                if (p.current > 0 && p.current - 1 < p.items.Count) p.Open(p.current - 1);
-            });
-
-            public void clear() => p.Do(p.Clear);
-
-            public void removeItem(int item) => p.Do(() => p.Remove(item));
 
             public IVLCPlaylistItems items => p.itemsObj;
         }
@@ -462,7 +405,6 @@ namespace AXVLC
             public ItemsImpl(VLCPlugin2Class p) { this.p = p; }
             public int count { get { lock (p.sync) return p.items.Count; } }
             public void clear() => p.Do(p.Clear);
-            public void remove(int itemId) => p.Do(() => p.Remove(itemId));
         }
 
         private sealed class InputImpl : IVLCInput
@@ -491,8 +433,6 @@ namespace AXVLC
                 set => p.Do(() => p.Seek(value));
             }
 
-            public int state { get { lock (p.sync) return (int)p.state; } }
-
             public double rate
             {
                 get { lock (p.sync) return p.rate; }
@@ -502,13 +442,6 @@ namespace AXVLC
                     p.Rebase();
                     p.rate = value;
                 });
-            }
-
-            public double fps { get { lock (p.sync) return p.Loaded ? p.media.Fps : 0.0; } }
-
-            public bool hasVout
-            {
-                get { lock (p.sync) return p.state == VLCState.Playing || p.state == VLCState.Paused; }
             }
         }
 
@@ -523,8 +456,6 @@ namespace AXVLC
                 set => p.Do(() => SetMute(value));
             }
 
-            public void toggleMute() => p.Do(() => SetMute(!p.mute));
-
             private void SetMute(bool value)
             {
                 if (p.mute == value) return;
@@ -532,36 +463,12 @@ namespace AXVLC
                 if (value) p.Raise(s => s.MediaPlayerMuted());
                 else p.Raise(s => s.MediaPlayerUnmuted());
             }
-
-            public int volume
-            {
-                get { lock (p.sync) return p.volume; }
-                set => p.Do(() =>
-                {
-                    int v = Math.Max(0, Math.Min(200, value));
-                    if (v == p.volume) return;
-                    p.volume = v;
-                    float f = v / 100f;
-                    p.Raise(s => s.MediaPlayerAudioVolume(f));
-                });
-            }
-
-            public int track { get; set; } = 1;
-            public int channel { get; set; } = 1;
         }
 
         private sealed class VideoImpl : IVLCVideo
         {
             private readonly VLCPlugin2Class p;
             public VideoImpl(VLCPlugin2Class p) { this.p = p; }
-
-            public bool fullscreen
-            {
-                get { lock (p.sync) return p.fullscreen; }
-                set { lock (p.sync) p.fullscreen = value; }
-            }
-
-            public void toggleFullscreen() { lock (p.sync) p.fullscreen = !p.fullscreen; }
 
             public int width { get { lock (p.sync) return p.Loaded ? p.media.Width : 0; } }
             public int height { get { lock (p.sync) return p.Loaded ? p.media.Height : 0; } }

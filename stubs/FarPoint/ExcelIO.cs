@@ -31,18 +31,6 @@ namespace FarPoint.Win.Spread
                 (saveFlags & FarPoint.Excel.ExcelSaveFlags.SaveAsFiltered) == FarPoint.Excel.ExcelSaveFlags.SaveAsFiltered);
         }
 
-        public bool SaveExcel(string fileName) { return SaveExcel(fileName, IncludeHeaders.None); }
-
-        public bool SaveExcel(Stream stream, IncludeHeaders includeHeaders)
-        {
-            try
-            {
-                ExcelFile.Write(sheets, stream, Has(includeHeaders, IncludeHeaders.ColumnHeadersCustomOnly), Has(includeHeaders, IncludeHeaders.RowHeadersCustomOnly), false, Font);
-                return true;
-            }
-            catch (Exception ex) { Trace.WriteLine("FpSpread.SaveExcel: " + ex); return false; }
-        }
-
         private static bool Has(IncludeHeaders v, IncludeHeaders flag) { return ((int)v & (int)flag) != 0; }
 
         private bool SaveExcelFile(string fileName, bool colHeaders, bool rowHeaders, bool filtered)
@@ -68,8 +56,6 @@ namespace FarPoint.Win.Spread
             }
             catch (Exception ex) { Trace.WriteLine("FpSpread.OpenExcel: " + ex); return false; }
         }
-
-        public bool OpenExcel(string fileName, FarPoint.Excel.ExcelOpenFlags openFlags) { return OpenExcel(fileName); }
 
         public bool OpenExcel(Stream stream)
         {

@@ -199,8 +199,7 @@ namespace FarPoint.Win.Spread
                 if (lay.FrozenRows.Count > 0) g.DrawLine(p, 0, lay.FrozenBottom - 1, lay.View.Right, lay.FrozenBottom - 1);
                 if (lay.FrozenCols.Count > 0) g.DrawLine(p, lay.FrozenRight - 1, 0, lay.FrozenRight - 1, lay.View.Bottom);
             }
-            if (BorderStyle != BorderStyle.None)
-                ControlPaint.DrawBorder(g, ClientRectangle, SystemColors.ControlDark, ButtonBorderStyle.Solid);
+            ControlPaint.DrawBorder(g, ClientRectangle, SystemColors.ControlDark, ButtonBorderStyle.Solid);
         }
 
         /// <summary>Pixel rectangle of a span inside one block of rows and columns.</summary>
@@ -338,16 +337,13 @@ namespace FarPoint.Win.Spread
             return HitKind.Cell;
         }
 
-        /// <summary>Moves the active cell (to the top-left of a span), raising LeaveCell.</summary>
+        /// <summary>Moves the active cell (to the top-left of a span).</summary>
         private bool MoveActiveCell(SheetView s, int row, int col)
         {
             if (row < 0 || col < 0 || row >= s.RowCount || col >= s.ColumnCount) return false;
             var span = s.spanModel.Find(row, col);
             if (span != null) { row = span.Row; col = span.Column; }
             if (row == s.ActiveRowIndex && col == s.ActiveColumnIndex) return true;
-            var args = new LeaveCellEventArgs(View, s.ActiveRowIndex, s.ActiveColumnIndex, row, col);
-            LeaveCell?.Invoke(this, args);
-            if (args.Cancel) return false;
             s.SetActiveCell(row, col);
             EnsureRowVisible(s, row);
             EnsureColumnVisible(s, col);
@@ -365,8 +361,6 @@ namespace FarPoint.Win.Spread
             int row, col;
             var hit = HitTest(s, e.Location, out row, out col);
             if (hit == HitKind.Cell) MoveActiveCell(s, row, col);
-            if (hit == HitKind.Cell || hit == HitKind.ColumnHeader || hit == HitKind.RowHeader)
-                CellClick?.Invoke(this, new CellClickEventArgs(View, row, col, e.X, e.Y, e.Button, hit == HitKind.ColumnHeader, hit == HitKind.RowHeader));
         }
 
         protected override void OnMouseDoubleClick(MouseEventArgs e)
@@ -376,10 +370,7 @@ namespace FarPoint.Win.Spread
             if (s == null) return;
             int row, col;
             var hit = HitTest(s, e.Location, out row, out col);
-            if (hit == HitKind.None || hit == HitKind.Corner) return;
-            var args = new CellClickEventArgs(View, row, col, e.X, e.Y, e.Button, hit == HitKind.ColumnHeader, hit == HitKind.RowHeader);
-            CellDoubleClick?.Invoke(this, args);
-            if (hit == HitKind.Cell && !args.Cancel) BeginEdit(null, EditModeReplace);
+            if (hit == HitKind.Cell) BeginEdit(null, EditModeReplace);
         }
 
         protected override void OnGotFocus(EventArgs e) { base.OnGotFocus(e); RequestRepaint(); }
@@ -426,7 +417,7 @@ namespace FarPoint.Win.Spread
                     if (s.AllowsEditing && !IsLocked(s, r, c))
                     {
                         s.Cells[r, c].Text = "";
-                        Change?.Invoke(this, new ChangeEventArgs(View, r, c));
+                        Change?.Invoke(this, new ChangeEventArgs(r));
                     }
                     break;
                 default: return;
@@ -493,14 +484,12 @@ namespace FarPoint.Win.Spread
             var rc = rect.Value;
             tb.SetBounds(rc.X + 2, rc.Y + Math.Max(1, (rc.Height - tb.PreferredHeight) / 2), Math.Max(8, rc.Width - 4), Math.Min(rc.Height - 2, tb.PreferredHeight));
             tb.KeyDown += Editor_KeyDown;
-            tb.TextChanged += (o, ev) => EditChange?.Invoke(this, new EditorNotifyEventArgs(new SpreadView(this, editSheet), editor, editRow, editCol));
             tb.LostFocus += (o, ev) => { if (editor != null && !endingEdit) EndEdit(true); };
             editor = tb;
             Controls.Add(tb);
             tb.BringToFront();
             tb.Focus();
             if (initialText != null || !selectAll) tb.Select(tb.TextLength, 0); else tb.SelectAll();
-            EditModeOn?.Invoke(this, EventArgs.Empty);
             RequestRepaint();
             return true;
         }
@@ -541,14 +530,13 @@ namespace FarPoint.Win.Spread
                 if (commit && s != null && tb.Text != editOriginal)
                 {
                     s.SetAreaText(SheetArea.Cells, editRow, editCol, tb.Text);
-                    Change?.Invoke(this, new ChangeEventArgs(new SpreadView(this, s), editRow, editCol));
+                    Change?.Invoke(this, new ChangeEventArgs(editRow));
                 }
                 bool hadFocus = tb.Focused;
                 Controls.Remove(tb);
                 tb.Dispose();
                 editSheet = null;
                 if (hadFocus && CanFocus) Focus();
-                EditModeOff?.Invoke(this, EventArgs.Empty);
                 RequestRepaint();
             }
             finally { endingEdit = false; }
@@ -558,10 +546,6 @@ namespace FarPoint.Win.Spread
         {
             if (editor != null && editSheet == s && !s.AllowsEditing) EndEdit(true);
         }
-
-        public void StopCellEditing() { EndEdit(true); }
-        public void CancelCellEditing() { EndEdit(false); }
-        public void StartCellEditing() { BeginEdit(null, EditModeReplace); }
 
         #endregion
     }

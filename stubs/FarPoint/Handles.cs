@@ -23,10 +23,7 @@ namespace FarPoint.Win.Spread
         private EffectiveStyle Style { get { return sheet.GetStyle(area, row, column); } }
 
         /// <summary>Row index of the cell.</summary>
-        public int Row { get { return row; } }
         /// <summary>Column index of the cell.</summary>
-        public int Column { get { return column; } }
-        public SheetView Sheet { get { return sheet; } }
 
         /// <summary>The stored value: Nothing when empty, otherwise what was put in (Text makes numbers Doubles in general cells).</summary>
         public object Value
@@ -42,10 +39,6 @@ namespace FarPoint.Win.Spread
             set { sheet.SetAreaText(area, row, column, value); }
         }
 
-        public string Formula { get { return Data?.Formula ?? ""; } set { Set(d => d.Formula = value); } }
-        public string Note { get { return Data?.Note ?? ""; } set { Set(d => d.Note = value); } }
-        public object Tag { get { return Data?.Tag; } set { Set(d => d.Tag = value); } }
-
         public Color BackColor { get { return Style.BackColor; } set { Set(d => d.BackColor = value); } }
         public Color ForeColor { get { return Style.ForeColor; } set { Set(d => d.ForeColor = value); } }
         public Font Font { get { return Style.Font; } set { Set(d => d.Font = value); } }
@@ -53,8 +46,6 @@ namespace FarPoint.Win.Spread
         public CellVerticalAlignment VerticalAlignment { get { return Style.VAlign; } set { Set(d => d.VAlign = value); } }
         public ICellType CellType { get { return Style.CellType; } set { Set(d => d.CellType = value); } }
         public FarPoint.Win.Border Border { get { return Style.Border; } set { Set(d => d.Border = value); } }
-        public bool Locked { get { return Data?.Locked ?? false; } set { Set(d => d.Locked = value); } }
-        public bool CanFocus { get { return Data?.CanFocus ?? true; } set { Set(d => d.CanFocus = value); } }
         public object ParseFormatInfo { get { return Data?.ParseFormatInfo; } set { Set(d => d.ParseFormatInfo = value); } }
         public string ParseFormatString { get { return Data?.ParseFormatString; } set { Set(d => d.ParseFormatString = value); } }
         public FarPoint.Win.VisualStyles VisualStyles { get { return Data?.VisualStyles ?? FarPoint.Win.VisualStyles.Auto; } set { Set(d => d.VisualStyles = value); } }
@@ -102,8 +93,6 @@ namespace FarPoint.Win.Spread
         private void SetShared(Action<AxisInfo> f, bool layout) { if (index < -1) return; f(SharedStore.GetOrAdd(index)); sheet.OnChanged(layout); }
         private void SetOwn(Action<AxisInfo> f) { if (index < -1) return; f(StyleStore.GetOrAdd(index)); sheet.OnChanged(false); }
 
-        public int Index { get { return index; } }
-
         public float Width
         {
             get { return SharedStore.SizeOf(index, area == SheetArea.RowHeader ? SheetView.DefaultRowHeaderWidth : SheetView.DefaultColumnWidth); }
@@ -135,8 +124,6 @@ namespace FarPoint.Win.Spread
         public bool Resizable { get { return Shared?.Resizable ?? true; } set { SetShared(a => a.Resizable = value, false); } }
         public bool AllowAutoSort { get { return Shared?.AllowAutoSort ?? false; } set { SetShared(a => a.AllowAutoSort = value, false); } }
         public SortIndicator SortIndicator { get { return Shared?.SortIndicator ?? SortIndicator.None; } set { SetShared(a => a.SortIndicator = value, false); } }
-        public string DataField { get { return Shared?.DataField; } set { SetShared(a => a.DataField = value, false); } }
-        public object Tag { get { return Shared?.Tag; } set { SetShared(a => a.Tag = value, false); } }
 
         public Color BackColor { get { return Own?.BackColor ?? Color.Empty; } set { SetOwn(a => a.BackColor = value); } }
         public Color ForeColor { get { return Own?.ForeColor ?? Color.Empty; } set { SetOwn(a => a.ForeColor = value); } }
@@ -145,7 +132,6 @@ namespace FarPoint.Win.Spread
         public CellVerticalAlignment VerticalAlignment { get { return Own?.VAlign ?? CellVerticalAlignment.General; } set { SetOwn(a => a.VAlign = value); } }
         public ICellType CellType { get { return Own?.CellType; } set { SetOwn(a => a.CellType = value); } }
         public FarPoint.Win.Border Border { get { return Own?.Border; } set { SetOwn(a => a.Border = value); } }
-        public bool Locked { get { return Own?.Locked ?? false; } set { SetOwn(a => a.Locked = value); } }
     }
 
     public class Columns
@@ -157,15 +143,6 @@ namespace FarPoint.Win.Spread
         public Column this[int index] { get { return new Column(sheet, area, index); } }
         public Column Get(int index) { return new Column(sheet, area, index); }
         public Column Default { get { return new Column(sheet, area, -1); } }
-
-        public int Count
-        {
-            get { return area == SheetArea.RowHeader ? sheet.RowHeader.ColumnCount : sheet.ColumnCount; }
-            set { if (area == SheetArea.RowHeader) sheet.RowHeader.ColumnCount = value; else sheet.ColumnCount = value; }
-        }
-
-        public void Add(int column, int count) { if (area != SheetArea.RowHeader) sheet.AddColumns(column, count); }
-        public void Remove(int column, int count) { if (area != SheetArea.RowHeader) sheet.RemoveColumns(column, count); }
     }
 
     public class Row
@@ -183,8 +160,6 @@ namespace FarPoint.Win.Spread
         private AxisInfo Own { get { return StyleStore.Get(index); } }
         private void SetShared(Action<AxisInfo> f, bool layout) { if (index < -1) return; f(SharedStore.GetOrAdd(index)); sheet.OnChanged(layout); }
         private void SetOwn(Action<AxisInfo> f) { if (index < -1) return; f(StyleStore.GetOrAdd(index)); sheet.OnChanged(false); }
-
-        public int Index { get { return index; } }
 
         public float Height
         {
@@ -214,9 +189,6 @@ namespace FarPoint.Win.Spread
             }
         }
 
-        public bool Resizable { get { return Shared?.Resizable ?? true; } set { SetShared(a => a.Resizable = value, false); } }
-        public object Tag { get { return Shared?.Tag; } set { SetShared(a => a.Tag = value, false); } }
-
         public Color BackColor { get { return Own?.BackColor ?? Color.Empty; } set { SetOwn(a => a.BackColor = value); } }
         public Color ForeColor { get { return Own?.ForeColor ?? Color.Empty; } set { SetOwn(a => a.ForeColor = value); } }
         public Font Font { get { return Own?.Font; } set { SetOwn(a => a.Font = value); } }
@@ -224,7 +196,6 @@ namespace FarPoint.Win.Spread
         public CellVerticalAlignment VerticalAlignment { get { return Own?.VAlign ?? CellVerticalAlignment.General; } set { SetOwn(a => a.VAlign = value); } }
         public ICellType CellType { get { return Own?.CellType; } set { SetOwn(a => a.CellType = value); } }
         public FarPoint.Win.Border Border { get { return Own?.Border; } set { SetOwn(a => a.Border = value); } }
-        public bool Locked { get { return Own?.Locked ?? false; } set { SetOwn(a => a.Locked = value); } }
     }
 
     public class Rows
@@ -236,14 +207,5 @@ namespace FarPoint.Win.Spread
         public Row this[int index] { get { return new Row(sheet, area, index); } }
         public Row Get(int index) { return new Row(sheet, area, index); }
         public Row Default { get { return new Row(sheet, area, -1); } }
-
-        public int Count
-        {
-            get { return area == SheetArea.ColumnHeader ? sheet.ColumnHeader.RowCount : sheet.RowCount; }
-            set { if (area == SheetArea.ColumnHeader) sheet.ColumnHeader.RowCount = value; else sheet.RowCount = value; }
-        }
-
-        public void Add(int row, int count) { if (area != SheetArea.ColumnHeader) sheet.AddRows(row, count); }
-        public void Remove(int row, int count) { if (area != SheetArea.ColumnHeader) sheet.RemoveRows(row, count); }
     }
 }

@@ -61,8 +61,6 @@ namespace FarPoint.Win.Spread
 
         public SheetView(string sheetName) : this() { SheetName = sheetName; }
 
-        public SheetView(FpSpread spread) : this() { }
-
         private void ResetCore()
         {
             rowCount = 500; columnCount = 26;
@@ -73,7 +71,7 @@ namespace FarPoint.Win.Spread
             chVisible = true; rhVisible = true;
             SetSpanModel(new DefaultSheetSpanModel());
             defaultStyle = NewStyle("Default"); chDefaultStyle = NewStyle("HeaderDefault"); rhDefaultStyle = NewStyle("RowHeaderDefault");
-            ColumnFooterSheetCornerStyle = new StyleInfo(); FilterBarHeaderStyle = new StyleInfo(); SheetCornerStyle = new StyleInfo();
+            ColumnFooterSheetCornerStyle = new StyleInfo(); FilterBarHeaderStyle = new StyleInfo();
             activeRow = 0; activeCol = 0; frozenRows = 0; frozenCols = 0; topRow = 0; leftColumn = 0;
             operationMode = OperationMode.Normal;
             grayAreaBackColor = SystemColors.ControlDark;
@@ -82,7 +80,6 @@ namespace FarPoint.Win.Spread
             if (sheetName == null) sheetName = "Sheet1";
             SelectionPolicy = SelectionPolicy.MultiRange;
             SelectionUnit = SelectionUnit.Cell;
-            Visible = true;
         }
 
         private StyleInfo NewStyle(string name)
@@ -126,8 +123,6 @@ namespace FarPoint.Win.Spread
         #endregion
 
         #region basic properties
-
-        public FpSpread Parent { get { return owner; } }
 
         public string SheetName
         {
@@ -188,10 +183,9 @@ namespace FarPoint.Win.Spread
         public RowHeader RowHeader { get { return rowHeader; } }
         public SheetViewModels Models { get { return models; } }
 
-        public StyleInfo DefaultStyle { get { return defaultStyle; } set { if (value != null) { defaultStyle = value; value.Changed = () => OnChanged(false); OnChanged(false); } } }
+        public StyleInfo DefaultStyle { get { return defaultStyle; } }
         public StyleInfo ColumnFooterSheetCornerStyle { get; set; }
         public StyleInfo FilterBarHeaderStyle { get; set; }
-        public StyleInfo SheetCornerStyle { get; set; }
 
         public int FrozenRowCount
         {
@@ -217,12 +211,7 @@ namespace FarPoint.Win.Spread
             set { activeCol = Math.Max(0, value); OnChanged(false); }
         }
 
-        public Cell ActiveCell { get { return rowCount > 0 && columnCount > 0 ? new Cell(this, SheetArea.Cells, activeRow, activeCol) : null; } }
-        public Row ActiveRow { get { return new Row(this, SheetArea.Cells, activeRow); } }
-        public Column ActiveColumn { get { return new Column(this, SheetArea.Cells, activeCol); } }
-
         public void SetActiveCell(int row, int column) { activeRow = Math.Max(0, row); activeCol = Math.Max(0, column); OnChanged(false); }
-        public void SetActiveCell(int row, int column, bool clearSelection) { SetActiveCell(row, column); }
 
         public OperationMode OperationMode
         {
@@ -262,11 +251,6 @@ namespace FarPoint.Win.Spread
 
         public SaveAutoSortColumns AutoSortColumns { get; set; }
         public bool Protect { get; set; }
-        public bool Visible { get; set; }
-        public object Tag { get; set; }
-        public bool AutoCalculation { get; set; } = true;
-        public bool DataAutoSizeColumns { get; set; } = true;
-        public bool AllowNoteEdit { get; set; }
 
         #endregion
 
@@ -329,8 +313,6 @@ namespace FarPoint.Win.Spread
             OnChanged(true);
         }
 
-        public bool GetColumnVisible(int column) { return cols.IsVisible(column); }
-
         public void SetRowVisible(int row, bool value)
         {
             if (row < 0) return;
@@ -338,47 +320,15 @@ namespace FarPoint.Win.Spread
             OnChanged(true);
         }
 
-        public bool GetRowVisible(int row) { return rows.IsVisible(row); }
-
-        public void SetColumnWidth(int column, int value) { if (column >= -1) { cols.GetOrAdd(column).Size = value; OnChanged(true); } }
-        public float GetColumnWidth(int column) { return cols.SizeOf(column, DefaultColumnWidth); }
-        public void SetRowHeight(int row, int value) { if (row >= -1) { rows.GetOrAdd(row).Size = value; OnChanged(true); } }
-        public float GetRowHeight(int row) { return rows.SizeOf(row, DefaultRowHeight); }
-
-        public void SetColumnLabel(int column, string value) { new Column(this, SheetArea.Cells, column).Label = value; }
-        public string GetColumnLabel(int column) { return new Column(this, SheetArea.Cells, column).Label; }
-        public void SetRowLabel(int row, string value) { new Row(this, SheetArea.Cells, row).Label = value; }
-        public string GetRowLabel(int row) { return new Row(this, SheetArea.Cells, row).Label; }
-
         #endregion
 
         #region spans
 
         public void AddSpanCell(int row, int column, int rowCount, int columnCount) { spanModel.Add(row, column, rowCount, columnCount); }
-        public void RemoveSpanCell(int row, int column) { spanModel.Remove(row, column); }
-        public CellRange GetSpanCell(int row, int column) { return spanModel.Find(row, column); }
 
         #endregion
 
         #region values
-
-        public object GetValue(int row, int column) { return GetAreaValue(SheetArea.Cells, row, column); }
-        public void SetValue(int row, int column, object value) { SetAreaValue(SheetArea.Cells, row, column, value); }
-        public string GetText(int row, int column) { return GetAreaText(SheetArea.Cells, row, column); }
-        public void SetText(int row, int column, string value) { SetAreaText(SheetArea.Cells, row, column, value); }
-
-        public void ClearRange(int row, int column, int rowCount, int columnCount, bool dataOnly)
-        {
-            for (int r = row; r < row + rowCount; r++)
-                for (int c = column; c < column + columnCount; c++)
-                {
-                    var d = cells.Get(r, c);
-                    if (d == null) continue;
-                    if (dataOnly) { d.Value = null; d.Formula = null; }
-                    else { d.Value = null; d.Formula = null; d.BackColor = Color.Empty; d.ForeColor = Color.Empty; d.Font = null; d.HAlign = null; d.VAlign = null; d.CellType = null; d.Border = null; }
-                }
-            OnChanged(false);
-        }
 
         internal CellStore StoreOf(SheetArea area)
         {
@@ -499,14 +449,6 @@ namespace FarPoint.Win.Spread
             }
         }
 
-        internal void SetHeaderDefaultStyle(SheetArea area, StyleInfo s)
-        {
-            if (s == null) return;
-            s.Changed = () => OnChanged(false);
-            if (area == SheetArea.ColumnHeader) chDefaultStyle = s; else rhDefaultStyle = s;
-            OnChanged(false);
-        }
-
         /// <summary>Cell settings win over row settings, row over column, column over the defaults.</summary>
         internal EffectiveStyle GetStyle(SheetArea area, int row, int column)
         {
@@ -570,10 +512,7 @@ namespace FarPoint.Win.Spread
         }
 
         public bool Visible { get { return sheet.chVisible; } set { sheet.chVisible = value; sheet.OnChanged(true); } }
-        public StyleInfo DefaultStyle { get { return sheet.DefaultStyleOf(SheetArea.ColumnHeader); } set { sheet.SetHeaderDefaultStyle(SheetArea.ColumnHeader, value); } }
-        public bool AutoText { get; set; } = true;
-        public int AutoTextIndex { get; set; } = -1;
-        public Color HorizontalGridLineColor { get; set; }
+        public StyleInfo DefaultStyle { get { return sheet.DefaultStyleOf(SheetArea.ColumnHeader); } }
     }
 
     /// <summary>The row header of a sheet: its own cells and columns; its rows share height and visibility with the sheet's.</summary>
@@ -582,9 +521,7 @@ namespace FarPoint.Win.Spread
         private readonly SheetView sheet;
         internal RowHeader(SheetView sheet) { this.sheet = sheet; }
 
-        public Cells Cells { get { return new Cells(sheet, SheetArea.RowHeader); } }
         public Columns Columns { get { return new Columns(sheet, SheetArea.RowHeader); } }
-        public Rows Rows { get { return new Rows(sheet, SheetArea.RowHeader); } }
 
         public int ColumnCount
         {
@@ -598,7 +535,6 @@ namespace FarPoint.Win.Spread
         }
 
         public bool Visible { get { return sheet.rhVisible; } set { sheet.rhVisible = value; sheet.OnChanged(true); } }
-        public StyleInfo DefaultStyle { get { return sheet.DefaultStyleOf(SheetArea.RowHeader); } set { sheet.SetHeaderDefaultStyle(SheetArea.RowHeader, value); } }
-        public bool AutoText { get; set; } = true;
+        public StyleInfo DefaultStyle { get { return sheet.DefaultStyleOf(SheetArea.RowHeader); } }
     }
 }

@@ -37,9 +37,6 @@ namespace PIEHid32Net
     /// </summary>
     public class PIEDevice
     {
-        /// <summary>P.I. Engineering's USB vendor id.</summary>
-        public const int PIEVendorId = 0x05F3;
-
         /// <summary>Ring buffer size, in reports, as in the real library.</summary>
         private const int RingSize = 128;
 
@@ -47,17 +44,13 @@ namespace PIEHid32Net
 
         private sealed class Unit
         {
-            public string Path;
-            public int Vid, Pid, Version, HidUsage, HidUsagePage, ReadLength, WriteLength;
-            public string Manufacturer, Product;
+            public int Pid, Version, HidUsagePage, ReadLength, WriteLength;
             public bool Attached = true;
             public readonly List<PIEDevice> Open = new List<PIEDevice>();
-            public readonly List<byte[]> Written = new List<byte[]>();
         }
 
         private static readonly object Registry = new object();
         private static readonly List<Unit> Units = new List<Unit>();
-        private static int nextPath;
 
         // ---- this interface ---------------------------------------------------------------
 
@@ -76,24 +69,13 @@ namespace PIEHid32Net
             this.unit = unit;
         }
 
-        public string Path => unit.Path;
-        public int Vid => unit.Vid;
         public int Pid => unit.Pid;
         public int Version => unit.Version;
-        public int HidUsage => unit.HidUsage;
         public int HidUsagePage => unit.HidUsagePage;
         /// <summary>Input report length in bytes (reports given to the handler have this length).</summary>
         public int ReadLength => unit.ReadLength;
         /// <summary>Output report length in bytes (WriteData wants at least this many).</summary>
         public int WriteLength => unit.WriteLength;
-        public string ManufacturersString => unit.Manufacturer;
-        public string ProductString => unit.Product;
-
-        /// <summary>True while the device is plugged in (not detached).</summary>
-        public bool Connected
-        {
-            get { lock (Registry) return unit.Attached; }
-        }
 
         /// <summary>When true, a report equal to the one before it is dropped.</summary>
         public bool suppressDuplicateReports { get; set; }
@@ -118,17 +100,11 @@ namespace PIEHid32Net
         /// <summary>The attached P.I. Engineering devices: none unless a test attached some.</summary>
         public static PIEDevice[] EnumeratePIE()
         {
-            return EnumeratePIE(PIEVendorId);
-        }
-
-        /// <summary>The attached devices with this vendor id.</summary>
-        public static PIEDevice[] EnumeratePIE(int vid)
-        {
             var found = new List<PIEDevice>();
             lock (Registry)
             {
                 foreach (Unit u in Units)
-                    if (u.Attached && u.Vid == vid)
+                    if (u.Attached)
                         found.Add(new PIEDevice(u));
             }
             return found.ToArray();
@@ -141,23 +117,16 @@ namespace PIEHid32Net
         /// version 26628 (&amp;H6804).
         /// </summary>
         public static PIEDevice Attach(int pid = 1089, int version = 0x6804, int hidUsagePage = 0x0C,
-                                       int readLength = 33, int writeLength = 36, int vid = PIEVendorId,
-                                       int hidUsage = 1, string productString = "XK-80 HID",
-                                       string manufacturersString = "P. I. Engineering")
+                                       int readLength = 33, int writeLength = 36)
         {
             if (readLength < 0) throw new ArgumentOutOfRangeException(nameof(readLength));
             if (writeLength < 0) throw new ArgumentOutOfRangeException(nameof(writeLength));
             var u = new Unit
             {
-                Vid = vid, Pid = pid, Version = version, HidUsage = hidUsage, HidUsagePage = hidUsagePage,
+                Pid = pid, Version = version, HidUsagePage = hidUsagePage,
                 ReadLength = readLength, WriteLength = writeLength,
-                Manufacturer = manufacturersString ?? "", Product = productString ?? "",
             };
-            lock (Registry)
-            {
-                u.Path = @"\\?\hid#vid_" + vid.ToString("x4") + "&pid_" + pid.ToString("x4") + "#stand-in#" + (++nextPath);
-                Units.Add(u);
-            }
+            lock (Registry) Units.Add(u);
             return new PIEDevice(u);
         }
 
@@ -214,20 +183,6 @@ namespace PIEHid32Net
             foreach (PIEDevice d in open)
                 if (d.Receive(report)) taken++;
             return taken;
-        }
-
-        /// <summary>For tests: the reports written to the device so far (copies), oldest first.</summary>
-        public byte[][] WrittenReports
-        {
-            get
-            {
-                lock (Registry)
-                {
-                    var copy = new byte[unit.Written.Count][];
-                    for (int i = 0; i < copy.Length; i++) copy[i] = (byte[])unit.Written[i].Clone();
-                    return copy;
-                }
-            }
         }
 
         private bool Receive(byte[] report)
@@ -344,8 +299,8 @@ namespace PIEHid32Net
 
         /// <summary>
         /// Sends an output report: 0 when taken, 402 when the device takes none, 406 when the
-        /// interface isn't set up, 403 when wData is shorter than WriteLength. The device
-        /// records it (see <see cref="WrittenReports"/>) and never answers it.
+        /// interface isn't set up, 403 when wData is shorter than WriteLength, 408 when the device
+        /// is gone. The device never answers it.
         /// </summary>
         public int WriteData(byte[] wData)
         {
@@ -355,12 +310,9 @@ namespace PIEHid32Net
                 if (!connected) return 406;
             }
             if (wData == null || wData.Length < unit.WriteLength) return 403;
-            var copy = new byte[unit.WriteLength];
-            Array.Copy(wData, copy, copy.Length);
             lock (Registry)
             {
                 if (!unit.Attached) return 408;
-                unit.Written.Add(copy);
             }
             return 0;
         }
@@ -399,21 +351,6 @@ namespace PIEHid32Net
                     if (left <= 0) return 304;
                     Monitor.Wait(sync, left);
                 }
-            }
-        }
-
-        /// <summary>The newest buffered report (the buffer is left as it is): 0, 303, 311, or 504 when none is there.</summary>
-        public int ReadLast(byte[] data)
-        {
-            lock (sync)
-            {
-                if (!connected) return 303;
-                if (data == null || data.Length < unit.ReadLength) return 311;
-                if (ring.Count == 0) return 504;
-                byte[] last = null;
-                foreach (byte[] r in ring) last = r;
-                Array.Copy(last, data, last.Length);
-                return 0;
             }
         }
 
