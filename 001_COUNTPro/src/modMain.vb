@@ -115,7 +115,6 @@ Module modMain
     Public Const cEvalMode As Short = 2
 
     Public Enum eProgramRunMode As Short
-        Regular = 0
         DemoMode = cDemoMode
         Evaluation = cEvalMode
     End Enum
