@@ -127,6 +127,7 @@ Partial Public Class frmTurnCountPad2
     Private Sub btnSetCurPos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetCurPos.Click
         timUpdateVideo.Enabled = False
         SetCurPosition(txtSetCurPos.Text)
+        timUpdateVideo.Enabled = True
     End Sub
 
     Private Sub SetCurPosition(ByVal sTimeToSet As String)

@@ -269,4 +269,33 @@ Public Class TurnCountTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub SpeedPauseAndSeekActOnTheClockAndTheEndOfTheVideoEndsTheStudy()
+        Dim f = StartPad2(NewFolder(), 60, "7", "00", "00", "5")
+        Try
+            Assert.Equal("00:01:00", f.lblDuration.Text)
+            PlayTo(10)
+            Assert.Equal({"07:00:10", "10"}, {f.lblVideoTime.Text, CStr(f.sldrVideo.Value)})
+            ' + raises the rate by 0.5x: ten more seconds of wall time play fifteen of video.
+            Type(f, "+")
+            PlayTo(20)
+            Assert.Equal({"1.5x", "07:00:25"}, {f.txtPlaybackSpeed.Text, f.lblVideoTime.Text})
+            ' Space pauses: the clock stands still; after the seek, space plays on from there, slowed to 1x by -.
+            Type(f, " ")
+            PlayTo(30)
+            Assert.Equal("07:00:25", f.lblVideoTime.Text)
+            f.txtSetCurPos.Text = "07:00:40"
+            f.btnSetCurPos.PerformClick()
+            Assert.Equal(40, f.sldrVideo.Value)
+            Type(f, "- ")
+            PlayTo(38)
+            Assert.Equal("07:00:48", f.lblVideoTime.Text)
+            ' Within 3 seconds of the end the study stops.
+            PlayTo(48)
+            Assert.Equal({"Start", "PLAY", "True"}, {f.btnStartStudy.Text, f.btnPlayPause.Text, CStr(f.btnSave.Visible)})
+        Finally
+            CloseStudy(f)
+        End Try
+    End Sub
+
 End Class
