@@ -341,7 +341,7 @@ Partial Public Class frmGapStudyCP
 
         txtFileName.Text = modMain.SP.VideoFileFullPath
 
-        DateTimePicker1.Text = modMain.SP.StartDate
+        DateTimePicker1.Value = modMain.SP.StartDate
 
         modMain.gdOrigStartTime = modMain.SP.StartTime
 

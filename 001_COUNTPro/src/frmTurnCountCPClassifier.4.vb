@@ -261,7 +261,7 @@ Partial Public Class frmTurnCountCPClassifier
         FS.Dispose()
 
         txtFileName.Text = SP.VideoFileFullPath
-        DateTimePicker1.Text = SP.StartDate
+        DateTimePicker1.Value = SP.StartDate
         gdOrigStartTime = SP.StartTime
         txtStartHr.Text = fn2Places(CStr(DatePart(DateInterval.Hour, gdOrigStartTime)))
         txtStartMin.Text = fn2Places(CStr(DatePart(DateInterval.Minute, gdOrigStartTime)))

@@ -353,7 +353,7 @@ Partial Public Class frmTurnCountPad2
         FS.Dispose()
 
         txtFileName.Text = SP.VideoFileFullPath
-        DateTimePicker1.Text = SP.StartDate     ' Fill in Study Start Date
+        DateTimePicker1.Value = SP.StartDate     ' Fill in Study Start Date
         gdOrigStartTime = SP.StartTime     ' Save original start time
         txtStartHr.Text = DatePart("h", gdOrigStartTime)         ' Time val for the Hours textbox
         txtStartMin.Text = DatePart("n", gdOrigStartTime)   ' Time val for the Minutes textbox

@@ -515,7 +515,7 @@ Partial Public Class frmTurnCountPad3
         ' ------------------
         txtFileName.Text = SP.VideoFileFullPath                  ' Name of Video
 
-        DateTimePicker1.Text = SP.StartDate
+        DateTimePicker1.Value = SP.StartDate
 
         gdOrigStartTime = SP.StartTime
         txtStartHr.Text = DatePart("h", gdOrigStartTime)

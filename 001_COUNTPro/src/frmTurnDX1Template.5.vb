@@ -332,7 +332,7 @@ Partial Public Class frmTurnDX1Template
         vaFile.Dispose()
 
         txtFileName.Text = SP.VideoFileFullPath
-        DateTimePicker1.Text = SP.StartDate
+        DateTimePicker1.Value = SP.StartDate
         gdOrigStartTime = SP.StartTime
 
         txtStartHr.Text = DatePart("h", gdOrigStartTime)

@@ -17,6 +17,7 @@ Public Class ContinueAndReportTests
         If Not ChainInstalled Then Application.AddMessageFilter(New clsModalChain) : ChainInstalled = True
         Dim dir = NewFolder()
         SYS.PCTASFilePath = dir
+        SYS.TemplateFilePath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Templates") & Path.DirectorySeparatorChar
         SYS.SaveTempFileAfterInterval = False
         SYS.DataInputMode = cCOUNTpadInput
         SP = New StudyParameters
@@ -31,7 +32,7 @@ Public Class ContinueAndReportTests
     ''' </summary>
     Private Shared Sub WritePct(file As String, studyType As Integer, numBanks As Integer, rows As List(Of String()))
         Dim lines As New List(Of String) From {"1.2", fnPathName(file), "1", "site.avi", "1",
-            "06/15/26", "07:00:00", "7200", "1", "1", "07:10:00", CStr(studyType), "15", "8", "None",
+            "06/15/26", "07:00:00", "7200", "10", "1", "07:10:00", CStr(studyType), "15", "8", "None",
             "True", "True", "True", If(studyType = 22, "False", "True"), "False", "False", "False", "False",
             "False", "False", "False", "False", "False", "False", "False", "False",
             If(studyType = 22, "Gap Study", "Turn Count CountPad"), "False", "False", "False",
@@ -161,6 +162,86 @@ Public Class ContinueAndReportTests
             o.Dispose()
         End Try
         Assert.Equal({"8", "800"}, totals)
+    End Sub
+
+    ''' <summary>Closes the start screen that a closed study form opens, once its start-up checks have run.</summary>
+    Private Shared Function CloseStartScreen(d As Form) As Boolean
+        Dim start = TryCast(d, frmStartupCP)
+        If start Is Nothing Then Return True
+        If Not start.Timer1.Enabled Then start.Close()
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Picks the study in frmSelectStudy (shown as the start screen's Continue or Reports shows it,
+    ''' but not modally: a test can't unwind Mono's nested loops below a disposed modal form) and
+    ''' clicks Ok; answer(form) answers the forms that open from there, as Answering does.
+    ''' </summary>
+    Private Shared Sub SelectStudy(answer As Func(Of Form, Boolean))
+        Dim s = COUNTPro.My.MyProject.Forms.frmSelectStudy
+        s.Show()
+        Answering(Sub() s.btnOk.PerformClick(), answer)
+    End Sub
+
+    ''' <summary>
+    ''' Runs the click from the message loop: a modal chain opened inside the answering timer's tick
+    ''' would stop that timer (Mono runs no timer again while its tick is running).
+    ''' </summary>
+    Private Shared Function Later(f As Form, click As Action) As Boolean
+        f.Tag = "answered"
+        f.BeginInvoke(click)
+        Return False
+    End Function
+
+    <Fact>
+    Public Sub ContinueReopensASavedTurnStudyWithItsGrid()
+        Dim dir = Start(False)
+        WriteTurnStudy(dir & "site.pct")
+        Dim cells As String() = Nothing
+        SelectStudy(Function(f)
+                        Dim t = TryCast(f, frmTurnCountPad2)
+                        If t Is Nothing Then Return CloseStartScreen(f)
+                        If Not t.vaTurn2Data.Visible Then Return False
+                        ' Read on one tick, closed on the next: the form's own tick may still be running.
+                        If cells IsNot Nothing Then Return Later(f, AddressOf t.Close)
+                        Dim sh = t.vaTurn2Data_Sheet1
+                        cells = {sh.Cells(2, 0).Text, sh.Cells(5, 3).Text, sh.Cells(10, 22).Text, t.lblVideoTime.Text}
+                        Return False
+                    End Function)
+        ' Interval 07:15 cars SB Thru 80, 08:00 trucks NB Right 20; the video stands at 07:10:00.
+        Assert.Equal({"07:00", "80", "20", "07:10:00"}, cells)
+    End Sub
+
+    <Fact>
+    Public Sub ReportsOnASavedTurnStudyShowTheReportPagesAndWriteTheirPdf()
+        Dim dir = Start(True)
+        WriteTurnStudy(dir & "site.pct")
+        Dim pages = 0, kinds As String = Nothing
+        SelectStudy(Function(f)
+                        Dim o = TryCast(f, frmReportOptions)
+                        If o IsNot Nothing Then
+                            If Not o.btnGenerateReport.Visible Then Return False
+                            Return Later(f, Sub()
+                                                o.btnGenerateReport.PerformClick()
+                                                o.btnExit.PerformClick()
+                                            End Sub)
+                        End If
+                        Dim r = TryCast(f, frmReportTurn)
+                        If r Is Nothing Then Return CloseStartScreen(f)
+                        If Not r.frPreview.Visible Then Return False
+                        pages = r.C1PrintDocument1.PageCount
+                        kinds = String.Join(",", r.C1PrintDocument1.Body.Children.Cast(Of Object)().Select(Function(c) c.GetType().Name).Distinct())
+                        Return Later(f, Sub()
+                                            r.btnExportToPDF.PerformClick()
+                                            r.btnExit.PerformClick()
+                                        End Sub)
+                    End Function)
+        ' Cars, Trucks and All Vehicles tables, the totals and AM peak hour drawings, two volume plots.
+        Assert.Equal(7, pages)
+        Assert.Contains("RenderImage", kinds)
+        Dim pdf = Text.Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(dir & "site.pdf"))
+        Assert.StartsWith("%PDF", pdf)
+        Assert.Equal(pages, Text.RegularExpressions.Regex.Matches(pdf, "/Type\s*/Page\b(?!s)").Count)
     End Sub
 
 End Class
