@@ -56,6 +56,23 @@ Public Class ContinueAndReportTests
         WritePct(file, 2, 2, rows)
     End Sub
 
+    ''' <summary>
+    ''' A gap study where NB, EB and SB were counted (WB not): per interval a row for NB, EB, SB, WB.
+    ''' Vehicle counts (column 1): NB 1, EB 10, SB 100 in every interval.
+    ''' </summary>
+    Private Shared Function GapRows() As List(Of String())
+        Dim rows As New List(Of String())
+        For i = 0 To 7
+            For Each v In {"1", "10", "100", ""}
+                Dim r(17) As String
+                For c = 0 To 17 : r(c) = "" : Next
+                r(0) = v
+                rows.Add(r)
+            Next
+        Next
+        Return rows
+    End Function
+
     Private Shared Function Cell(sh As FarPoint.Win.Spread.SheetView, r As Integer, c As Integer) As String
         Return sh.Cells(r, c).Text
     End Function
@@ -127,18 +144,7 @@ Public Class ContinueAndReportTests
     <Fact>
     Public Sub GapReportTotalsEachPrintedApproachInItsOwnRow()
         Dim dir = Start(True)
-        ' NB, EB and SB were counted (WB not); per interval a row for NB, EB, SB, WB. Vehicle
-        ' counts (column 1): NB 1, EB 10, SB 100 in every interval.
-        Dim rows As New List(Of String())
-        For i = 0 To 7
-            For Each v In {"1", "10", "100", ""}
-                Dim r(17) As String
-                For c = 0 To 17 : r(c) = "" : Next
-                r(0) = v
-                rows.Add(r)
-            Next
-        Next
-        WritePct(dir & "site.pct", 22, 4, rows)
+        WritePct(dir & "site.pct", 22, 4, GapRows())
         Dim o = PreparedReportOptions(dir)
         Dim totals As New List(Of String)
         Try
@@ -182,16 +188,6 @@ Public Class ContinueAndReportTests
         s.Show()
         Answering(Sub() s.btnOk.PerformClick(), answer)
     End Sub
-
-    ''' <summary>
-    ''' Runs the click from the message loop: a modal chain opened inside the answering timer's tick
-    ''' would stop that timer (Mono runs no timer again while its tick is running).
-    ''' </summary>
-    Private Shared Function Later(f As Form, click As Action) As Boolean
-        f.Tag = "answered"
-        f.BeginInvoke(click)
-        Return False
-    End Function
 
     <Fact>
     Public Sub ContinueReopensASavedTurnStudyWithItsGrid()
@@ -242,6 +238,33 @@ Public Class ContinueAndReportTests
         Dim pdf = Text.Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(dir & "site.pdf"))
         Assert.StartsWith("%PDF", pdf)
         Assert.Equal(pages, Text.RegularExpressions.Regex.Matches(pdf, "/Type\s*/Page\b(?!s)").Count)
+    End Sub
+
+    <Fact>
+    Public Sub ContinueReopensASavedGapStudyBehindTheKeypadCheck()
+        Dim dir = Start(False)
+        WritePct(dir & "site.pct", 22, 4, GapRows())
+        Dim pad = PIEHid32Net.PIEDevice.Attach()
+        Dim cells As String() = Nothing
+        Try
+            SelectStudy(Function(f)
+                            Dim g = TryCast(f, frmGapStudyCP)
+                            If g Is Nothing Then Return CloseStartScreen(f)
+                            If Application.OpenForms.Count > 1 Then Return False
+                            ' Behind the keypad check, as the form goes on after it.
+                            If Not g.Timer1.Enabled AndAlso Not g.frStartTime.Visible Then
+                                g.Enumerate() : g.SetCallback() : g.Timer1.Enabled = True
+                            End If
+                            If Not g.vaGapData.Visible Then Return False
+                            If cells IsNot Nothing Then Return Later(f, AddressOf g.Close)
+                            Dim sh = g.vaGapData.ActiveSheet
+                            cells = {sh.Cells(4, 0).Text, sh.Cells(4, 1).Text, sh.Cells(5, 1).Text, sh.Cells(6, 1).Text}
+                            Return False
+                        End Function)
+        Finally
+            pad.Detach()
+        End Try
+        Assert.Equal({"07:00", "1", "10", "100"}, cells)
     End Sub
 
 End Class

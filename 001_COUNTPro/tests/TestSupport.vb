@@ -59,4 +59,14 @@ Module TestSupport
         Loop
     End Sub
 
+    ''' <summary>
+    ''' Runs the click from the message loop: a modal chain opened inside the answering timer's tick
+    ''' would stop that timer (Mono runs no timer again while its tick is running).
+    ''' </summary>
+    Function Later(f As Form, click As Action) As Boolean
+        f.Tag = "answered"
+        f.BeginInvoke(click)
+        Return False
+    End Function
+
 End Module

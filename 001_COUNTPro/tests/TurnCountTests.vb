@@ -191,19 +191,18 @@ Public Class TurnCountTests
             f.btnStartStudy.PerformClick()
             ' Behind the licence check: the test's own run mode.
             gProgramRunMode = 0
-            Dim work As New Timer With {.Interval = 200}
-            AddHandler work.Tick, Sub()
-                                      Dim ex = Application.OpenForms.OfType(Of frmExportTurnCountPad)().FirstOrDefault()
-                                      If ex Is Nothing OrElse ex.lblStatus.Text <> "Data ready for export." Then Return
-                                      work.Stop()
-                                      ex.txtExportHour.Text = "07:00"
-                                      ex.btnExportToExcel.PerformClick()
-                                      ex.btnExport2UTDF.PerformClick()
-                                      ex.btnExit.PerformClick()
-                                  End Sub
-            work.Start()
-            Answering(Sub() f.btnExport.PerformClick(), Function(d) Not TypeOf d Is frmExportTurnCountPad)
-            work.Dispose()
+            Answering(Sub() f.btnExport.PerformClick(),
+                      Function(d)
+                          Dim ex = TryCast(d, frmExportTurnCountPad)
+                          If ex Is Nothing Then Return True
+                          If ex.lblStatus.Text <> "Data ready for export." Then Return False
+                          Return Later(ex, Sub()
+                                               ex.txtExportHour.Text = "07:00"
+                                               ex.btnExportToExcel.PerformClick()
+                                               ex.btnExport2UTDF.PerformClick()
+                                               ex.btnExit.PerformClick()
+                                           End Sub)
+                      End Function)
         Finally
             CloseStudy(f)
         End Try
