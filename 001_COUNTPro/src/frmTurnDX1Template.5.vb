@@ -357,6 +357,8 @@ Partial Public Class frmTurnDX1Template
         lblCurrentTemplate.Text = SP.CurrentTemplate
         SYS.CurrentTemplateName = SP.CurrentTemplate
         SYS.DataInputMode = fnDataInputMode(SP.CurrentTemplate)
+        ' Keyboard mode reads its key table by this name (LoadTemplateParms).
+        If SYS.DataInputMode = cKeyboardInput Then SYS.CurrentKBAssigmentTable = SP.CurrentTemplate
 
         ' Template parameters are loaded only once; later loads reuse them.
         If TP.bParmsLoaded = False Then

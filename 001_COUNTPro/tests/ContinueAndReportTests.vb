@@ -30,12 +30,12 @@ Public Class ContinueAndReportTests
     ''' A .pct in the layout the study forms save (version 1.2): 8 intervals of 15 minutes from
     ''' 07:00, rows of 40 columns after NumBanks leading rows, each cell followed by a comma.
     ''' </summary>
-    Private Shared Sub WritePct(file As String, studyType As Integer, numBanks As Integer, rows As List(Of String()))
+    Private Shared Sub WritePct(file As String, studyType As Integer, numBanks As Integer, rows As List(Of String()), Optional template As String = "Turn Count CountPad")
         Dim lines As New List(Of String) From {"1.2", fnPathName(file), "1", "site.avi", "1",
             "06/15/26", "07:00:00", "7200", "10", "1", "07:10:00", CStr(studyType), "15", "8", "None",
             "True", "True", "True", If(studyType = 22, "False", "True"), "False", "False", "False", "False",
             "False", "False", "False", "False", "False", "False", "False", "False",
-            If(studyType = 22, "Gap Study", "Turn Count CountPad"), "False", "False", "False",
+            If(studyType = 22, "Gap Study", template), "False", "False", "False",
             "07:00:00", CStr(rows(0).Length + 1), CStr(8 * numBanks + numBanks), CStr(numBanks)}
         For Each r In rows
             lines.Add(String.Join("", r.Select(Function(v) v & ",")))
@@ -265,6 +265,37 @@ Public Class ContinueAndReportTests
             pad.Detach()
         End Try
         Assert.Equal({"07:00", "1", "10", "100"}, cells)
+    End Sub
+
+    <Fact>
+    Public Sub ContinueOfAKeyboardStudyCountsByItsOwnKeyTable()
+        Dim dir = Start(False)
+        Dim rows = Enumerable.Range(0, 32).Select(Function(i) Enumerable.Repeat("", 39).ToArray()).ToList()
+        WritePct(dir & "site.pct", 8, 4, rows, "Turn Count KBQuattro")
+        Dim typed = False, cells As String() = Nothing
+        Dim onKeyPress = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        SelectStudy(Function(f)
+                        Dim t = TryCast(f, frmTurnDX1Template)
+                        If t Is Nothing Then Return CloseStartScreen(f)
+                        If Not t.btnStartStudy.Visible OrElse t.Timer1.Enabled Then Return False
+                        If Not typed Then
+                            typed = True
+                            ' KBQuattro's ] is its Buses bank: SB Right once in Cars, once in Buses.
+                            t.BeginInvoke(Sub()
+                                              t.btnStartStudy.PerformClick()
+                                              For Each ch In "1]1"
+                                                  onKeyPress.Invoke(t, {New KeyPressEventArgs(ch)})
+                                              Next
+                                          End Sub)
+                            Return False
+                        End If
+                        If cells IsNot Nothing Then Return Later(f, AddressOf t.Close)
+                        Dim sh = t.vaTurn2Data_Sheet1
+                        cells = {t.lblCurrentTemplate.Text, sh.Cells(4, 1).Text, sh.Cells(6, 1).Text}
+                        Return False
+                    End Function)
+        ' Interval 07:00 (the video stands at 07:10): rows 4 to 7 are Cars, Trucks, Buses, Other.
+        Assert.Equal({"Turn Count KBQuattro", "1", "1"}, cells)
     End Sub
 
 End Class
