@@ -146,7 +146,7 @@ Public Class ContinueAndReportTests
         Dim dir = Start(True)
         WritePct(dir & "site.pct", 22, 4, GapRows())
         Dim o = PreparedReportOptions(dir)
-        Dim totals As New List(Of String)
+        Dim totals As New List(Of String), pages = 0
         Try
             o.chkEBPrint.Checked = False
             Answering(Sub() o.btnGenerateReport.PerformClick(),
@@ -161,13 +161,19 @@ Public Class ContinueAndReportTests
                                   totals.Add(tbl.Cells(r + 1, 1).Text)
                               End If
                           Next
-                          Return True
+                          pages = g.C1PrintDocument1.PageCount
+                          Return Later(g, Sub()
+                                              g.btnExportToPDF.PerformClick()
+                                              g.btnExit.PerformClick()
+                                          End Sub)
                       End Function)
         Finally
             o.Close()
             o.Dispose()
         End Try
         Assert.Equal({"8", "800"}, totals)
+        Dim pdf = Text.Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(dir & "site.pdf"))
+        Assert.Equal(pages, Text.RegularExpressions.Regex.Matches(pdf, "/Type\s*/Page\b(?!s)").Count)
     End Sub
 
     ''' <summary>Closes the start screen that a closed study form opens, once its start-up checks have run.</summary>
