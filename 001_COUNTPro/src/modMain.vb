@@ -587,7 +587,8 @@ Module modMain
                 SYS.StudyFilePath = My.Application.Info.DirectoryPath & "\Study Files\"
                 SYS.PetraProFilePath = My.Application.Info.DirectoryPath & "\Study Files\"
                 SYS.VideoFilePath = My.Application.Info.DirectoryPath & "\Videos\"
-                SYS.TemplateFilePath = My.Application.Info.DirectoryPath & "\Templates\"
+                ' The report hands this path to the native image loader, which reads no "\" here.
+                SYS.TemplateFilePath = IO.Path.Combine(My.Application.Info.DirectoryPath, "Templates") & IO.Path.DirectorySeparatorChar
             End If
             ' cXK80CPInput and cGenovationInput are both 4, so this default cannot be told apart
             ' from Genovation input.
