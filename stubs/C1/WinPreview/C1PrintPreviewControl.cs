@@ -1,11 +1,12 @@
+// C1.Win.C1Preview.C1PrintPreviewControl: a C1PreviewPane under toolbars (file, navigation, zoom, page layout, text).
 using System;
-using System.ComponentModel;
 using System.Drawing;
 using System.Drawing.Printing;
 using System.Globalization;
 using System.Windows.Forms;
-using C1.C1Preview;
 using C1.C1Preview.Export;
+using Mode = C1.Win.C1Preview.C1PreviewPane.MouseMode;
+using Fit = C1.Win.C1Preview.C1PreviewPane.FitMode;
 
 namespace C1.Win.C1Preview
 {
@@ -14,48 +15,26 @@ namespace C1.Win.C1Preview
     {
         internal ToolBarBase(string name)
         {
-            ToolStrip = new ToolStrip
-            {
-                Name = name,
-                Dock = DockStyle.None,
-                GripStyle = ToolStripGripStyle.Hidden,
-                AutoSize = true,
-                RenderMode = ToolStripRenderMode.System,
-            };
+            ToolStrip = new ToolStrip { Name = name, Dock = DockStyle.None, GripStyle = ToolStripGripStyle.Hidden, RenderMode = ToolStripRenderMode.System };
         }
 
         public ToolStrip ToolStrip { get; }
 
-        public bool Visible
-        {
-            get => ToolStrip.Visible;
-            set => ToolStrip.Visible = value;
-        }
-
-        internal static ToolStripButton Button(string name, string tip, Glyphs.Kind glyph)
-        {
-            return new ToolStripButton
-            {
-                Name = name,
-                ToolTipText = tip,
-                Image = Glyphs.Make(glyph),
-                DisplayStyle = ToolStripItemDisplayStyle.Image,
-                ImageScaling = ToolStripItemImageScaling.None,
-            };
-        }
+        internal static ToolStripButton Button(string name, string text, string tip) =>
+            new ToolStripButton(text) { Name = name, ToolTipText = tip, DisplayStyle = ToolStripItemDisplayStyle.Text };
     }
 
     public class FileToolBar : ToolBarBase
     {
         internal FileToolBar() : base("fileStrip")
         {
-            Open = Button("btnFileOpen", "Open (not available: documents are built by the program)", Glyphs.Kind.Open);
+            Open = Button("btnFileOpen", "Open", "Open (not available: documents are built by the program)");
             Open.Enabled = false;
-            Save = Button("btnFileSave", "Save as PDF or image", Glyphs.Kind.Save);
-            Print = Button("btnPrint", "Print", Glyphs.Kind.Print);
-            PageSetup = Button("btnPageSetup", "Page setup", Glyphs.Kind.PageSetup);
-            Reflow = Button("btnReflow", "Reflow", Glyphs.Kind.Reflow);
-            ToolStrip.Items.AddRange(new ToolStripItem[] { Open, Save, new ToolStripSeparator(), Print, PageSetup, Reflow });
+            Save = Button("btnFileSave", "Save", "Save as PDF");
+            Print = Button("btnPrint", "Print", "Print");
+            PageSetup = Button("btnPageSetup", "Setup", "Page setup");
+            Reflow = Button("btnReflow", "Reflow", "Reflow");
+            ToolStrip.Items.AddRange(new ToolStripItem[] { Open, Save, Print, PageSetup, Reflow });
         }
 
         public ToolStripButton Open { get; }
@@ -69,17 +48,15 @@ namespace C1.Win.C1Preview
     {
         internal NavigationToolBar() : base("navigationStrip")
         {
-            GoFirst = Button("btnGoFirst", "First page", Glyphs.Kind.First);
-            GoPrev = Button("btnGoPrev", "Previous page", Glyphs.Kind.Prev);
+            GoFirst = Button("btnGoFirst", "|<", "First page");
+            GoPrev = Button("btnGoPrev", "<", "Previous page");
             LblPage = new ToolStripLabel("Page") { Name = "lblPage" };
-            PageNo = new ToolStripTextBox { Name = "txtPageNo" };
-            PageNo.TextBox.MinimumSize = new Size(36, 0); // a width Mono's ToolStrip layout keeps
             LblOfPages = new ToolStripLabel("of 0") { Name = "lblOfPages" };
-            GoNext = Button("btnGoNext", "Next page", Glyphs.Kind.Next);
-            GoLast = Button("btnGoLast", "Last page", Glyphs.Kind.Last);
-            HistoryPrev = Button("btnHistoryPrev", "Back", Glyphs.Kind.HistoryPrev);
-            HistoryNext = Button("btnHistoryNext", "Forward", Glyphs.Kind.HistoryNext);
-            ToolStrip.Items.AddRange(new ToolStripItem[] { GoFirst, GoPrev, LblPage, PageNo, LblOfPages, GoNext, GoLast, new ToolStripSeparator(), HistoryPrev, HistoryNext });
+            GoNext = Button("btnGoNext", ">", "Next page");
+            GoLast = Button("btnGoLast", ">|", "Last page");
+            HistoryPrev = Button("btnHistoryPrev", "Back", "Back");
+            HistoryNext = Button("btnHistoryNext", "Fwd", "Forward");
+            ToolStrip.Items.AddRange(new ToolStripItem[] { GoFirst, GoPrev, LblPage, LblOfPages, GoNext, GoLast, HistoryPrev, HistoryNext });
         }
 
         public ToolStripButton GoFirst { get; }
@@ -88,8 +65,9 @@ namespace C1.Win.C1Preview
         public ToolStripButton GoLast { get; }
         public ToolStripButton HistoryPrev { get; }
         public ToolStripButton HistoryNext { get; }
+        /// <summary>"Page n": the current page.</summary>
         public ToolStripLabel LblPage { get; }
-        public ToolStripTextBox PageNo { get; }
+        /// <summary>"of n": the page count.</summary>
         public ToolStripLabel LblOfPages { get; }
     }
 
@@ -97,10 +75,10 @@ namespace C1.Win.C1Preview
     {
         internal PageToolBar() : base("pageStrip")
         {
-            Single = Button("btnPageSingle", "Single page", Glyphs.Kind.Single);
-            Continuous = Button("btnPageContinuous", "Continuous", Glyphs.Kind.Continuous);
-            Facing = Button("btnPageFacing", "Facing pages", Glyphs.Kind.Facing);
-            FacingContinuous = Button("btnPageFacingContinuous", "Facing pages, continuous", Glyphs.Kind.FacingContinuous);
+            Single = Button("btnPageSingle", "1", "Single page");
+            Continuous = Button("btnPageContinuous", "1+", "Continuous");
+            Facing = Button("btnPageFacing", "2", "Facing pages");
+            FacingContinuous = Button("btnPageFacingContinuous", "2+", "Facing pages, continuous");
             ToolStrip.Items.AddRange(new ToolStripItem[] { Single, Continuous, Facing, FacingContinuous });
         }
 
@@ -114,9 +92,9 @@ namespace C1.Win.C1Preview
     {
         internal TextToolBar() : base("textStrip")
         {
-            Hand = Button("btnHandTool", "Hand tool: drag to scroll", Glyphs.Kind.Hand);
-            SelectText = Button("btnSelectTextTool", "Text tool: click a line to copy it", Glyphs.Kind.SelectText);
-            Find = Button("btnFind", "Find text", Glyphs.Kind.Find);
+            Hand = Button("btnHandTool", "Hand", "Hand tool: drag to scroll");
+            SelectText = Button("btnSelectTextTool", "Text", "Text tool: click a line to copy it");
+            Find = Button("btnFind", "Find", "Find text");
             ToolStrip.Items.AddRange(new ToolStripItem[] { Hand, SelectText, Find });
         }
 
@@ -129,16 +107,14 @@ namespace C1.Win.C1Preview
     {
         internal ZoomToolBar() : base("zoomStrip")
         {
-            ZoomInTool = new ToolStripMenuItem("Zoom in tool") { Name = "itemZoomInTool", Image = Glyphs.Make(Glyphs.Kind.ZoomIn) };
-            ZoomOutTool = new ToolStripMenuItem("Zoom out tool") { Name = "itemZoomOutTool", Image = Glyphs.Make(Glyphs.Kind.ZoomOut) };
-            ZoomTool = new ToolStripDropDownButton { Name = "btnZoomTool", ToolTipText = "Zoom tool: click the page", Image = Glyphs.Make(Glyphs.Kind.Zoom), DisplayStyle = ToolStripItemDisplayStyle.Image };
+            ZoomInTool = new ToolStripMenuItem("Zoom in tool") { Name = "itemZoomInTool" };
+            ZoomOutTool = new ToolStripMenuItem("Zoom out tool") { Name = "itemZoomOutTool" };
+            ZoomTool = new ToolStripDropDownButton("Zoom") { Name = "btnZoomTool", ToolTipText = "Zoom tool: click the page" };
             ZoomTool.DropDownItems.AddRange(new ToolStripItem[] { ZoomInTool, ZoomOutTool });
-            ZoomOut = Button("btnZoomOut", "Zoom out", Glyphs.Kind.ZoomOut);
-            ZoomFactor = new ToolStripTextBox { Name = "txtZoomFactor" };
-            ZoomFactor.TextBox.MinimumSize = new Size(48, 0);
-            DropZoomFactor = new ToolStripDropDownButton { Name = "dropZoomFactor", ToolTipText = "Zoom", DisplayStyle = ToolStripItemDisplayStyle.None };
-            ZoomIn = Button("btnZoomIn", "Zoom in", Glyphs.Kind.ZoomIn);
-            ToolStrip.Items.AddRange(new ToolStripItem[] { ZoomTool, ZoomOut, ZoomFactor, DropZoomFactor, ZoomIn });
+            ZoomOut = Button("btnZoomOut", "-", "Zoom out");
+            DropZoomFactor = new ToolStripDropDownButton("100%") { Name = "dropZoomFactor", ToolTipText = "Zoom" };
+            ZoomIn = Button("btnZoomIn", "+", "Zoom in");
+            ToolStrip.Items.AddRange(new ToolStripItem[] { ZoomTool, ZoomOut, DropZoomFactor, ZoomIn });
         }
 
         public ToolStripDropDownButton ZoomTool { get; }
@@ -146,98 +122,54 @@ namespace C1.Win.C1Preview
         public ToolStripMenuItem ZoomOutTool { get; }
         public ToolStripButton ZoomIn { get; }
         public ToolStripButton ZoomOut { get; }
-        public ToolStripTextBox ZoomFactor { get; }
+        /// <summary>Shows the zoom; its menu picks a zoom or a fit.</summary>
         public ToolStripDropDownButton DropZoomFactor { get; }
     }
 
     public class PreviewToolBars
     {
-        internal PreviewToolBars()
-        {
-            File = new FileToolBar();
-            Navigation = new NavigationToolBar();
-            Zoom = new ZoomToolBar();
-            Page = new PageToolBar();
-            Text = new TextToolBar();
-        }
-
-        public FileToolBar File { get; }
-        public NavigationToolBar Navigation { get; }
-        public ZoomToolBar Zoom { get; }
-        public PageToolBar Page { get; }
-        public TextToolBar Text { get; }
+        public FileToolBar File { get; } = new FileToolBar();
+        public NavigationToolBar Navigation { get; } = new NavigationToolBar();
+        public ZoomToolBar Zoom { get; } = new ZoomToolBar();
+        public PageToolBar Page { get; } = new PageToolBar();
+        public TextToolBar Text { get; } = new TextToolBar();
 
         internal ToolBarBase[] All => new ToolBarBase[] { File, Navigation, Zoom, Page, Text };
     }
 
-    /// <summary>
-    /// A preview of a C1PrintDocument: the toolbars (file, navigation, zoom, page layout, text)
-    /// above a <see cref="C1PreviewPane"/>.
-    /// </summary>
-    public class C1PrintPreviewControl : Panel, ISupportInitialize
+    /// <summary>A preview of a C1PrintDocument: the toolbars above a <see cref="C1PreviewPane"/>.</summary>
+    public class C1PrintPreviewControl : Panel
     {
-        private readonly Panel _strips;
-        private int _initCount;
         private static readonly int[] ZoomSteps = { 10, 25, 50, 75, 100, 125, 150, 200, 300, 400, 800 };
+        private readonly Panel _strips = new Panel { Dock = DockStyle.Top, Height = 27, Name = "toolStripsPanel" };
 
         public C1PrintPreviewControl()
         {
-            ToolBars = new PreviewToolBars();
-            PreviewPane = new C1PreviewPane { Dock = DockStyle.Fill, Name = "previewPane" };
-            _strips = new Panel { Dock = DockStyle.Top, Height = 27, Name = "toolStripsPanel" };
             foreach (var tb in ToolBars.All) _strips.Controls.Add(tb.ToolStrip);
             _strips.Layout += (s, e) => LayoutStrips();
+            PreviewPane.Dock = DockStyle.Fill;
             Controls.Add(PreviewPane);
             Controls.Add(_strips);
             Wire();
             UpdateState();
         }
 
-        public C1PreviewPane PreviewPane { get; }
-        public PreviewToolBars ToolBars { get; }
+        public C1PreviewPane PreviewPane { get; } = new C1PreviewPane { Name = "previewPane" };
+        public PreviewToolBars ToolBars { get; } = new PreviewToolBars();
 
-        /// <summary>The document shown (same as PreviewPane.Document).</summary>
-        [DefaultValue(null)]
-        public object Document
-        {
-            get => PreviewPane.Document;
-            set => PreviewPane.Document = value;
-        }
-
-        private C1PrintDocument Doc => PreviewPane.Document as C1PrintDocument;
-
-        public void BeginInit()
-        {
-            _initCount++;
-            PreviewPane.BeginInit();
-        }
-
-        public void EndInit()
-        {
-            if (_initCount > 0) _initCount--;
-            PreviewPane.EndInit();
-            if (_initCount == 0) { EnsureZoomItems(); UpdateState(); }
-        }
-
+        /// <summary>The strips side by side, in the order of ToolBars.All, on as many rows as the width needs.</summary>
         private void LayoutStrips()
         {
-            int x = 0, h = 0;
+            int x = 0, y = 0, h = 0;
             foreach (var tb in ToolBars.All)
             {
                 var ts = tb.ToolStrip;
-                if (!ts.Visible) continue;
-                ts.Location = new Point(x, 0);
+                if (x > 0 && x + ts.Width > _strips.ClientSize.Width) { x = 0; y += h; h = 0; }
+                ts.Location = new Point(x, y);
                 x += ts.Width + 2;
                 h = Math.Max(h, ts.Height);
             }
-            if (h > 0 && _strips.Height != h + 2) _strips.Height = h + 2;
-        }
-
-        private void EnsureZoomItems()
-        {
-            var z = ToolBars.Zoom;
-            if (!z.ZoomTool.DropDownItems.Contains(z.ZoomInTool)) z.ZoomTool.DropDownItems.Add(z.ZoomInTool);
-            if (!z.ZoomTool.DropDownItems.Contains(z.ZoomOutTool)) z.ZoomTool.DropDownItems.Add(z.ZoomOutTool);
+            if (h > 0 && _strips.Height != y + h + 2) _strips.Height = y + h + 2;
         }
 
         private void Wire()
@@ -252,136 +184,83 @@ namespace C1.Win.C1Preview
             f.Save.Click += (s, e) => SaveAs();
             f.Print.Click += (s, e) => PrintDoc();
             f.PageSetup.Click += (s, e) => PageSetup();
-            f.Reflow.Click += (s, e) => Doc?.Reflow();
+            f.Reflow.Click += (s, e) => pane.Doc?.Reflow();
 
-            n.GoFirst.Click += (s, e) => pane.GoFirst();
-            n.GoPrev.Click += (s, e) => pane.GoPrev();
-            n.GoNext.Click += (s, e) => pane.GoNext();
-            n.GoLast.Click += (s, e) => pane.GoLast();
-            n.HistoryPrev.Click += (s, e) => pane.HistoryPrev();
-            n.HistoryNext.Click += (s, e) => pane.HistoryNext();
-            n.PageNo.KeyDown += (s, e) =>
-            {
-                if (e.KeyCode != Keys.Enter) return;
-                int no;
-                if (int.TryParse(n.PageNo.Text.Trim(), out no)) pane.GoToPage(no - 1);
-                UpdateState();
-                e.Handled = true;
-            };
+            n.GoFirst.Click += (s, e) => pane.GoToPage(0);
+            n.GoPrev.Click += (s, e) => pane.GoToPage(pane.CurrentPage - (pane.Continuous ? 1 : pane.PerRow));
+            n.GoNext.Click += (s, e) => pane.GoToPage(pane.CurrentPage + (pane.Continuous ? 1 : pane.PerRow));
+            n.GoLast.Click += (s, e) => pane.GoToPage(pane.PageCount - 1);
+            n.HistoryPrev.Click += (s, e) => pane.GoHistory(-1);
+            n.HistoryNext.Click += (s, e) => pane.GoHistory(+1);
 
-            z.ZoomIn.Click += (s, e) => pane.ZoomFactor = NextZoom(pane.EffectiveZoom, +1);
-            z.ZoomOut.Click += (s, e) => pane.ZoomFactor = NextZoom(pane.EffectiveZoom, -1);
-            z.ZoomInTool.Click += (s, e) => pane.MouseMode = MouseModeEnum.ZoomIn;
-            z.ZoomOutTool.Click += (s, e) => pane.MouseMode = MouseModeEnum.ZoomOut;
+            z.ZoomIn.Click += (s, e) => pane.Zoom = NextZoom(pane.Zoom, +1);
+            z.ZoomOut.Click += (s, e) => pane.Zoom = NextZoom(pane.Zoom, -1);
+            z.ZoomInTool.Click += (s, e) => pane.Mode = Mode.ZoomIn;
+            z.ZoomOutTool.Click += (s, e) => pane.Mode = Mode.ZoomOut;
             foreach (int pct in ZoomSteps)
-            {
-                int v = pct;
-                z.DropZoomFactor.DropDownItems.Add(new ToolStripMenuItem(v + "%", null, (s, e) => pane.ZoomFactor = v / 100.0));
-            }
-            z.DropZoomFactor.DropDownItems.Add(new ToolStripSeparator());
-            z.DropZoomFactor.DropDownItems.Add(new ToolStripMenuItem("Actual size", null, (s, e) => pane.ZoomMode = ZoomModeEnum.ActualSize));
-            z.DropZoomFactor.DropDownItems.Add(new ToolStripMenuItem("Page width", null, (s, e) => pane.ZoomMode = ZoomModeEnum.PageWidth));
-            z.DropZoomFactor.DropDownItems.Add(new ToolStripMenuItem("Whole page", null, (s, e) => pane.ZoomMode = ZoomModeEnum.WholePage));
-            z.ZoomFactor.KeyDown += (s, e) =>
-            {
-                if (e.KeyCode != Keys.Enter) return;
-                double v;
-                string txt = z.ZoomFactor.Text.Replace("%", "").Trim();
-                if (double.TryParse(txt, NumberStyles.Float, CultureInfo.CurrentCulture, out v) && v > 0) pane.ZoomFactor = v / 100.0;
-                UpdateState();
-                e.Handled = true;
-            };
+                z.DropZoomFactor.DropDownItems.Add(new ToolStripMenuItem(pct + "%", null, (s, e) => pane.Zoom = pct / 100.0));
+            z.DropZoomFactor.DropDownItems.Add(new ToolStripMenuItem("Page width", null, (s, e) => pane.SetFit(Fit.PageWidth)));
+            z.DropZoomFactor.DropDownItems.Add(new ToolStripMenuItem("Whole page", null, (s, e) => pane.SetFit(Fit.WholePage)));
 
-            p.Single.Click += (s, e) => pane.PagesLayout = PagesLayoutEnum.SinglePage;
-            p.Continuous.Click += (s, e) => pane.PagesLayout = PagesLayoutEnum.Continuous;
-            p.Facing.Click += (s, e) => pane.PagesLayout = PagesLayoutEnum.TwoUp;
-            p.FacingContinuous.Click += (s, e) => pane.PagesLayout = PagesLayoutEnum.TwoUpContinuous;
+            p.Single.Click += (s, e) => pane.SetLayout(1, false);
+            p.Continuous.Click += (s, e) => pane.SetLayout(1, true);
+            p.Facing.Click += (s, e) => pane.SetLayout(2, false);
+            p.FacingContinuous.Click += (s, e) => pane.SetLayout(2, true);
 
-            t.Hand.Click += (s, e) => pane.MouseMode = MouseModeEnum.Hand;
-            t.SelectText.Click += (s, e) => pane.MouseMode = MouseModeEnum.SelectText;
+            t.Hand.Click += (s, e) => pane.Mode = Mode.Hand;
+            t.SelectText.Click += (s, e) => pane.Mode = Mode.SelectText;
             t.Find.Click += (s, e) => FindText();
 
-            pane.PageChanged += (s, e) => UpdateState();
-            pane.ZoomChanged += (s, e) => UpdateState();
-            pane.ViewChanged += (s, e) => UpdateState();
-            pane.DocumentPagesChanged += (s, e) => UpdateState();
-            pane.Resize += (s, e) => UpdateZoomText();
+            pane.StateChanged += (s, e) => UpdateState();
         }
 
+        /// <summary>The next zoom step above (dir = +1) or below (-1) the current zoom.</summary>
         private static double NextZoom(double current, int dir)
         {
             int pct = (int)Math.Round(current * 100);
-            if (dir > 0)
-            {
-                foreach (int s in ZoomSteps) if (s > pct) return s / 100.0;
-                return ZoomSteps[ZoomSteps.Length - 1] / 100.0;
-            }
-            for (int i = ZoomSteps.Length - 1; i >= 0; i--) if (ZoomSteps[i] < pct) return ZoomSteps[i] / 100.0;
-            return ZoomSteps[0] / 100.0;
-        }
-
-        private void UpdateZoomText()
-        {
-            SetBoxText(ToolBars.Zoom.ZoomFactor, Math.Round(PreviewPane.EffectiveZoom * 100) + "%");
-        }
-
-        private static void SetBoxText(ToolStripTextBox box, string text)
-        {
-            if (box.Text == text) return;
-            box.Text = text;
-            // Keep the start of the text in view (Mono's TextBox may leave it scrolled).
-            box.TextBox.SelectionStart = 0;
-            box.TextBox.SelectionLength = 0;
+            int i = dir > 0 ? Array.FindIndex(ZoomSteps, s => s > pct) : Array.FindLastIndex(ZoomSteps, s => s < pct);
+            return ZoomSteps[i >= 0 ? i : dir > 0 ? ZoomSteps.Length - 1 : 0] / 100.0;
         }
 
         private void UpdateState()
         {
             var pane = PreviewPane;
             var n = ToolBars.Navigation;
-            int count = pane.PageCount;
-            int cur = pane.StartPageIndex;
+            int count = pane.PageCount, cur = pane.CurrentPage;
             bool has = count > 0;
-            SetBoxText(n.PageNo, has ? (cur + 1).ToString(CultureInfo.InvariantCulture) : "");
+            n.LblPage.Text = has ? "Page " + (cur + 1) : "Page";
             n.LblOfPages.Text = "of " + count;
             n.GoFirst.Enabled = n.GoPrev.Enabled = has && cur > 0;
             n.GoNext.Enabled = n.GoLast.Enabled = has && cur < count - 1;
-            n.HistoryPrev.Enabled = pane.CanGoHistoryPrev;
-            n.HistoryNext.Enabled = pane.CanGoHistoryNext;
+            n.HistoryPrev.Enabled = pane.CanGoBack;
+            n.HistoryNext.Enabled = pane.CanGoForward;
             var f = ToolBars.File;
-            f.Save.Enabled = f.Print.Enabled = has;
-            f.Reflow.Enabled = f.PageSetup.Enabled = Doc != null;
+            var pdf = pane.ExportOptions.Pdf;
+            f.Save.Enabled = has && (pdf == null || pdf.Enabled);
+            f.Print.Enabled = has;
+            f.Reflow.Enabled = f.PageSetup.Enabled = pane.Doc != null;
             var p = ToolBars.Page;
-            p.Single.Checked = pane.PagesLayout == PagesLayoutEnum.SinglePage;
-            p.Continuous.Checked = pane.PagesLayout == PagesLayoutEnum.Continuous;
-            p.Facing.Checked = pane.PagesLayout == PagesLayoutEnum.TwoUp;
-            p.FacingContinuous.Checked = pane.PagesLayout == PagesLayoutEnum.TwoUpContinuous;
-            var t = ToolBars.Text;
-            t.Hand.Checked = pane.MouseMode == MouseModeEnum.Hand;
-            t.SelectText.Checked = pane.MouseMode == MouseModeEnum.SelectText;
+            p.Single.Checked = pane.PerRow == 1 && !pane.Continuous;
+            p.Continuous.Checked = pane.PerRow == 1 && pane.Continuous;
+            p.Facing.Checked = pane.PerRow == 2 && !pane.Continuous;
+            p.FacingContinuous.Checked = pane.PerRow == 2 && pane.Continuous;
+            ToolBars.Text.Hand.Checked = pane.Mode == Mode.Hand;
+            ToolBars.Text.SelectText.Checked = pane.Mode == Mode.SelectText;
             var z = ToolBars.Zoom;
-            z.ZoomInTool.Checked = pane.MouseMode == MouseModeEnum.ZoomIn;
-            z.ZoomOutTool.Checked = pane.MouseMode == MouseModeEnum.ZoomOut;
-            UpdateZoomText();
+            z.ZoomInTool.Checked = pane.Mode == Mode.ZoomIn;
+            z.ZoomOutTool.Checked = pane.Mode == Mode.ZoomOut;
+            z.DropZoomFactor.Text = Math.Round(pane.Zoom * 100) + "%";
         }
 
         private void SaveAs()
         {
-            var doc = Doc;
-            if (doc == null) return;
-            using (var dlg = new SaveFileDialog())
+            using (var dlg = new SaveFileDialog { Filter = "PDF files (*.pdf)|*.pdf", DefaultExt = "pdf", AddExtension = true, OverwritePrompt = true })
             {
-                dlg.Filter = "PDF files (*.pdf)|*.pdf|PNG images (*.png)|*.png|JPEG images (*.jpg)|*.jpg";
-                dlg.DefaultExt = "pdf";
-                dlg.AddExtension = true;
-                dlg.OverwritePrompt = true;
                 if (dlg.ShowDialog(FindForm()) != DialogResult.OK) return;
                 try
                 {
-                    var ex = Exporter.ForFile(dlg.FileName);
-                    ex.Document = doc;
-                    ex.Export(dlg.FileName);
-                    var opt = PreviewPane.ExportOptions[ex is PdfExporter ? "Pdf" : "Image"];
-                    if (opt != null && opt.Preview)
+                    new PdfExporter { Document = PreviewPane.Doc }.Export(dlg.FileName);
+                    if (PreviewPane.ExportOptions.Pdf?.Preview == true)
                         try { System.Diagnostics.Process.Start(dlg.FileName); } catch { }
                 }
                 catch (Exception e)
@@ -393,19 +272,11 @@ namespace C1.Win.C1Preview
 
         private void PrintDoc()
         {
-            var doc = Doc;
-            if (doc == null) return;
             try
             {
-                using (var pd = doc.CreatePrintDocument())
-                using (var dlg = new PrintDialog { Document = pd, AllowSomePages = true, UseEXDialog = true })
-                {
-                    dlg.PrinterSettings.MinimumPage = 1;
-                    dlg.PrinterSettings.MaximumPage = Math.Max(1, doc.PageCount);
-                    dlg.PrinterSettings.FromPage = 1;
-                    dlg.PrinterSettings.ToPage = Math.Max(1, doc.PageCount);
+                using (var pd = PreviewPane.Doc.CreatePrintDocument())
+                using (var dlg = new PrintDialog { Document = pd, UseEXDialog = true })
                     if (dlg.ShowDialog(FindForm()) == DialogResult.OK) pd.Print();
-                }
             }
             catch (Exception e)
             {
@@ -413,17 +284,26 @@ namespace C1.Win.C1Preview
             }
         }
 
+        /// <summary>Orientation and margins through the page setup dialog (margins in hundredths of an inch); the document is laid out anew.</summary>
         private void PageSetup()
         {
-            var doc = Doc;
-            if (doc == null) return;
+            var doc = PreviewPane.Doc;
+            var ps = doc.PageLayout.PageSettings;
+            var du = doc.DefaultUnit;
+            Func<global::C1.C1Preview.Unit, int> hs = u => (int)Math.Round(u.ToPoints(du) / 0.72);
             try
             {
-                var ps = doc.PageLayout.PageSettings.ToPageSettings();
-                using (var dlg = new PageSetupDialog { PageSettings = ps, EnableMetric = false })
+                var setup = new PageSettings { Landscape = ps.Landscape, Margins = new Margins(hs(ps.LeftMargin), hs(ps.RightMargin), hs(ps.TopMargin), hs(ps.BottomMargin)) };
+                using (var dlg = new PageSetupDialog { PageSettings = setup, EnableMetric = false })
                 {
                     if (dlg.ShowDialog(FindForm()) != DialogResult.OK) return;
-                    doc.PageLayout.PageSettings.AssignFrom(dlg.PageSettings);
+                    var m = dlg.PageSettings.Margins;
+                    ps.Landscape = dlg.PageSettings.Landscape;
+                    Func<int, string> inch = v => (v / 100.0).ToString(CultureInfo.InvariantCulture) + "in";
+                    ps.LeftMargin = inch(m.Left);
+                    ps.RightMargin = inch(m.Right);
+                    ps.TopMargin = inch(m.Top);
+                    ps.BottomMargin = inch(m.Bottom);
                     doc.Reflow();
                 }
             }
@@ -435,16 +315,7 @@ namespace C1.Win.C1Preview
 
         private void FindText()
         {
-            using (var form = new Form
-            {
-                Text = "Find",
-                FormBorderStyle = FormBorderStyle.FixedDialog,
-                MinimizeBox = false,
-                MaximizeBox = false,
-                ShowInTaskbar = false,
-                StartPosition = FormStartPosition.CenterParent,
-                ClientSize = new Size(330, 70),
-            })
+            using (var form = new Form { Text = "Find", FormBorderStyle = FormBorderStyle.FixedDialog, MinimizeBox = false, MaximizeBox = false, ShowInTaskbar = false, StartPosition = FormStartPosition.CenterParent, ClientSize = new Size(330, 70) })
             {
                 var box = new TextBox { Location = new Point(10, 10), Width = 220 };
                 var caseBox = new CheckBox { Text = "Match case", Location = new Point(10, 40), AutoSize = true };
