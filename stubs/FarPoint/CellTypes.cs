@@ -4,72 +4,35 @@ using System.Globalization;
 
 namespace FarPoint.Win.Spread.CellType
 {
-    public interface ICellType
-    {
-        /// <summary>The shown text of a value.</summary>
-        string Format(object value);
-        /// <summary>The value that typed text stands for.</summary>
-        object Parse(string text);
-    }
-
-    [Serializable]
-    public abstract class BaseCellType : ICellType, ICloneable
-    {
-        public virtual string Format(object value) { return ValueText.General(value); }
-        public virtual object Parse(string text) { return ValueText.ParseGeneral(text); }
-        public virtual object Clone() { return MemberwiseClone(); }
-        public object Tag { get; set; }
-    }
-
-    /// <summary>Base of the editable cell types; WordWrap wraps the shown text in the cell.</summary>
-    [Serializable]
-    public abstract class EditBaseCellType : BaseCellType
+    /// <summary>Base of the cell types; WordWrap (or Multiline) wraps the shown text in the cell.</summary>
+    public abstract class EditBaseCellType
     {
         public bool WordWrap { get; set; }
         public bool Multiline { get; set; }
-        public int MaxLength { get; set; } = 255;
-        public bool ReadOnly { get; set; }
-        public string NullDisplay { get; set; }
+
+        /// <summary>The shown text of a value.</summary>
+        internal virtual string Format(object value) { return ValueText.General(value); }
+        /// <summary>The value that typed text stands for: text cells keep it as a string.</summary>
+        internal virtual object Parse(string text) { return string.IsNullOrEmpty(text) ? null : text; }
     }
 
-    /// <summary>No fixed type: numbers typed as text become numbers.</summary>
-    [Serializable]
-    public class GeneralCellType : EditBaseCellType { }
+    public class TextCellType : EditBaseCellType { }
 
-    /// <summary>Text cells keep what is typed as a string.</summary>
-    [Serializable]
-    public class TextCellType : EditBaseCellType
-    {
-        public char PasswordChar { get; set; }
-        public override object Parse(string text) { return string.IsNullOrEmpty(text) ? null : text; }
-    }
-
-    [Serializable]
-    public class RichTextCellType : EditBaseCellType
-    {
-        public override object Parse(string text) { return string.IsNullOrEmpty(text) ? null : text; }
-    }
+    public class RichTextCellType : EditBaseCellType { }
 
     /// <summary>Numbers shown with DecimalPlaces decimals (default 2).</summary>
-    [Serializable]
     public class NumberCellType : EditBaseCellType
     {
         public int DecimalPlaces { get; set; } = 2;
-        public bool ShowSeparator { get; set; }
-        public double MinimumValue { get; set; } = -99999999999999.0;
-        public double MaximumValue { get; set; } = 99999999999999.0;
-        public bool FixedPoint { get; set; } = true;
 
-        public override string Format(object value)
+        internal override string Format(object value)
         {
-            if (value == null || value is DBNull) return "";
             double d;
             if (!ValueText.TryNumber(value, out d)) return ValueText.General(value);
-            string fmt = (ShowSeparator ? "N" : "F") + Math.Max(0, Math.Min(15, DecimalPlaces)).ToString(CultureInfo.InvariantCulture);
-            return d.ToString(fmt, CultureInfo.CurrentCulture);
+            return d.ToString("F" + Math.Max(0, Math.Min(15, DecimalPlaces)).ToString(CultureInfo.InvariantCulture), CultureInfo.CurrentCulture);
         }
 
-        public override object Parse(string text)
+        internal override object Parse(string text)
         {
             if (string.IsNullOrEmpty(text)) return null;
             double d;
@@ -83,10 +46,8 @@ namespace FarPoint.Win.Spread.CellType
     {
         public static string General(object value)
         {
-            if (value == null || value is DBNull) return "";
+            if (value == null) return "";
             if (value is string s) return s;
-            if (value is double d) return d.ToString(CultureInfo.CurrentCulture);
-            if (value is float f) return f.ToString(CultureInfo.CurrentCulture);
             if (value is IFormattable fm) return fm.ToString(null, CultureInfo.CurrentCulture);
             return value.ToString();
         }
@@ -100,7 +61,6 @@ namespace FarPoint.Win.Spread.CellType
         public static bool TryNumber(object value, out double d)
         {
             d = 0;
-            if (value == null) return false;
             if (IsNumber(value)) { d = Convert.ToDouble(value, CultureInfo.InvariantCulture); return true; }
             if (value is string s) return TryRoundTripNumber(s, out d) || double.TryParse(s, NumberStyles.Float, CultureInfo.CurrentCulture, out d);
             return false;
@@ -118,7 +78,7 @@ namespace FarPoint.Win.Spread.CellType
             return d.ToString(CultureInfo.CurrentCulture) == s;
         }
 
-        /// <summary>General cells: a number typed as text becomes a Double, other text stays a string.</summary>
+        /// <summary>Cells without a cell type: a number typed as text becomes a Double, other text stays a string.</summary>
         public static object ParseGeneral(string text)
         {
             if (string.IsNullOrEmpty(text)) return null;

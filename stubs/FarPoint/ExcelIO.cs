@@ -19,19 +19,15 @@ namespace FarPoint.Win.Spread
         /// <summary>Writes every sheet to an .xls file; headers only as asked (None: data only). False if it fails.</summary>
         public bool SaveExcel(string fileName, IncludeHeaders includeHeaders)
         {
-            return SaveExcelFile(fileName, Has(includeHeaders, IncludeHeaders.ColumnHeadersCustomOnly), Has(includeHeaders, IncludeHeaders.RowHeadersCustomOnly), false);
+            return SaveExcelFile(fileName, includeHeaders == IncludeHeaders.BothCustomOnly,
+                includeHeaders == IncludeHeaders.RowHeadersCustomOnly || includeHeaders == IncludeHeaders.BothCustomOnly, false);
         }
 
-        /// <summary>Writes every sheet to an .xls file. SaveAsFiltered leaves hidden rows out; SaveCustom*Headers add the headers.</summary>
+        /// <summary>Writes every sheet to an .xls file without headers; SaveAsFiltered leaves hidden rows out.</summary>
         public bool SaveExcel(string fileName, FarPoint.Excel.ExcelSaveFlags saveFlags)
         {
-            return SaveExcelFile(fileName,
-                (saveFlags & FarPoint.Excel.ExcelSaveFlags.SaveCustomColumnHeaders) != 0,
-                (saveFlags & FarPoint.Excel.ExcelSaveFlags.SaveCustomRowHeaders) != 0,
-                (saveFlags & FarPoint.Excel.ExcelSaveFlags.SaveAsFiltered) == FarPoint.Excel.ExcelSaveFlags.SaveAsFiltered);
+            return SaveExcelFile(fileName, false, false, (saveFlags & FarPoint.Excel.ExcelSaveFlags.SaveAsFiltered) != 0);
         }
-
-        private static bool Has(IncludeHeaders v, IncludeHeaders flag) { return ((int)v & (int)flag) != 0; }
 
         private bool SaveExcelFile(string fileName, bool colHeaders, bool rowHeaders, bool filtered)
         {
@@ -39,7 +35,7 @@ namespace FarPoint.Win.Spread
             try
             {
                 using (var fs = new FileStream(fileName, FileMode.Create, FileAccess.Write))
-                    ExcelFile.Write(sheets, fs, colHeaders, rowHeaders, filtered, Font);
+                    ExcelFile.Write(sheets.List, fs, colHeaders, rowHeaders, filtered, Font);
                 return true;
             }
             catch (Exception ex) { Trace.WriteLine("FpSpread.SaveExcel: " + ex); return false; }
@@ -51,20 +47,13 @@ namespace FarPoint.Win.Spread
             EndEdit(false);
             try
             {
+                int active;
+                List<SheetView> loaded;
                 using (var fs = new FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
-                    return OpenExcel(fs);
-            }
-            catch (Exception ex) { Trace.WriteLine("FpSpread.OpenExcel: " + ex); return false; }
-        }
-
-        public bool OpenExcel(Stream stream)
-        {
-            try
-            {
-                var loaded = ExcelFile.Read(stream, out int active);
-                sheets.Clear();
+                    loaded = ExcelFile.Read(fs, out active);
+                sheets.List.Clear();
                 foreach (var s in loaded) sheets.Add(s);
-                activeSheetIndex = Math.Max(0, Math.Min(active, sheets.Count - 1));
+                activeSheetIndex = Math.Max(0, Math.Min(active, sheets.List.Count - 1));
                 RequestRepaint();
                 return true;
             }
@@ -107,8 +96,9 @@ namespace FarPoint.Win.Spread
 
         private static void WriteSheet(SheetView sv, ISheet sh, StyleCache styles, bool colHeaders, bool rowHeaders, bool filtered)
         {
-            int rowOff = colHeaders ? sv.chRowCount : 0;
-            int colOff = rowHeaders ? sv.rhColCount : 0;
+            // The column header is one row; the row header is one column, with no values of its own.
+            int rowOff = colHeaders ? 1 : 0;
+            int colOff = rowHeaders ? 1 : 0;
             int rows = sv.RowCount, cols = Math.Min(sv.ColumnCount, MaxCols - colOff);
 
             // Sheet row -> Excel row (-1: left out).
@@ -126,19 +116,16 @@ namespace FarPoint.Win.Spread
                 sh.SetColumnWidth(c + colOff, Math.Min(255 * 256, Math.Max(0, px * 256 / 7)));
                 if (!sv.cols.IsVisible(c)) sh.SetColumnHidden(c + colOff, true);
             }
-            for (int c = 0; c < colOff; c++)
-                sh.SetColumnWidth(c, Math.Min(255 * 256, (int)Math.Round(sv.rhCols.SizeOf(c, SheetView.DefaultRowHeaderWidth)) * 256 / 7));
+            if (rowHeaders)
+                sh.SetColumnWidth(0, Math.Min(255 * 256, (int)Math.Round(sv.rhCols.SizeOf(0, SheetView.DefaultRowHeaderWidth)) * 256 / 7));
 
             if (colHeaders)
             {
-                for (int hr = 0; hr < sv.chRowCount; hr++)
+                var xr = sh.CreateRow(0);
+                for (int c = 0; c < cols; c++)
                 {
-                    var xr = sh.CreateRow(hr);
-                    for (int c = 0; c < cols; c++)
-                    {
-                        var v = sv.GetAreaValue(SheetArea.ColumnHeader, hr, c);
-                        if (v != null) SetValue(xr.CreateCell(c + colOff), v, null, styles, default(EffectiveStyle), false);
-                    }
+                    var v = sv.GetAreaValue(SheetArea.ColumnHeader, 0, c);
+                    if (v != null) SetValue(xr.CreateCell(c + colOff), v, null, styles, default(EffectiveStyle), false);
                 }
             }
 
@@ -151,13 +138,6 @@ namespace FarPoint.Win.Spread
                 if (Math.Abs(h - SheetView.DefaultRowHeight) > 0.5f) { xr = sh.CreateRow(xrIndex); xr.HeightInPoints = Math.Max(0f, h * 0.75f); }
                 if (!sv.rows.IsVisible(r)) { xr = xr ?? sh.CreateRow(xrIndex); xr.ZeroHeight = true; }
 
-                for (int c = 0; c < colOff; c++)
-                {
-                    var v = sv.GetAreaValue(SheetArea.RowHeader, r, c);
-                    if (v == null) continue;
-                    xr = xr ?? sh.CreateRow(xrIndex);
-                    SetValue(xr.CreateCell(c), v, null, styles, default(EffectiveStyle), false);
-                }
                 for (int c = 0; c < cols; c++)
                 {
                     var v = sv.GetAreaValue(SheetArea.Cells, r, c);
@@ -185,21 +165,16 @@ namespace FarPoint.Win.Spread
         }
 
         /// <summary>Numbers (and text that is exactly a number) go in as numbers, other text as text.</summary>
-        private static void SetValue(ICell xc, object v, ICellType ct, StyleCache styles, EffectiveStyle st, bool styled)
+        private static void SetValue(ICell xc, object v, EditBaseCellType ct, StyleCache styles, EffectiveStyle st, bool styled)
         {
             string numFormat = null;
-            double d;
+            double d = 0;
             if (v == null) { }
-            else if (ValueText.IsNumber(v))
-            {
-                xc.SetCellValue(Convert.ToDouble(v, CultureInfo.InvariantCulture));
-                if (ct is NumberCellType nct) numFormat = nct.DecimalPlaces > 0 ? "0." + new string('0', Math.Min(15, nct.DecimalPlaces)) : "0";
-            }
             else if (v is bool b) xc.SetCellValue(b);
             else if (v is DateTime dt) { xc.SetCellValue(dt); numFormat = dt.TimeOfDay == TimeSpan.Zero ? "m/d/yyyy" : "m/d/yyyy h:mm"; }
-            else if (v is string s && ValueText.TryRoundTripNumber(s, out d))
+            else if (ValueText.IsNumber(v) || (v is string s && ValueText.TryRoundTripNumber(s, out d)))
             {
-                xc.SetCellValue(d);
+                xc.SetCellValue(v is string ? d : Convert.ToDouble(v, CultureInfo.InvariantCulture));
                 if (ct is NumberCellType nct) numFormat = nct.DecimalPlaces > 0 ? "0." + new string('0', Math.Min(15, nct.DecimalPlaces)) : "0";
             }
             else
@@ -239,7 +214,7 @@ namespace FarPoint.Win.Spread
             {
                 return !IsWhite(st.BackColor) || !IsBlack(st.ForeColor) || !IsDefaultFont(st.Font)
                     || st.HAlign != CellHorizontalAlignment.General || st.VAlign != CellVerticalAlignment.General
-                    || (st.CellType is EditBaseCellType e && e.WordWrap);
+                    || (st.CellType != null && st.CellType.WordWrap);
             }
 
             private short ColorIndex(Color c)
@@ -250,7 +225,7 @@ namespace FarPoint.Win.Spread
 
             public ICellStyle Get(EffectiveStyle st, bool styled, string numFormat)
             {
-                string key = numFormat + "|" + (styled ? string.Join("|", st.BackColor.ToArgb(), st.ForeColor.ToArgb(), st.Font?.Name, st.Font?.SizeInPoints, st.Font?.Style, st.HAlign, st.VAlign, (st.CellType as EditBaseCellType)?.WordWrap) : "");
+                string key = numFormat + "|" + (styled ? string.Join("|", st.BackColor.ToArgb(), st.ForeColor.ToArgb(), st.Font?.Name, st.Font?.SizeInPoints, st.Font?.Style, st.HAlign, st.VAlign, st.CellType?.WordWrap) : "");
                 ICellStyle cs;
                 if (styles.TryGetValue(key, out cs)) return cs;
                 if (styles.Count >= 3900) return wb.GetCellStyleAt(0);
@@ -269,16 +244,9 @@ namespace FarPoint.Win.Spread
                         case CellHorizontalAlignment.Left: cs.Alignment = HorizontalAlignment.Left; break;
                         case CellHorizontalAlignment.Center: cs.Alignment = HorizontalAlignment.Center; break;
                         case CellHorizontalAlignment.Right: cs.Alignment = HorizontalAlignment.Right; break;
-                        case CellHorizontalAlignment.Justify: cs.Alignment = HorizontalAlignment.Justify; break;
-                        case CellHorizontalAlignment.Distributed: cs.Alignment = HorizontalAlignment.Distributed; break;
                     }
-                    switch (st.VAlign)
-                    {
-                        case CellVerticalAlignment.Top: cs.VerticalAlignment = VerticalAlignment.Top; break;
-                        case CellVerticalAlignment.Center: cs.VerticalAlignment = VerticalAlignment.Center; break;
-                        case CellVerticalAlignment.Bottom: cs.VerticalAlignment = VerticalAlignment.Bottom; break;
-                    }
-                    if (st.CellType is EditBaseCellType e && e.WordWrap) cs.WrapText = true;
+                    if (st.VAlign == CellVerticalAlignment.Center) cs.VerticalAlignment = VerticalAlignment.Center;
+                    if (st.CellType != null && st.CellType.WordWrap) cs.WrapText = true;
                 }
                 styles[key] = cs;
                 return cs;
@@ -310,7 +278,7 @@ namespace FarPoint.Win.Spread
             for (int i = 0; i < wb.NumberOfSheets; i++)
             {
                 var sh = wb.GetSheetAt(i);
-                var sv = new SheetView(wb.GetSheetName(i));
+                var sv = new SheetView { SheetName = wb.GetSheetName(i) };
                 sv.BeginInit();
                 int rows = sh.PhysicalNumberOfRows == 0 ? 0 : sh.LastRowNum + 1, cols = 0;
                 for (int r = 0; r < rows; r++) { var xr = sh.GetRow(r); if (xr != null) cols = Math.Max(cols, (int)xr.LastCellNum); }

@@ -60,8 +60,8 @@ namespace FarPoint.Win.Spread
         private GridLayout ComputeLayout(SheetView s, Rectangle view)
         {
             var lay = new GridLayout { View = view };
-            if (s.chVisible) AddSegs(lay.HeaderRows, s.chRows, SheetView.DefaultRowHeight, 0, s.chRowCount, 0, int.MaxValue);
-            if (s.rhVisible) AddSegs(lay.HeaderCols, s.rhCols, SheetView.DefaultRowHeaderWidth, 0, s.rhColCount, 0, int.MaxValue);
+            if (s.chVisible) AddSegs(lay.HeaderRows, s.chRows, SheetView.DefaultRowHeight, 0, 1, 0, int.MaxValue);
+            if (s.rhVisible) AddSegs(lay.HeaderCols, s.rhCols, SheetView.DefaultRowHeaderWidth, 0, 1, 0, int.MaxValue);
             foreach (var seg in lay.HeaderRows) lay.HeaderH += seg.Size;
             foreach (var seg in lay.HeaderCols) lay.RowHeaderW += seg.Size;
 
@@ -98,8 +98,8 @@ namespace FarPoint.Win.Spread
                 int contentW = TotalSize(s.cols, SheetView.DefaultColumnWidth, fc, s.ColumnCount);
                 int availH = cs.Height - probe.FrozenBottom, availW = cs.Width - probe.FrozenRight;
                 int vw = SystemInformation.VerticalScrollBarWidth, hh = SystemInformation.HorizontalScrollBarHeight;
-                bool needV = vPolicy == ScrollBarPolicy.Always || (vPolicy == ScrollBarPolicy.AsNeeded && (contentH > availH || s.topRow > fr));
-                bool needH = hPolicy == ScrollBarPolicy.Always || (hPolicy == ScrollBarPolicy.AsNeeded && (contentW > availW - (needV ? vw : 0) || s.leftColumn > fc));
+                bool needV = vPolicy == ScrollBarPolicy.AsNeeded && (contentH > availH || s.topRow > fr);
+                bool needH = hPolicy == ScrollBarPolicy.AsNeeded && (contentW > availW - (needV ? vw : 0) || s.leftColumn > fc);
                 if (!needV && needH && vPolicy == ScrollBarPolicy.AsNeeded && contentH > availH - hh) needV = true;
 
                 if (needV)
@@ -275,9 +275,8 @@ namespace FarPoint.Win.Spread
 
             if (area == SheetArea.Cells)
             {
-                var hg = s.HorizontalGridLine; var vg = s.VerticalGridLine;
-                if (hg.Type != GridLineType.None) using (var p = new Pen(hg.Color)) g.DrawLine(p, rect.Left, rect.Bottom - 1, rect.Right - 1, rect.Bottom - 1);
-                if (vg.Type != GridLineType.None) using (var p = new Pen(vg.Color)) g.DrawLine(p, rect.Right - 1, rect.Top, rect.Right - 1, rect.Bottom - 1);
+                using (var p = new Pen(s.HorizontalGridLine.Color)) g.DrawLine(p, rect.Left, rect.Bottom - 1, rect.Right - 1, rect.Bottom - 1);
+                using (var p = new Pen(s.VerticalGridLine.Color)) g.DrawLine(p, rect.Right - 1, rect.Top, rect.Right - 1, rect.Bottom - 1);
             }
             else
             {
@@ -295,7 +294,7 @@ namespace FarPoint.Win.Spread
             if (st.Border != null) st.Border.Paint(g, rect);
 
             if (string.IsNullOrEmpty(text)) return;
-            bool wrap = st.CellType is EditBaseCellType eb && (eb.WordWrap || eb.Multiline);
+            bool wrap = st.CellType != null && (st.CellType.WordWrap || st.CellType.Multiline);
             var value = s.GetAreaValue(area, r, c);
             var h = st.HAlign;
             if (h == CellHorizontalAlignment.General)
@@ -303,7 +302,7 @@ namespace FarPoint.Win.Spread
             using (var sf = new StringFormat())
             {
                 sf.Alignment = h == CellHorizontalAlignment.Center ? StringAlignment.Center : h == CellHorizontalAlignment.Right ? StringAlignment.Far : StringAlignment.Near;
-                sf.LineAlignment = st.VAlign == CellVerticalAlignment.Top ? StringAlignment.Near : st.VAlign == CellVerticalAlignment.Bottom ? StringAlignment.Far : StringAlignment.Center;
+                sf.LineAlignment = StringAlignment.Center;
                 if (!wrap) sf.FormatFlags |= StringFormatFlags.NoWrap;
                 sf.Trimming = StringTrimming.None;
                 var tr = new RectangleF(rect.X + 2, rect.Y + 1, Math.Max(1, rect.Width - 4), Math.Max(1, rect.Height - 2));
@@ -315,40 +314,29 @@ namespace FarPoint.Win.Spread
 
         #region hit testing and input
 
-        private enum HitKind { None, Cell, ColumnHeader, RowHeader, Corner }
-
-        private HitKind HitTest(SheetView s, Point pt, out int row, out int col)
+        /// <summary>True when pt is on a data cell; row and col are that cell.</summary>
+        private bool HitCell(SheetView s, Point pt, out int row, out int col)
         {
             row = -1; col = -1;
             var lay = ComputeLayout(s);
-            if (!lay.View.Contains(pt)) return HitKind.None;
-            bool inColHeader = pt.Y < lay.HeaderH, inRowHeader = pt.X < lay.RowHeaderW;
-            if (inColHeader && inRowHeader) return HitKind.Corner;
-
-            if (inColHeader) { foreach (var seg in lay.HeaderRows) if (pt.Y >= seg.Pos && pt.Y < seg.Pos + seg.Size) row = seg.Index; }
-            else foreach (var seg in (pt.Y < lay.FrozenBottom ? lay.FrozenRows : lay.ScrollRows)) if (pt.Y >= seg.Pos && pt.Y < seg.Pos + seg.Size) row = seg.Index;
-
-            if (inRowHeader) { foreach (var seg in lay.HeaderCols) if (pt.X >= seg.Pos && pt.X < seg.Pos + seg.Size) col = seg.Index; }
-            else foreach (var seg in (pt.X < lay.FrozenRight ? lay.FrozenCols : lay.ScrollCols)) if (pt.X >= seg.Pos && pt.X < seg.Pos + seg.Size) col = seg.Index;
-
-            if (row < 0 || col < 0) return HitKind.None;
-            if (inColHeader) return HitKind.ColumnHeader;
-            if (inRowHeader) return HitKind.RowHeader;
-            return HitKind.Cell;
+            if (!lay.View.Contains(pt) || pt.Y < lay.HeaderH || pt.X < lay.RowHeaderW) return false;
+            foreach (var seg in (pt.Y < lay.FrozenBottom ? lay.FrozenRows : lay.ScrollRows)) if (pt.Y >= seg.Pos && pt.Y < seg.Pos + seg.Size) row = seg.Index;
+            foreach (var seg in (pt.X < lay.FrozenRight ? lay.FrozenCols : lay.ScrollCols)) if (pt.X >= seg.Pos && pt.X < seg.Pos + seg.Size) col = seg.Index;
+            return row >= 0 && col >= 0;
         }
 
         /// <summary>Moves the active cell (to the top-left of a span).</summary>
-        private bool MoveActiveCell(SheetView s, int row, int col)
+        private void MoveActiveCell(SheetView s, int row, int col)
         {
-            if (row < 0 || col < 0 || row >= s.RowCount || col >= s.ColumnCount) return false;
+            if (row < 0 || col < 0 || row >= s.RowCount || col >= s.ColumnCount) return;
             var span = s.spanModel.Find(row, col);
             if (span != null) { row = span.Row; col = span.Column; }
-            if (row == s.ActiveRowIndex && col == s.ActiveColumnIndex) return true;
-            s.SetActiveCell(row, col);
+            if (row == s.ActiveRowIndex && col == s.ActiveColumnIndex) return;
+            s.ActiveRowIndex = row;
+            s.ActiveColumnIndex = col;
             EnsureRowVisible(s, row);
             EnsureColumnVisible(s, col);
             RequestRepaint();
-            return true;
         }
 
         protected override void OnMouseDown(MouseEventArgs e)
@@ -359,8 +347,7 @@ namespace FarPoint.Win.Spread
             EndEdit(true);
             if (CanFocus && !Focused) Focus();
             int row, col;
-            var hit = HitTest(s, e.Location, out row, out col);
-            if (hit == HitKind.Cell) MoveActiveCell(s, row, col);
+            if (HitCell(s, e.Location, out row, out col)) MoveActiveCell(s, row, col);
         }
 
         protected override void OnMouseDoubleClick(MouseEventArgs e)
@@ -369,8 +356,7 @@ namespace FarPoint.Win.Spread
             var s = ActiveSheet;
             if (s == null) return;
             int row, col;
-            var hit = HitTest(s, e.Location, out row, out col);
-            if (hit == HitKind.Cell) BeginEdit(null, EditModeReplace);
+            if (HitCell(s, e.Location, out row, out col)) BeginEdit(null, EditModeReplace);
         }
 
         protected override void OnGotFocus(EventArgs e) { base.OnGotFocus(e); RequestRepaint(); }
@@ -414,7 +400,7 @@ namespace FarPoint.Win.Spread
                 case Keys.End: MoveActiveCell(s, e.Control ? s.RowCount - 1 : r, s.ColumnCount - 1); break;
                 case Keys.F2: BeginEdit(null, EditModeReplace); break;
                 case Keys.Delete:
-                    if (s.AllowsEditing && !IsLocked(s, r, c))
+                    if (s.AllowsEditing)
                     {
                         s.Cells[r, c].Text = "";
                         Change?.Invoke(this, new ChangeEventArgs(r));
@@ -434,16 +420,6 @@ namespace FarPoint.Win.Spread
             if (BeginEdit(e.KeyChar.ToString(), false)) e.Handled = true;
         }
 
-        private static bool IsLocked(SheetView s, int r, int c)
-        {
-            if (!s.Protect) return false;
-            var d = s.cells.Get(r, c);
-            if (d != null && d.Locked.HasValue) return d.Locked.Value;
-            var ra = s.rows.Get(r); if (ra != null && ra.Locked.HasValue) return ra.Locked.Value;
-            var ca = s.cols.Get(c); if (ca != null && ca.Locked.HasValue) return ca.Locked.Value;
-            return s.DefaultStyle.Locked;
-        }
-
         #endregion
 
         #region editing
@@ -454,7 +430,7 @@ namespace FarPoint.Win.Spread
             var s = ActiveSheet;
             if (s == null || editor != null || !s.AllowsEditing || !IsHandleCreated) return false;
             int r = s.ActiveRowIndex, c = s.ActiveColumnIndex;
-            if (r >= s.RowCount || c >= s.ColumnCount || IsLocked(s, r, c)) return false;
+            if (r >= s.RowCount || c >= s.ColumnCount) return false;
             EnsureRowVisible(s, r);
             EnsureColumnVisible(s, c);
             UpdateScrollBars(s);

@@ -22,10 +22,7 @@ namespace FarPoint.Win.Spread
         private void Set(Action<CellData> change) { sheet.ModifyCell(area, row, column, change); }
         private EffectiveStyle Style { get { return sheet.GetStyle(area, row, column); } }
 
-        /// <summary>Row index of the cell.</summary>
-        /// <summary>Column index of the cell.</summary>
-
-        /// <summary>The stored value: Nothing when empty, otherwise what was put in (Text makes numbers Doubles in general cells).</summary>
+        /// <summary>The stored value: Nothing when empty, otherwise what was put in (Text makes numbers Doubles in cells without a type).</summary>
         public object Value
         {
             get { return sheet.GetAreaValue(area, row, column); }
@@ -44,26 +41,11 @@ namespace FarPoint.Win.Spread
         public Font Font { get { return Style.Font; } set { Set(d => d.Font = value); } }
         public CellHorizontalAlignment HorizontalAlignment { get { return Style.HAlign; } set { Set(d => d.HAlign = value); } }
         public CellVerticalAlignment VerticalAlignment { get { return Style.VAlign; } set { Set(d => d.VAlign = value); } }
-        public ICellType CellType { get { return Style.CellType; } set { Set(d => d.CellType = value); } }
-        public FarPoint.Win.Border Border { get { return Style.Border; } set { Set(d => d.Border = value); } }
+        public EditBaseCellType CellType { get { return Style.CellType; } set { Set(d => d.CellType = value); } }
+        public LineBorder Border { get { return Style.Border; } set { Set(d => d.Border = value); } }
         public object ParseFormatInfo { get { return Data?.ParseFormatInfo; } set { Set(d => d.ParseFormatInfo = value); } }
         public string ParseFormatString { get { return Data?.ParseFormatString; } set { Set(d => d.ParseFormatString = value); } }
-        public FarPoint.Win.VisualStyles VisualStyles { get { return Data?.VisualStyles ?? FarPoint.Win.VisualStyles.Auto; } set { Set(d => d.VisualStyles = value); } }
-
-        /// <summary>Rows covered by the span anchored here (1 when none). Data cells only.</summary>
-        public int RowSpan
-        {
-            get { var s = sheet.spanModel.Find(row, column); return s != null && s.Row == row && s.Column == column ? s.RowCount : 1; }
-            set { if (area == SheetArea.Cells) sheet.AddSpanCell(row, column, Math.Max(1, value), ColumnSpan); }
-        }
-
-        public int ColumnSpan
-        {
-            get { var s = sheet.spanModel.Find(row, column); return s != null && s.Row == row && s.Column == column ? s.ColumnCount : 1; }
-            set { if (area == SheetArea.Cells) sheet.AddSpanCell(row, column, RowSpan, Math.Max(1, value)); }
-        }
-
-        public override string ToString() { return Text; }
+        public FarPoint.Win.VisualStyles VisualStyles { get { return Data?.VisualStyles ?? default(FarPoint.Win.VisualStyles); } set { Set(d => d.VisualStyles = value); } }
     }
 
     /// <summary>The cells of a sheet area; Cells(r, c) and Cells.Get(r, c) give a Cell.</summary>
@@ -73,7 +55,7 @@ namespace FarPoint.Win.Spread
         private readonly SheetArea area;
         internal Cells(SheetView sheet, SheetArea area) { this.sheet = sheet; this.area = area; }
 
-        public Cell this[int row, int column] { get { return new Cell(sheet, area, row, column); } }
+        public Cell this[int row, int column] { get { return Get(row, column); } }
         public Cell Get(int row, int column) { return new Cell(sheet, area, row, column); }
     }
 
@@ -90,19 +72,19 @@ namespace FarPoint.Win.Spread
         private AxisStore StyleStore { get { return sheet.ColumnStoreOf(area); } }
         private AxisInfo Shared { get { return SharedStore.Get(index); } }
         private AxisInfo Own { get { return StyleStore.Get(index); } }
-        private void SetShared(Action<AxisInfo> f, bool layout) { if (index < -1) return; f(SharedStore.GetOrAdd(index)); sheet.OnChanged(layout); }
-        private void SetOwn(Action<AxisInfo> f) { if (index < -1) return; f(StyleStore.GetOrAdd(index)); sheet.OnChanged(false); }
+        private void SetShared(Action<AxisInfo> f) { if (index < -1) return; f(SharedStore.GetOrAdd(index)); sheet.OnChanged(); }
+        private void SetOwn(Action<AxisInfo> f) { if (index < -1) return; f(StyleStore.GetOrAdd(index)); sheet.OnChanged(); }
 
         public float Width
         {
             get { return SharedStore.SizeOf(index, area == SheetArea.RowHeader ? SheetView.DefaultRowHeaderWidth : SheetView.DefaultColumnWidth); }
-            set { SetShared(a => a.Size = Math.Max(0, value), true); }
+            set { SetShared(a => a.Size = Math.Max(0, value)); }
         }
 
         public bool Visible
         {
             get { return SharedStore.IsVisible(index); }
-            set { SetShared(a => a.Visible = value, true); }
+            set { SetShared(a => a.Visible = value); }
         }
 
         /// <summary>Header text of the column: the custom label, or "" when none was set.</summary>
@@ -111,27 +93,26 @@ namespace FarPoint.Win.Spread
             get
             {
                 if (area == SheetArea.RowHeader || index < 0) return "";
-                var v = sheet.GetAreaValue(SheetArea.ColumnHeader, Math.Max(0, sheet.chRowCount - 1), index);
+                var v = sheet.GetAreaValue(SheetArea.ColumnHeader, 0, index);
                 return v == null ? "" : Convert.ToString(v);
             }
             set
             {
                 if (area == SheetArea.RowHeader || index < 0) return;
-                sheet.SetAreaValue(SheetArea.ColumnHeader, Math.Max(0, sheet.chRowCount - 1), index, value);
+                sheet.SetAreaValue(SheetArea.ColumnHeader, 0, index, value);
             }
         }
 
-        public bool Resizable { get { return Shared?.Resizable ?? true; } set { SetShared(a => a.Resizable = value, false); } }
-        public bool AllowAutoSort { get { return Shared?.AllowAutoSort ?? false; } set { SetShared(a => a.AllowAutoSort = value, false); } }
-        public SortIndicator SortIndicator { get { return Shared?.SortIndicator ?? SortIndicator.None; } set { SetShared(a => a.SortIndicator = value, false); } }
+        public bool Resizable { get { return Shared?.Resizable ?? true; } set { SetShared(a => a.Resizable = value); } }
+        public bool AllowAutoSort { get { return Shared?.AllowAutoSort ?? false; } set { SetShared(a => a.AllowAutoSort = value); } }
+        public SortIndicator SortIndicator { get { return Shared?.SortIndicator ?? default(SortIndicator); } set { SetShared(a => a.SortIndicator = value); } }
 
         public Color BackColor { get { return Own?.BackColor ?? Color.Empty; } set { SetOwn(a => a.BackColor = value); } }
         public Color ForeColor { get { return Own?.ForeColor ?? Color.Empty; } set { SetOwn(a => a.ForeColor = value); } }
         public Font Font { get { return Own?.Font; } set { SetOwn(a => a.Font = value); } }
         public CellHorizontalAlignment HorizontalAlignment { get { return Own?.HAlign ?? CellHorizontalAlignment.General; } set { SetOwn(a => a.HAlign = value); } }
         public CellVerticalAlignment VerticalAlignment { get { return Own?.VAlign ?? CellVerticalAlignment.General; } set { SetOwn(a => a.VAlign = value); } }
-        public ICellType CellType { get { return Own?.CellType; } set { SetOwn(a => a.CellType = value); } }
-        public FarPoint.Win.Border Border { get { return Own?.Border; } set { SetOwn(a => a.Border = value); } }
+        public EditBaseCellType CellType { get { return Own?.CellType; } set { SetOwn(a => a.CellType = value); } }
     }
 
     public class Columns
@@ -140,7 +121,7 @@ namespace FarPoint.Win.Spread
         private readonly SheetArea area;
         internal Columns(SheetView sheet, SheetArea area) { this.sheet = sheet; this.area = area; }
 
-        public Column this[int index] { get { return new Column(sheet, area, index); } }
+        public Column this[int index] { get { return Get(index); } }
         public Column Get(int index) { return new Column(sheet, area, index); }
         public Column Default { get { return new Column(sheet, area, -1); } }
     }
@@ -153,49 +134,29 @@ namespace FarPoint.Win.Spread
 
         internal Row(SheetView sheet, SheetArea area, int index) { this.sheet = sheet; this.area = area; this.index = index; }
 
-        /// <summary>Height and visibility belong to the sheet's row (column header rows have their own).</summary>
-        private AxisStore SharedStore { get { return area == SheetArea.ColumnHeader ? sheet.chRows : sheet.rows; } }
-        private AxisStore StyleStore { get { return sheet.RowStoreOf(area); } }
-        private AxisInfo Shared { get { return SharedStore.Get(index); } }
-        private AxisInfo Own { get { return StyleStore.Get(index); } }
-        private void SetShared(Action<AxisInfo> f, bool layout) { if (index < -1) return; f(SharedStore.GetOrAdd(index)); sheet.OnChanged(layout); }
-        private void SetOwn(Action<AxisInfo> f) { if (index < -1) return; f(StyleStore.GetOrAdd(index)); sheet.OnChanged(false); }
+        /// <summary>The sheet's rows, or the column header's own rows.</summary>
+        private AxisStore Store { get { return area == SheetArea.ColumnHeader ? sheet.chRows : sheet.rows; } }
+        private AxisInfo Info { get { return Store.Get(index); } }
+        private void Set(Action<AxisInfo> f) { if (index < -1) return; f(Store.GetOrAdd(index)); sheet.OnChanged(); }
 
         public float Height
         {
-            get { return SharedStore.SizeOf(index, SheetView.DefaultRowHeight); }
-            set { SetShared(a => a.Size = Math.Max(0, value), true); }
+            get { return Store.SizeOf(index, SheetView.DefaultRowHeight); }
+            set { Set(a => a.Size = Math.Max(0, value)); }
         }
 
         public bool Visible
         {
-            get { return SharedStore.IsVisible(index); }
-            set { SetShared(a => a.Visible = value, true); }
+            get { return Store.IsVisible(index); }
+            set { Set(a => a.Visible = value); }
         }
 
-        /// <summary>Row header text: the custom label, or "" when none was set.</summary>
-        public string Label
-        {
-            get
-            {
-                if (area == SheetArea.ColumnHeader || index < 0) return "";
-                var v = sheet.GetAreaValue(SheetArea.RowHeader, index, Math.Max(0, sheet.rhColCount - 1));
-                return v == null ? "" : Convert.ToString(v);
-            }
-            set
-            {
-                if (area == SheetArea.ColumnHeader || index < 0) return;
-                sheet.SetAreaValue(SheetArea.RowHeader, index, Math.Max(0, sheet.rhColCount - 1), value);
-            }
-        }
-
-        public Color BackColor { get { return Own?.BackColor ?? Color.Empty; } set { SetOwn(a => a.BackColor = value); } }
-        public Color ForeColor { get { return Own?.ForeColor ?? Color.Empty; } set { SetOwn(a => a.ForeColor = value); } }
-        public Font Font { get { return Own?.Font; } set { SetOwn(a => a.Font = value); } }
-        public CellHorizontalAlignment HorizontalAlignment { get { return Own?.HAlign ?? CellHorizontalAlignment.General; } set { SetOwn(a => a.HAlign = value); } }
-        public CellVerticalAlignment VerticalAlignment { get { return Own?.VAlign ?? CellVerticalAlignment.General; } set { SetOwn(a => a.VAlign = value); } }
-        public ICellType CellType { get { return Own?.CellType; } set { SetOwn(a => a.CellType = value); } }
-        public FarPoint.Win.Border Border { get { return Own?.Border; } set { SetOwn(a => a.Border = value); } }
+        public Color BackColor { get { return Info?.BackColor ?? Color.Empty; } set { Set(a => a.BackColor = value); } }
+        public Color ForeColor { get { return Info?.ForeColor ?? Color.Empty; } set { Set(a => a.ForeColor = value); } }
+        public Font Font { get { return Info?.Font; } set { Set(a => a.Font = value); } }
+        public CellHorizontalAlignment HorizontalAlignment { get { return Info?.HAlign ?? CellHorizontalAlignment.General; } set { Set(a => a.HAlign = value); } }
+        public CellVerticalAlignment VerticalAlignment { get { return Info?.VAlign ?? CellVerticalAlignment.General; } set { Set(a => a.VAlign = value); } }
+        public EditBaseCellType CellType { get { return Info?.CellType; } set { Set(a => a.CellType = value); } }
     }
 
     public class Rows
@@ -204,7 +165,7 @@ namespace FarPoint.Win.Spread
         private readonly SheetArea area;
         internal Rows(SheetView sheet, SheetArea area) { this.sheet = sheet; this.area = area; }
 
-        public Row this[int index] { get { return new Row(sheet, area, index); } }
+        public Row this[int index] { get { return Get(index); } }
         public Row Get(int index) { return new Row(sheet, area, index); }
         public Row Default { get { return new Row(sheet, area, -1); } }
     }

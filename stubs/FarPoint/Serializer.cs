@@ -1,4 +1,4 @@
-// FarPoint.Win.Serializer: a sheet (or a whole FpSpread) as XML and back.
+// FarPoint.Win.Serializer: a sheet as XML and back (the program copies sheets this way).
 using System;
 using System.Collections.Generic;
 using System.Drawing;
@@ -13,47 +13,29 @@ namespace FarPoint.Win
 {
     public static class Serializer
     {
-        /// <summary>XML of a SheetView (or FpSpread) wrapped in an element called name.</summary>
+        /// <summary>XML of a SheetView wrapped in an element called name.</summary>
         public static string GetObjectXml(object obj, string name)
         {
             if (obj == null) return null;
-            var root = new XElement(XmlConvert(name));
-            if (obj is SheetView sv) root.Add(SheetXml.Write(sv));
-            else if (obj is FpSpread sp)
-            {
-                var e = new XElement("FpSpread", new XAttribute("ActiveSheetIndex", sp.ActiveSheetIndex));
-                foreach (var s in sp.Sheets) e.Add(SheetXml.Write(s));
-                root.Add(e);
-            }
-            else throw new NotSupportedException("Serializer: " + obj.GetType().FullName + " is not supported by the FarPoint stand-in.");
-            return root.ToString(SaveOptions.DisableFormatting);
+            var sv = obj as SheetView;
+            if (sv == null) throw new NotSupportedException("Serializer: " + obj.GetType().FullName + " is not supported by the FarPoint stand-in.");
+            return new XElement(XmlName(name), SheetXml.Write(sv)).ToString(SaveOptions.DisableFormatting);
         }
 
-        /// <summary>Makes a new object of type from XML written by GetObjectXml with the same name.</summary>
+        /// <summary>Makes a new SheetView from XML written by GetObjectXml with the same name.</summary>
         public static object LoadObjectXml(Type type, string xml, string name)
         {
+            if (type != null && !typeof(SheetView).IsAssignableFrom(type))
+                throw new NotSupportedException("Serializer: " + type.FullName + " is not supported by the FarPoint stand-in.");
             if (string.IsNullOrEmpty(xml)) return null;
             var root = XElement.Parse(xml);
-            var wanted = XmlConvert(name);
+            var wanted = XmlName(name);
             if (root.Name.LocalName != wanted) root = root.DescendantsAndSelf(wanted).FirstOrDefault() ?? root;
-            if (type == null || typeof(SheetView).IsAssignableFrom(type))
-            {
-                var e = root.Name == "SheetView" ? root : root.Element("SheetView");
-                return e == null ? null : SheetXml.Read(e);
-            }
-            if (typeof(FpSpread).IsAssignableFrom(type))
-            {
-                var e = root.Name == "FpSpread" ? root : root.Element("FpSpread");
-                if (e == null) return null;
-                var sp = new FpSpread();
-                foreach (var se in e.Elements("SheetView")) sp.Sheets.Add(SheetXml.Read(se));
-                sp.ActiveSheetIndex = (int?)e.Attribute("ActiveSheetIndex") ?? 0;
-                return sp;
-            }
-            throw new NotSupportedException("Serializer: " + type.FullName + " is not supported by the FarPoint stand-in.");
+            var e = root.Name == "SheetView" ? root : root.Element("SheetView");
+            return e == null ? null : SheetXml.Read(e);
         }
 
-        private static string XmlConvert(string name)
+        private static string XmlName(string name)
         {
             return System.Xml.XmlConvert.EncodeLocalName(string.IsNullOrEmpty(name) ? "Object" : name);
         }
@@ -79,17 +61,17 @@ namespace FarPoint.Win.Spread
                 new XAttribute("ActiveRowIndex", s.ActiveRowIndex),
                 new XAttribute("ActiveColumnIndex", s.ActiveColumnIndex),
                 new XAttribute("GrayAreaBackColor", ColorText(s.GrayAreaBackColor)),
-                new XAttribute("ColumnHeaderRowCount", s.chRowCount),
                 new XAttribute("ColumnHeaderVisible", s.chVisible),
-                new XAttribute("RowHeaderColumnCount", s.rhColCount),
-                new XAttribute("RowHeaderVisible", s.rhVisible),
-                new XAttribute("Protect", s.Protect));
-            e.Add(WriteStyle("DefaultStyle", s.DefaultStyle));
-            e.Add(WriteStyle("ColumnHeaderDefaultStyle", s.ColumnHeader.DefaultStyle));
-            e.Add(WriteStyle("RowHeaderDefaultStyle", s.RowHeader.DefaultStyle));
-            e.Add(WriteCells("Cells", s.cells), WriteCells("ColumnHeaderCells", s.chCells), WriteCells("RowHeaderCells", s.rhCells));
+                new XAttribute("RowHeaderVisible", s.rhVisible));
+            var hs = s.ColumnHeaderDefaultStyle;
+            var style = new XElement("ColumnHeaderDefaultStyle");
+            AddStyleAttributes(style, Color.Empty, Color.Empty, hs.Font,
+                hs.HorizontalAlignment == CellHorizontalAlignment.General ? (CellHorizontalAlignment?)null : hs.HorizontalAlignment,
+                hs.VerticalAlignment == CellVerticalAlignment.General ? (CellVerticalAlignment?)null : hs.VerticalAlignment, null);
+            e.Add(style);
+            e.Add(WriteCells("Cells", s.cells), WriteCells("ColumnHeaderCells", s.chCells));
             e.Add(WriteAxis("Rows", s.rows), WriteAxis("Columns", s.cols), WriteAxis("ColumnHeaderRows", s.chRows),
-                  WriteAxis("ColumnHeaderColumns", s.chCols), WriteAxis("RowHeaderRows", s.rhRows), WriteAxis("RowHeaderColumns", s.rhCols));
+                  WriteAxis("ColumnHeaderColumns", s.chCols), WriteAxis("RowHeaderColumns", s.rhCols));
             var spans = new XElement("Spans");
             foreach (var sp in s.spanModel.List)
                 spans.Add(new XElement("Span", new XAttribute("r", sp.Row), new XAttribute("c", sp.Column), new XAttribute("rc", sp.RowCount), new XAttribute("cc", sp.ColumnCount)));
@@ -99,7 +81,7 @@ namespace FarPoint.Win.Spread
 
         public static SheetView Read(XElement e)
         {
-            var s = new SheetView((string)e.Attribute("SheetName") ?? "Sheet1");
+            var s = new SheetView { SheetName = (string)e.Attribute("SheetName") ?? "Sheet1" };
             s.BeginInit();
             s.RowCount = (int?)e.Attribute("RowCount") ?? 0;
             s.ColumnCount = (int?)e.Attribute("ColumnCount") ?? 0;
@@ -111,20 +93,23 @@ namespace FarPoint.Win.Spread
             s.ActiveColumnIndex = (int?)e.Attribute("ActiveColumnIndex") ?? 0;
             var gray = (string)e.Attribute("GrayAreaBackColor");
             if (gray != null) s.GrayAreaBackColor = ParseColor(gray);
-            s.chRowCount = (int?)e.Attribute("ColumnHeaderRowCount") ?? 1;
             s.chVisible = (bool?)e.Attribute("ColumnHeaderVisible") ?? true;
-            s.rhColCount = (int?)e.Attribute("RowHeaderColumnCount") ?? 1;
             s.rhVisible = (bool?)e.Attribute("RowHeaderVisible") ?? true;
-            s.Protect = (bool?)e.Attribute("Protect") ?? false;
-            ReadStyle(e.Element("DefaultStyle"), s.DefaultStyle);
-            ReadStyle(e.Element("ColumnHeaderDefaultStyle"), s.ColumnHeader.DefaultStyle);
-            ReadStyle(e.Element("RowHeaderDefaultStyle"), s.RowHeader.DefaultStyle);
+            var style = e.Element("ColumnHeaderDefaultStyle");
+            if (style != null)
+            {
+                Color b, f; Font font; CellHorizontalAlignment? h; CellVerticalAlignment? v; EditBaseCellType ct;
+                ReadStyleAttributes(style, out b, out f, out font, out h, out v, out ct);
+                var hs = s.ColumnHeaderDefaultStyle;
+                if (font != null) hs.Font = font;
+                if (h.HasValue) hs.HorizontalAlignment = h.Value;
+                if (v.HasValue) hs.VerticalAlignment = v.Value;
+            }
             ReadCells(e.Element("Cells"), s.cells);
             ReadCells(e.Element("ColumnHeaderCells"), s.chCells);
-            ReadCells(e.Element("RowHeaderCells"), s.rhCells);
             ReadAxis(e.Element("Rows"), s.rows); ReadAxis(e.Element("Columns"), s.cols);
             ReadAxis(e.Element("ColumnHeaderRows"), s.chRows); ReadAxis(e.Element("ColumnHeaderColumns"), s.chCols);
-            ReadAxis(e.Element("RowHeaderRows"), s.rhRows); ReadAxis(e.Element("RowHeaderColumns"), s.rhCols);
+            ReadAxis(e.Element("RowHeaderColumns"), s.rhCols);
             var spans = e.Element("Spans");
             if (spans != null)
                 foreach (var sp in spans.Elements("Span"))
@@ -150,9 +135,8 @@ namespace FarPoint.Win.Spread
                 var d = kv.Value;
                 var c = new XElement("C", new XAttribute("r", kv.Key.Y), new XAttribute("c", kv.Key.X));
                 if (d.Value != null) c.Add(WriteValue(d.Value));
-                AddStyleAttributes(c, d.BackColor, d.ForeColor, d.Font, d.HAlign, d.VAlign, d.CellType, d.Border, d.Locked);
-                if (d.Note != null) c.Add(new XAttribute("note", d.Note));
-                if (d.Formula != null) c.Add(new XAttribute("formula", d.Formula));
+                AddStyleAttributes(c, d.BackColor, d.ForeColor, d.Font, d.HAlign, d.VAlign, d.CellType);
+                if (d.Border != null) c.Add(new XAttribute("border", ColorText(d.Border.Color)));
                 if (d.ParseFormatString != null) c.Add(new XAttribute("parseFormat", d.ParseFormatString));
                 x.Add(c);
             }
@@ -167,9 +151,9 @@ namespace FarPoint.Win.Spread
                 var d = store.GetOrAdd((int)c.Attribute("r"), (int)c.Attribute("c"));
                 var v = c.Element("V");
                 if (v != null) d.Value = ReadValue(v);
-                ReadStyleAttributes(c, out d.BackColor, out d.ForeColor, out d.Font, out d.HAlign, out d.VAlign, out d.CellType, out d.Border, out d.Locked);
-                d.Note = (string)c.Attribute("note");
-                d.Formula = (string)c.Attribute("formula");
+                ReadStyleAttributes(c, out d.BackColor, out d.ForeColor, out d.Font, out d.HAlign, out d.VAlign, out d.CellType);
+                var border = (string)c.Attribute("border");
+                d.Border = border == null ? null : new LineBorder(ParseColor(border));
                 d.ParseFormatString = (string)c.Attribute("parseFormat");
             }
         }
@@ -187,9 +171,8 @@ namespace FarPoint.Win.Spread
                 if (a.Visible.HasValue) e.Add(new XAttribute("visible", a.Visible.Value));
                 if (a.Resizable.HasValue) e.Add(new XAttribute("resizable", a.Resizable.Value));
                 if (a.AllowAutoSort) e.Add(new XAttribute("autoSort", true));
-                if (a.SortIndicator != SortIndicator.None) e.Add(new XAttribute("sortIndicator", a.SortIndicator));
-                if (a.DataField != null) e.Add(new XAttribute("dataField", a.DataField));
-                AddStyleAttributes(e, a.BackColor, a.ForeColor, a.Font, a.HAlign, a.VAlign, a.CellType, a.Border, a.Locked);
+                if (a.SortIndicator != default(SortIndicator)) e.Add(new XAttribute("sortIndicator", a.SortIndicator));
+                AddStyleAttributes(e, a.BackColor, a.ForeColor, a.Font, a.HAlign, a.VAlign, a.CellType);
                 x.Add(e);
             }
             return x;
@@ -206,38 +189,12 @@ namespace FarPoint.Win.Spread
                 a.Visible = (bool?)e.Attribute("visible");
                 a.Resizable = (bool?)e.Attribute("resizable");
                 a.AllowAutoSort = (bool?)e.Attribute("autoSort") ?? false;
-                a.SortIndicator = ParseEnum(e, "sortIndicator", SortIndicator.None);
-                a.DataField = (string)e.Attribute("dataField");
-                ReadStyleAttributes(e, out a.BackColor, out a.ForeColor, out a.Font, out a.HAlign, out a.VAlign, out a.CellType, out a.Border, out a.Locked);
+                a.SortIndicator = ParseEnum(e, "sortIndicator", default(SortIndicator));
+                ReadStyleAttributes(e, out a.BackColor, out a.ForeColor, out a.Font, out a.HAlign, out a.VAlign, out a.CellType);
             }
         }
 
-        private static XElement WriteStyle(string name, StyleInfo s)
-        {
-            var e = new XElement(name);
-            AddStyleAttributes(e, s.BackColor, s.ForeColor, s.Font,
-                s.HorizontalAlignment == CellHorizontalAlignment.General ? (CellHorizontalAlignment?)null : s.HorizontalAlignment,
-                s.VerticalAlignment == CellVerticalAlignment.General ? (CellVerticalAlignment?)null : s.VerticalAlignment,
-                s.CellType, s.Border, s.Locked ? true : (bool?)null);
-            return e;
-        }
-
-        private static void ReadStyle(XElement e, StyleInfo s)
-        {
-            if (e == null) return;
-            Color b, f; Font font; CellHorizontalAlignment? h; CellVerticalAlignment? v; ICellType ct; Border border; bool? locked;
-            ReadStyleAttributes(e, out b, out f, out font, out h, out v, out ct, out border, out locked);
-            if (!b.IsEmpty) s.BackColor = b;
-            if (!f.IsEmpty) s.ForeColor = f;
-            if (font != null) s.Font = font;
-            if (h.HasValue) s.HorizontalAlignment = h.Value;
-            if (v.HasValue) s.VerticalAlignment = v.Value;
-            if (ct != null) s.CellType = ct;
-            if (border != null) s.Border = border;
-            if (locked.HasValue) s.Locked = locked.Value;
-        }
-
-        private static void AddStyleAttributes(XElement e, Color back, Color fore, Font font, CellHorizontalAlignment? h, CellVerticalAlignment? v, ICellType ct, Border border, bool? locked)
+        private static void AddStyleAttributes(XElement e, Color back, Color fore, Font font, CellHorizontalAlignment? h, CellVerticalAlignment? v, EditBaseCellType ct)
         {
             if (!back.IsEmpty) e.Add(new XAttribute("back", ColorText(back)));
             if (!fore.IsEmpty) e.Add(new XAttribute("fore", ColorText(fore)));
@@ -245,12 +202,9 @@ namespace FarPoint.Win.Spread
             if (h.HasValue) e.Add(new XAttribute("halign", h.Value));
             if (v.HasValue) e.Add(new XAttribute("valign", v.Value));
             if (ct != null) e.Add(CellTypeXml(ct));
-            if (border is LineBorder lb)
-                e.Add(new XAttribute("border", string.Join(";", ColorText(lb.Color), lb.Thickness, lb.Left, lb.Top, lb.Right, lb.Bottom)));
-            if (locked.HasValue) e.Add(new XAttribute("locked", locked.Value));
         }
 
-        private static void ReadStyleAttributes(XElement e, out Color back, out Color fore, out Font font, out CellHorizontalAlignment? h, out CellVerticalAlignment? v, out ICellType ct, out Border border, out bool? locked)
+        private static void ReadStyleAttributes(XElement e, out Color back, out Color fore, out Font font, out CellHorizontalAlignment? h, out CellVerticalAlignment? v, out EditBaseCellType ct)
         {
             var a = (string)e.Attribute("back"); back = a == null ? Color.Empty : ParseColor(a);
             a = (string)e.Attribute("fore"); fore = a == null ? Color.Empty : ParseColor(a);
@@ -258,44 +212,26 @@ namespace FarPoint.Win.Spread
             a = (string)e.Attribute("halign"); h = a == null ? (CellHorizontalAlignment?)null : (CellHorizontalAlignment)Enum.Parse(typeof(CellHorizontalAlignment), a);
             a = (string)e.Attribute("valign"); v = a == null ? (CellVerticalAlignment?)null : (CellVerticalAlignment)Enum.Parse(typeof(CellVerticalAlignment), a);
             var cte = e.Element("CellType"); ct = cte == null ? null : ReadCellType(cte);
-            a = (string)e.Attribute("border");
-            border = null;
-            if (a != null)
-            {
-                var p = a.Split(';');
-                border = new LineBorder(ParseColor(p[0]), int.Parse(p[1], Inv), bool.Parse(p[2]), bool.Parse(p[3]), bool.Parse(p[4]), bool.Parse(p[5]));
-            }
-            locked = (bool?)e.Attribute("locked");
         }
 
-        private static XElement CellTypeXml(ICellType ct)
+        private static XElement CellTypeXml(EditBaseCellType ct)
         {
-            string kind = ct is NumberCellType ? "Number" : ct is RichTextCellType ? "RichText" : ct is TextCellType ? "Text" : "General";
+            string kind = ct is NumberCellType ? "Number" : ct is RichTextCellType ? "RichText" : "Text";
             var x = new XElement("CellType", new XAttribute("kind", kind));
-            if (ct is EditBaseCellType eb)
-            {
-                if (eb.WordWrap) x.Add(new XAttribute("wordWrap", true));
-                if (eb.Multiline) x.Add(new XAttribute("multiline", true));
-            }
-            if (ct is NumberCellType n)
-            {
-                x.Add(new XAttribute("decimalPlaces", n.DecimalPlaces));
-                if (n.ShowSeparator) x.Add(new XAttribute("separator", true));
-            }
+            if (ct.WordWrap) x.Add(new XAttribute("wordWrap", true));
+            if (ct.Multiline) x.Add(new XAttribute("multiline", true));
+            if (ct is NumberCellType n) x.Add(new XAttribute("decimalPlaces", n.DecimalPlaces));
             return x;
         }
 
-        private static ICellType ReadCellType(XElement x)
+        private static EditBaseCellType ReadCellType(XElement x)
         {
             EditBaseCellType ct;
             switch ((string)x.Attribute("kind"))
             {
-                case "Number":
-                    var n = new NumberCellType { DecimalPlaces = (int?)x.Attribute("decimalPlaces") ?? 2, ShowSeparator = (bool?)x.Attribute("separator") ?? false };
-                    ct = n; break;
+                case "Number": ct = new NumberCellType { DecimalPlaces = (int?)x.Attribute("decimalPlaces") ?? 2 }; break;
                 case "RichText": ct = new RichTextCellType(); break;
-                case "Text": ct = new TextCellType(); break;
-                default: ct = new GeneralCellType(); break;
+                default: ct = new TextCellType(); break;
             }
             ct.WordWrap = (bool?)x.Attribute("wordWrap") ?? false;
             ct.Multiline = (bool?)x.Attribute("multiline") ?? false;
@@ -340,14 +276,14 @@ namespace FarPoint.Win.Spread
             }
         }
 
-        internal static string ColorText(Color c)
+        private static string ColorText(Color c)
         {
             if (c.IsEmpty) return "";
             if (c.IsKnownColor) return c.Name;
             return "#" + c.ToArgb().ToString("X8", Inv);
         }
 
-        internal static Color ParseColor(string s)
+        private static Color ParseColor(string s)
         {
             if (string.IsNullOrEmpty(s)) return Color.Empty;
             if (s[0] == '#') return Color.FromArgb(int.Parse(s.Substring(1), NumberStyles.HexNumber, Inv));

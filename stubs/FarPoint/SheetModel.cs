@@ -4,6 +4,7 @@ using System;
 using System.Collections.Generic;
 using System.Drawing;
 using FarPoint.Win.Spread.CellType;
+using FarPoint.Win.Spread.Model;
 
 namespace FarPoint.Win.Spread
 {
@@ -11,7 +12,6 @@ namespace FarPoint.Win.Spread
     internal enum SheetArea { Cells, ColumnHeader, RowHeader }
 
     /// <summary>Everything set on one cell. Unset members are null / Color.Empty.</summary>
-    [Serializable]
     internal sealed class CellData
     {
         public object Value;
@@ -19,22 +19,14 @@ namespace FarPoint.Win.Spread
         public Font Font;
         public CellHorizontalAlignment? HAlign;
         public CellVerticalAlignment? VAlign;
-        public ICellType CellType;
-        public Border Border;
-        public bool? Locked;
+        public EditBaseCellType CellType;
+        public LineBorder Border;
         public object ParseFormatInfo;
         public string ParseFormatString;
         public FarPoint.Win.VisualStyles? VisualStyles;
-        public string Note;
-        public object Tag;
-        public string Formula;
-        public bool? CanFocus;
-
-        public CellData Clone() { return (CellData)MemberwiseClone(); }
     }
 
     /// <summary>Cells of one area, stored sparsely.</summary>
-    [Serializable]
     internal sealed class CellStore
     {
         private Dictionary<long, CellData> map = new Dictionary<long, CellData>();
@@ -42,8 +34,6 @@ namespace FarPoint.Win.Spread
         private static long Key(int r, int c) { return ((long)r << 32) | (uint)c; }
         private static int RowOf(long k) { return (int)(k >> 32); }
         private static int ColOf(long k) { return (int)(uint)(k & 0xffffffffL); }
-
-        public int Count { get { return map.Count; } }
 
         public CellData Get(int r, int c)
         {
@@ -59,8 +49,6 @@ namespace FarPoint.Win.Spread
             return d;
         }
 
-        public void Clear() { map.Clear(); }
-
         public IEnumerable<KeyValuePair<Point, CellData>> All()
         {
             foreach (var kv in map) yield return new KeyValuePair<Point, CellData>(new Point(ColOf(kv.Key), RowOf(kv.Key)), kv.Value);
@@ -69,28 +57,25 @@ namespace FarPoint.Win.Spread
         /// <summary>Rebuilds the map with each row (or column) index passed through move; -1 drops the cell.</summary>
         private void Remap(Func<int, int> moveRow, Func<int, int> moveCol)
         {
+            if (map.Count == 0) return;
             var n = new Dictionary<long, CellData>(map.Count);
             foreach (var kv in map)
             {
-                int r = RowOf(kv.Key), c = ColOf(kv.Key);
-                if (moveRow != null) r = moveRow(r);
-                if (moveCol != null) c = moveCol(c);
-                if (r < 0 || c < 0) continue;
-                n[Key(r, c)] = kv.Value;
+                int r = moveRow(RowOf(kv.Key)), c = moveCol(ColOf(kv.Key));
+                if (r >= 0 && c >= 0) n[Key(r, c)] = kv.Value;
             }
             map = n;
         }
 
-        public void InsertRows(int at, int count) { Remap(r => r >= at ? r + count : r, null); }
-        public void RemoveRows(int at, int count) { Remap(r => r < at ? r : (r < at + count ? -1 : r - count), null); }
-        public void InsertColumns(int at, int count) { Remap(null, c => c >= at ? c + count : c); }
-        public void RemoveColumns(int at, int count) { Remap(null, c => c < at ? c : (c < at + count ? -1 : c - count)); }
-        public void TruncateRows(int rowCount) { if (map.Count > 0) Remap(r => r < rowCount ? r : -1, null); }
-        public void TruncateColumns(int colCount) { if (map.Count > 0) Remap(null, c => c < colCount ? c : -1); }
+        private static int Same(int i) { return i; }
+
+        public void InsertRows(int at, int count) { Remap(r => r >= at ? r + count : r, Same); }
+        public void RemoveRows(int at, int count) { Remap(r => r < at ? r : (r < at + count ? -1 : r - count), Same); }
+        public void TruncateRows(int rowCount) { Remap(r => r < rowCount ? r : -1, Same); }
+        public void TruncateColumns(int colCount) { Remap(Same, c => c < colCount ? c : -1); }
     }
 
-    /// <summary>Settings of one row or column (size, visibility, label, style).</summary>
-    [Serializable]
+    /// <summary>Settings of one row or column (size, visibility, style, designer settings).</summary>
     internal sealed class AxisInfo
     {
         public float? Size;
@@ -99,24 +84,17 @@ namespace FarPoint.Win.Spread
         public Font Font;
         public CellHorizontalAlignment? HAlign;
         public CellVerticalAlignment? VAlign;
-        public ICellType CellType;
-        public Border Border;
-        public bool? Locked;
+        public EditBaseCellType CellType;
         public bool? Resizable;
         public bool AllowAutoSort;
-        public FarPoint.Win.Spread.Model.SortIndicator SortIndicator;
-        public object Tag;
-        public string DataField;
-
-        public AxisInfo Clone() { return (AxisInfo)MemberwiseClone(); }
+        public SortIndicator SortIndicator;
     }
 
     /// <summary>Per-index AxisInfo, plus the Default entry used where an index sets nothing.</summary>
-    [Serializable]
     internal sealed class AxisStore
     {
         private Dictionary<int, AxisInfo> map = new Dictionary<int, AxisInfo>();
-        public AxisInfo Default = new AxisInfo();
+        public readonly AxisInfo Default = new AxisInfo();
 
         public AxisInfo Get(int i)
         {
@@ -135,8 +113,6 @@ namespace FarPoint.Win.Spread
 
         public IEnumerable<KeyValuePair<int, AxisInfo>> All() { return map; }
 
-        public void Clear() { map.Clear(); Default = new AxisInfo(); }
-
         public float SizeOf(int i, float fallback)
         {
             var a = Get(i);
@@ -153,14 +129,15 @@ namespace FarPoint.Win.Spread
 
         private void Remap(Func<int, int> move)
         {
+            if (map.Count == 0) return;
             var n = new Dictionary<int, AxisInfo>(map.Count);
             foreach (var kv in map) { int i = move(kv.Key); if (i >= 0) n[i] = kv.Value; }
             map = n;
         }
 
-        public void Insert(int at, int count) { if (map.Count > 0) Remap(i => i >= at ? i + count : i); }
-        public void Remove(int at, int count) { if (map.Count > 0) Remap(i => i < at ? i : (i < at + count ? -1 : i - count)); }
-        public void Truncate(int count) { if (map.Count > 0) Remap(i => i < count ? i : -1); }
+        public void Insert(int at, int count) { Remap(i => i >= at ? i + count : i); }
+        public void Remove(int at, int count) { Remap(i => i < at ? i : (i < at + count ? -1 : i - count)); }
+        public void Truncate(int count) { Remap(i => i < count ? i : -1); }
     }
 
     /// <summary>The style a cell ends up with after cell, row, column and defaults are combined.</summary>
@@ -170,7 +147,7 @@ namespace FarPoint.Win.Spread
         public Font Font;
         public CellHorizontalAlignment HAlign;
         public CellVerticalAlignment VAlign;
-        public ICellType CellType;
-        public Border Border;
+        public EditBaseCellType CellType;
+        public LineBorder Border;
     }
 }
