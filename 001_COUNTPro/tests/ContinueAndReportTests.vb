@@ -223,9 +223,11 @@ Public Class ContinueAndReportTests
                         Dim o = TryCast(f, frmReportOptions)
                         If o IsNot Nothing Then
                             If Not o.btnGenerateReport.Visible Then Return False
+                            ' Closed, not left by Exit: Exit's dispose-and-open-the-start-screen chain
+                            ' can't be unwound by a test (Continue tests take that path).
                             Return Later(f, Sub()
                                                 o.btnGenerateReport.PerformClick()
-                                                o.btnExit.PerformClick()
+                                                o.Close()
                                             End Sub)
                         End If
                         Dim r = TryCast(f, frmReportTurn)
@@ -238,6 +240,7 @@ Public Class ContinueAndReportTests
                                             r.btnExit.PerformClick()
                                         End Sub)
                     End Function)
+        COUNTPro.My.MyProject.Forms.frmReportOptions.Dispose()
         ' Cars, Trucks and All Vehicles tables, the totals and AM peak hour drawings, two volume plots.
         Assert.Equal(7, pages)
         Assert.Contains("RenderImage", kinds)
