@@ -6,28 +6,6 @@ Imports NPOI.HSSF.UserModel
 ' template choice starts it, with their .pct files and exports.
 Public Class ClassAndVehicleTests
 
-    Private Shared ClockMs As Double
-
-    Private Shared Sub PumpUntil(cond As Func(Of Boolean), Optional ms As Integer = 8000)
-        Dim until = Date.Now.AddMilliseconds(ms)
-        Do Until cond() OrElse Date.Now > until
-            Pump(20)
-        Loop
-        Assert.True(cond(), "timed out")
-    End Sub
-
-    Private Shared Sub PlayTo(seconds As Double)
-        ClockMs = seconds * 1000
-        Pump(400)
-    End Sub
-
-    Private Shared Sub Type(f As Form, keys As String)
-        Dim onKeyPress = GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic)
-        For Each ch In keys
-            onKeyPress.Invoke(f, {New KeyPressEventArgs(ch)})
-        Next
-    End Sub
-
     ''' <summary>
     ''' Sets what the start screen sets for a chosen template and a video (SelectVideo), licence
     ''' passed, then shows the study form on the test's play clock. Returns the study folder.

@@ -176,14 +176,6 @@ Public Class ContinueAndReportTests
         Assert.Equal(pages, Text.RegularExpressions.Regex.Matches(pdf, "/Type\s*/Page\b(?!s)").Count)
     End Sub
 
-    ''' <summary>Closes the start screen that a closed study form opens, once its start-up checks have run.</summary>
-    Private Shared Function CloseStartScreen(d As Form) As Boolean
-        Dim start = TryCast(d, frmStartupCP)
-        If start Is Nothing Then Return True
-        If Not start.Timer1.Enabled Then start.Close()
-        Return False
-    End Function
-
     ''' <summary>
     ''' Picks the study in frmSelectStudy (shown as the start screen's Continue or Reports shows it,
     ''' but not modally: a test can't unwind Mono's nested loops below a disposed modal form) and
@@ -282,7 +274,6 @@ Public Class ContinueAndReportTests
         Dim rows = Enumerable.Range(0, 32).Select(Function(i) Enumerable.Repeat("", 39).ToArray()).ToList()
         WritePct(dir & "site.pct", 8, 4, rows, "Turn Count KBQuattro")
         Dim typed = False, cells As String() = Nothing
-        Dim onKeyPress = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
         SelectStudy(Function(f)
                         Dim t = TryCast(f, frmTurnDX1Template)
                         If t Is Nothing Then Return CloseStartScreen(f)
@@ -292,9 +283,7 @@ Public Class ContinueAndReportTests
                             ' KBQuattro's ] is its Buses bank: SB Right once in Cars, once in Buses.
                             t.BeginInvoke(Sub()
                                               t.btnStartStudy.PerformClick()
-                                              For Each ch In "1]1"
-                                                  onKeyPress.Invoke(t, {New KeyPressEventArgs(ch)})
-                                              Next
+                                              Type(t, "1]1")
                                           End Sub)
                             Return False
                         End If

@@ -5,9 +5,6 @@ Imports PIEHid32Net
 ' export (frmExportGapStudy) and its report (frmReportOptions, frmReportGapStudy1).
 Public Class GapStudyTests
 
-    ' The play clock of the video stand-in, in ms of wall time: the tests move it themselves.
-    Private Shared ClockMs As Double
-
     ' XK-80 key numbers (fnParseXK80Key): gap and count keys of NB and SB.
     Private Const NBGap = 38, NBCount = 39, SBGap = 33, SBCount = 32
 
@@ -54,14 +51,6 @@ Public Class GapStudyTests
         Next
         Return f
     End Function
-
-    Private Shared Sub PumpUntil(cond As Func(Of Boolean), Optional ms As Integer = 8000)
-        Dim until = Date.Now.AddMilliseconds(ms)
-        Do Until cond() OrElse Date.Now > until
-            Pump(20)
-        Loop
-        Assert.True(cond(), "timed out")
-    End Sub
 
     ''' <summary>The keypad sends a report with these keys down (bit key Mod 8 of byte 3 + key \ 8).</summary>
     Private Shared Sub Keys(pad As PIEDevice, ParamArray down As Integer())

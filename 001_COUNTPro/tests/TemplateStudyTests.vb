@@ -5,28 +5,6 @@ Imports NPOI.HSSF.UserModel
 ' (frmTurnDX1Template with a shipped template file), its .pct and its export (frmExportTurnDX1Template).
 Public Class TemplateStudyTests
 
-    Private Shared ClockMs As Double
-
-    Private Shared Sub PumpUntil(cond As Func(Of Boolean), Optional ms As Integer = 8000)
-        Dim until = Date.Now.AddMilliseconds(ms)
-        Do Until cond() OrElse Date.Now > until
-            Pump(20)
-        Loop
-        Assert.True(cond(), "timed out")
-    End Sub
-
-    Private Shared Sub PlayTo(seconds As Double)
-        ClockMs = seconds * 1000
-        Pump(400)
-    End Sub
-
-    Private Shared Sub Type(f As Form, keys As String)
-        Dim onKeyPress = GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic)
-        For Each ch In keys
-            onKeyPress.Invoke(f, {New KeyPressEventArgs(ch)})
-        Next
-    End Sub
-
     ''' <summary>Runs the template choice's Ok and returns the type names of the forms it opens.</summary>
     Private Shared Function FormsOpenedByOk(Optional pick As Action(Of frmStartup2Old) = Nothing) As List(Of String)
         Dim opened As New List(Of String)

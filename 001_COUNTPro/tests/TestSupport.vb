@@ -69,4 +69,37 @@ Module TestSupport
         Return False
     End Function
 
+    ' The play clock of the video stand-in, in ms of wall time: the tests move it themselves.
+    Friend ClockMs As Double
+
+    Sub PumpUntil(cond As Func(Of Boolean), Optional ms As Integer = 8000)
+        Dim until = Date.Now.AddMilliseconds(ms)
+        Do Until cond() OrElse Date.Now > until
+            Pump(20)
+        Loop
+        Assert.True(cond(), "timed out")
+    End Sub
+
+    ''' <summary>Moves the play clock to the given second of the video and lets the form's timer see it.</summary>
+    Sub PlayTo(seconds As Double)
+        ClockMs = seconds * 1000
+        Pump(400)
+    End Sub
+
+    ''' <summary>Types the keys into the form (its KeyPress, as the keyboard gives it).</summary>
+    Sub Type(f As Form, keys As String)
+        Dim onKeyPress = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        For Each ch In keys
+            onKeyPress.Invoke(f, {New KeyPressEventArgs(ch)})
+        Next
+    End Sub
+
+    ''' <summary>Closes the start screen that a closed study form opens, once its start-up checks have run.</summary>
+    Function CloseStartScreen(d As Form) As Boolean
+        Dim start = TryCast(d, frmStartupCP)
+        If start Is Nothing Then Return True
+        If Not start.Timer1.Enabled Then start.Close()
+        Return False
+    End Function
+
 End Module

@@ -6,9 +6,6 @@ Imports PIEHid32Net
 ' (frmTurnCountPad3), its .pct study file, and its export (frmExportTurnCountPad).
 Public Class TurnCountTests
 
-    ' The play clock of the video stand-in, in ms of wall time: the tests move it themselves.
-    Private Shared ClockMs As Double
-
     ' XK-80 key numbers (fnParseXK80Key): 6 (SB Right, trucks), U (SB Thru, cars), Q (EB Thru, cars), space.
     Private Const KeyOPT1 = 25, KeyAU1 = 32, KeyQ = 4, KeySpace = 28
 
@@ -55,28 +52,6 @@ Public Class TurnCountTests
         Return f
     End Function
 
-    Private Shared Sub PumpUntil(cond As Func(Of Boolean), Optional ms As Integer = 8000)
-        Dim until = Date.Now.AddMilliseconds(ms)
-        Do Until cond() OrElse Date.Now > until
-            Pump(20)
-        Loop
-        Assert.True(cond(), "timed out")
-    End Sub
-
-    ''' <summary>Moves the play clock to the given second of the video and lets the form's timer see it.</summary>
-    Private Shared Sub PlayTo(seconds As Double)
-        ClockMs = seconds * 1000
-        Pump(400)
-    End Sub
-
-    ''' <summary>Types the keys into the form (its KeyPress, as the keyboard gives it).</summary>
-    Private Shared Sub Type(f As Form, keys As String)
-        Dim onKeyPress = GetType(Control).GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic)
-        For Each ch In keys
-            onKeyPress.Invoke(f, {New KeyPressEventArgs(ch)})
-        Next
-    End Sub
-
     ''' <summary>The keypad sends a report with these keys down, then one with none.</summary>
     Private Shared Sub Press(pad As PIEDevice, key As Integer)
         Dim report(32) As Byte
@@ -91,12 +66,7 @@ Public Class TurnCountTests
 
     ''' <summary>Closes a study form; it opens the start screen, which is closed once its start-up checks have run.</summary>
     Private Shared Sub CloseStudy(f As Form)
-        Answering(Sub() f.Close(), Function(d)
-                                       Dim start = TryCast(d, frmStartupCP)
-                                       If start Is Nothing Then Return True
-                                       If Not start.Timer1.Enabled Then start.Close()
-                                       Return False
-                                   End Function)
+        Answering(Sub() f.Close(), AddressOf CloseStartScreen)
     End Sub
 
     ''' <summary>Answers the save dialog with the file name; closes other windows.</summary>
