@@ -589,6 +589,9 @@ Module modMain
                 SYS.VideoFilePath = My.Application.Info.DirectoryPath & "\Videos\"
                 ' The report hands this path to the native image loader, which reads no "\" here.
                 SYS.TemplateFilePath = IO.Path.Combine(My.Application.Info.DirectoryPath, "Templates") & IO.Path.DirectorySeparatorChar
+                For Each SubDir As String In {SYS.PCTASFilePath, SYS.StudyFilePath, SYS.VideoFilePath}
+                    If System.IO.Directory.Exists(SubDir) = False Then System.IO.Directory.CreateDirectory(SubDir)
+                Next
             End If
             ' cXK80CPInput and cGenovationInput are both 4, so this default cannot be told apart
             ' from Genovation input.

@@ -8,10 +8,18 @@ Public Class SettingsAndLicenceTests
     Public Sub MissingSettingsFileGetsDefaultsWrittenAndSavedSettingsReadBack()
         gUserOs = 0
         File.Delete(BinPath)
+        ' The study folders the defaults name beside the program, made by the first start.
+        Dim Folders = {"COUNTpro Files", "Study Files", "Videos"}.Select(Function(d) Path.Combine(Path.GetDirectoryName(BinPath), d))
+        For Each d In Folders
+            If Directory.Exists(d) Then Directory.Delete(d, True)
+        Next
         ReadSystemSettings()
         Assert.True(File.Exists(BinPath))
         Assert.Equal(CInt(cXK80CPInput), SYS.DataInputMode)
         Assert.Equal("Report Title 1", SYS.ReportTitle1)
+        For Each d In Folders
+            Assert.True(Directory.Exists(d))
+        Next
 
         SYS.VideoFilePath = "/videos/site 4/"
         SYS.DataInputMode = cCOUNTpadInput
