@@ -353,7 +353,7 @@ Partial Public Class frmGapStudyCP
 
         ' Each box must be non-blank and below 25 hours, 60 minutes or 60 seconds before the grid
         ' frame is shown.
-        If txtStartHr.Text <> "" And Val(txtStartHr.Text) < 25 Then bOk1 = True
+        If txtStartHr.Text <> "" And Val(txtStartHr.Text) < 24 Then bOk1 = True
         If txtStartMin.Text <> "" And Val(txtStartMin.Text) < 60 Then bOk2 = True
         If txtStartSec.Text <> "" And Val(txtStartSec.Text) < 60 Then bOk3 = True
 

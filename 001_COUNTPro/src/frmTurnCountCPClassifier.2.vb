@@ -25,7 +25,7 @@ Partial Public Class frmTurnCountCPClassifier
 
         ' All three boxes must be filled, with the hour below 25 and the minute and second below
         ' 60, before the counting controls appear.
-        If txtStartHr.Text <> "" And Val(txtStartHr.Text) < 25 Then bStHrEntered = True
+        If txtStartHr.Text <> "" And Val(txtStartHr.Text) < 24 Then bStHrEntered = True
         If txtStartMin.Text <> "" And Val(txtStartMin.Text) < 60 Then bStMinEntered = True
         If txtStartSec.Text <> "" And Val(txtStartSec.Text) < 60 Then bStSecEntered = True
         If bStHrEntered And bStMinEntered And bStSecEntered Then

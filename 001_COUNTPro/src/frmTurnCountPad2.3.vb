@@ -133,7 +133,7 @@ Partial Public Class frmTurnCountPad2
         Dim iStartHr As Int16, iStartMin As Int16, iStartSec As Int16
 
         ' check to see if they entered valid time for the hour, min and seconds
-        If txtStartHr.Text <> "" And Val(txtStartHr.Text) < 25 Then bHour = True
+        If txtStartHr.Text <> "" And Val(txtStartHr.Text) < 24 Then bHour = True
         If txtStartMin.Text <> "" And Val(txtStartMin.Text) < 60 Then bMin = True
         If txtStartSec.Text <> "" And Val(txtStartSec.Text) < 60 Then bSec = True
 

@@ -403,7 +403,7 @@ Partial Public Class frmTurnCountPad3
 
         ' An empty text box equals Nothing in VB, so it fails. Val gives 0 for text that is not
         ' numeric. The hour limit accepts 24.
-        If Not (txtStartHr.Text = Nothing) And Val(txtStartHr.Text) < 25 Then
+        If Not (txtStartHr.Text = Nothing) And Val(txtStartHr.Text) < 24 Then
             bHaveStartHr = True
         End If
         If Not (txtStartMin.Text = Nothing) And Val(txtStartMin.Text) < 60 Then

@@ -192,6 +192,22 @@ Public Class TurnCountTests
     End Sub
 
     <Fact>
+    Public Sub StudyOptionsShowOnlyForAStartTimeOfTheDay()
+        Dim f = COUNTPro.My.MyProject.Forms.frmTurnCountPad2
+        OpenStudy(f, NewFolder(), 900, cCOUNTpadInput)
+        Try
+            PumpUntil(Function() f.frStartTime.Visible)
+            f.txtStartMin.Text = "00" : f.txtStartSec.Text = "00"
+            f.txtStartHr.Text = "24"
+            Assert.False(f.frTurnData.Visible)
+            f.txtStartHr.Text = "23"
+            Assert.True(f.frTurnData.Visible)
+        Finally
+            CloseStudy(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub IntervalNumberComesFromTheClockUpToTheLastIntervalOfTheVideo()
         Dim f = StartPad2(NewFolder(), 900, "7", "04", "30", "5")
         Try
