@@ -257,7 +257,7 @@ Partial Public Class frmTurnCPErgo
             ' Stopping pauses before writing Temp.pct, and every stop replaces the previous
             ' Temp.pct.
             TogglePauseVideo()
-            btnExport.Visible = True : btnReport.Visible = True : btnSave.Visible = True
+            btnExport.Visible = True : btnReport.Visible = False : btnSave.Visible = True
             btnStartStudy.Text = "Start"
             btnStartStudy.BackColor = Color.LightGreen
             btnPlayPause.Text = "PLAY"

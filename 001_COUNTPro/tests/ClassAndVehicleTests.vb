@@ -137,7 +137,7 @@ Public Class ClassAndVehicleTests
     End Sub
 
     <Fact>
-    Public Sub ErgoCountsTheTemplatesKeysOnTheChosenApproachAndBankAndSavesReportsAndExports()
+    Public Sub ErgoCountsTheTemplatesKeysOnTheChosenApproachAndBankAndSavesAndExports()
         Dim f = COUNTPro.My.MyProject.Forms.frmTurnCPErgo
         Dim dir = StartStudy(f, f.AxVLC, "Turn Count CPErgo", "site.avi")
         PumpUntil(Function() f.frStartTime.Visible)
@@ -169,14 +169,7 @@ Public Class ClassAndVehicleTests
         Assert.Equal(#7:00:00 AM#.TimeOfDay, s.GridStartTime.TimeOfDay)
         Assert.Equal("1", SavedRow(dir & "study.pct", sh.RowCount, 2, 5)(1))
 
-        Assert.True(f.btnReport.Visible)
-        Dim opened As New List(Of String)
-        Answering(Sub() f.btnReport.PerformClick(), Function(w)
-                                                         opened.Add(w.GetType().Name)
-                                                         w.Close() : w.Dispose()
-                                                         Return False
-                                                     End Function)
-        Assert.Contains("frmReportOptions", opened)
+        Assert.False(f.btnReport.Visible)
 
         ExportToExcel(f.btnExport, Sub(w) CType(w, frmExportTurnDX1Template).btnExportToExcel.PerformClick())
         ' The Data sheet is the grid one row down, five columns an approach (EB from 16).
