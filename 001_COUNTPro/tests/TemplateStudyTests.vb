@@ -122,4 +122,50 @@ Public Class TemplateStudyTests
         f.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub PlaylistInfoListsEachFileWithItsStartEndAndTheLengthTheShellGives()
+        Dim dir = NewFolder()
+        gProgramRunMode = 0
+        gUserOs = 0
+        ReadSystemSettings()
+        SYS.TemplateFilePath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Templates") & Path.DirectorySeparatorChar
+        SYS.VideoFilePath = dir
+        SP.PCTASStudySelected = False
+        SP.VideoFileFullPath = dir & "a.avi"
+        SP.VideoFileName = "a.avi"
+        ' As the start screen fills the playlist, on a system whose Explorer shows the length.
+        gUserOs = cOSIsXP
+        PL.NumFilesInPlaylist = 2
+        PL.CurVideoNum = 1
+        ReDim PL.FileName(2)
+        ReDim PL.VideoID(2)
+        ReDim PL.VideoLength(2)
+        For Each v In {New With {.i = 1, .name = "a.avi", .secs = 300}, New With {.i = 2, .name = "b.avi", .secs = 180}}
+            MakeAvi(dir & v.name, v.secs)
+            PL.FileName(v.i) = v.name
+            PL.VideoLength(v.i) = fnGetDuration(dir & v.name)
+            Assert.Equal(v.secs, PL.VideoLength(v.i))
+        Next
+        gUserOs = 0
+
+        Dim f = COUNTPro.My.MyProject.Forms.frmTurnDX1Template
+        f.Show()
+        PumpUntil(Function() f.frStartTime.Visible)
+        Answering(Sub()
+                      f.txtStartHr.Text = "7" : f.txtStartMin.Text = "04" : f.txtStartSec.Text = "30"
+                  End Sub)
+        Dim rows As New List(Of String)
+        Answering(Sub() f.btnPlaylistInfo.PerformClick(), Function(w)
+                                                              Dim stats = TryCast(w, frmPlaylistStats)
+                                                              If stats Is Nothing OrElse Not stats.vaPlaylistStats.Visible Then Return stats Is Nothing
+                                                              Dim sh = stats.vaPlaylistStats.ActiveSheet
+                                                              For r = 0 To sh.RowCount - 1
+                                                                  rows.Add(String.Join(" ", Enumerable.Range(0, 4).Select(Function(c) sh.Cells(r, c).Text)))
+                                                              Next
+                                                              Return True
+                                                          End Function)
+        Assert.Equal({"a.avi 07:04:30 07:09:30 00:05:00", "b.avi 07:09:30 07:12:30 00:03:00"}, rows)
+        f.Dispose()
+    End Sub
+
 End Class

@@ -5,9 +5,10 @@
 // and creates it with its parameterless constructor; the program references this library so that
 // it is copied there. On Windows the real COM object is found first and this class is not used.
 //
-// Only what modMain.fnGetDuration calls is given: GetDetailsOf column 0 is the name; every other
-// column (such as the media length Explorer shows in column 27) stays empty, so fnGetDuration
-// returns -1 and its callers fall back to the video player's length.
+// Only what modMain.fnGetDuration calls is given: GetDetailsOf column 0 is the name; the columns
+// in which Explorer shows a media file's length (21 on XP, 27 on 7 to 10, 36 on Vista) give that
+// length as HH:mm:ss, read from the file's header by the video stand-in's AXVLC.MediaHeader; every
+// other column stays empty.
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -64,12 +65,25 @@ namespace Shell32
             return new FolderItems(list);
         }
 
-        /// <summary>A detail column of an item as text: 0 the name; other columns are empty.</summary>
+        /// <summary>A detail column of an item as text: 0 the name, the duration columns the media length; others are empty.</summary>
         public string GetDetailsOf(object vItem, int iColumn)
         {
             var item = vItem as FolderItem;
             if (item == null) return "";
-            return iColumn == 0 ? item.Name : "";
+            switch (iColumn)
+            {
+                case 0:
+                    return item.Name;
+                case 21:
+                case 27:
+                case 36:
+                    double ms = AXVLC.MediaHeader.Read(item.FullName).LengthMs;
+                    if (ms <= 0) return "";
+                    TimeSpan t = TimeSpan.FromMilliseconds(ms);
+                    return $"{(int)t.TotalHours:00}:{t.Minutes:00}:{t.Seconds:00}";
+                default:
+                    return "";
+            }
         }
     }
 
@@ -90,8 +104,11 @@ namespace Shell32
         internal FolderItem(FileSystemInfo info)
         {
             Name = info.Name;
+            FullName = info.FullName;
         }
 
         public string Name { get; }
+
+        internal string FullName { get; }
     }
 }
