@@ -351,7 +351,7 @@ Partial Public Class frmGapStudyCP
         Dim iMin As Int16
         Dim iSec As Int16
 
-        ' Each box must be non-blank and below 25 hours, 60 minutes or 60 seconds before the grid
+        ' Each box must be non-blank and below 24 hours, 60 minutes or 60 seconds before the grid
         ' frame is shown.
         If txtStartHr.Text <> "" And Val(txtStartHr.Text) < 24 Then bOk1 = True
         If txtStartMin.Text <> "" And Val(txtStartMin.Text) < 60 Then bOk2 = True

@@ -23,7 +23,7 @@ Partial Public Class frmTurnCountCPClassifier
         Dim iMin As Short
         Dim iSec As Short
 
-        ' All three boxes must be filled, with the hour below 25 and the minute and second below
+        ' All three boxes must be filled, with the hour below 24 and the minute and second below
         ' 60, before the counting controls appear.
         If txtStartHr.Text <> "" And Val(txtStartHr.Text) < 24 Then bStHrEntered = True
         If txtStartMin.Text <> "" And Val(txtStartMin.Text) < 60 Then bStMinEntered = True

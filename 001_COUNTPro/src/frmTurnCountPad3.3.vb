@@ -402,7 +402,7 @@ Partial Public Class frmTurnCountPad3
         Dim uStartHr, uStartMin, uStartSec As Short
 
         ' An empty text box equals Nothing in VB, so it fails. Val gives 0 for text that is not
-        ' numeric. The hour limit accepts 24.
+        ' numeric. The hour must be below 24.
         If Not (txtStartHr.Text = Nothing) And Val(txtStartHr.Text) < 24 Then
             bHaveStartHr = True
         End If
