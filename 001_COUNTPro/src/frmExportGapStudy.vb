@@ -132,7 +132,7 @@ Public Class frmExportGapStudy
             Col = 0
             ' The first group of 4 rows is left unmerged; each later group gets one cell in column
             ' 0 spanning its 4 rows.
-            For Row = 4 To CShort(.RowCount) Step 4
+            For Row = 4 To CShort(.RowCount - 1) Step 4
                 .AddSpanCell(Row, Col, 4, 1)
             Next
 
