@@ -562,9 +562,9 @@ Public Class frmExportTurnDX1Template
 
         If SP.NEBSelected Then
             ColOffset = 1
-            ' Rows stop at RowCount - NumBanks, while the other loaders go to RowCount - 1. With
-            ' NumBanks 3 and RowCount 31, rows 4 to 28 are filled and rows 29 and 30 stay blank.
-            For Row = SP.NumBanks + 1 To vaSheet.RowCount - SP.NumBanks
+            ' Rows run to RowCount - 1, as in the other loaders. With
+            ' NumBanks 3 and RowCount 31, rows 4 to 30 are filled.
+            For Row = SP.NumBanks + 1 To vaSheet.RowCount - 1
                 For Bank = 0 To SP.NumColsPerAppr - 1
                     ColA = Bank + ColOffset     'vaSheet column to load
                     Cell = vaSheet.Cells.Item(Row, ColA)
@@ -576,7 +576,7 @@ Public Class frmExportTurnDX1Template
         End If
         If SP.NBSelected Then
             ColOffset = 7
-            For Row = SP.NumBanks + 1 To vaSheet.RowCount - SP.NumBanks
+            For Row = SP.NumBanks + 1 To vaSheet.RowCount - 1
                 For Bank = 0 To SP.NumColsPerAppr - 1
                     ColA = Bank + ColOffset     'vaSheet column to load
                     Cell = vaSheet.Cells.Item(Row, ColA)
@@ -588,7 +588,7 @@ Public Class frmExportTurnDX1Template
         End If
         If SP.NWBSelected Then
             ColOffset = 13
-            For Row = SP.NumBanks + 1 To vaSheet.RowCount - SP.NumBanks
+            For Row = SP.NumBanks + 1 To vaSheet.RowCount - 1
                 For Bank = 0 To SP.NumColsPerAppr - 1
                     ColA = Bank + ColOffset     'vaSheet column to load
                     Cell = vaSheet.Cells.Item(Row, ColA)
