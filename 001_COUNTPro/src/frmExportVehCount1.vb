@@ -122,7 +122,7 @@ Public Class frmExportVehCount1
         Next c
 
         'now load data for each video heading into sequence of columns
-        For r = SP.NumActiveVehClasses To sv.RowCount - 1
+        For r = 1 To sv.RowCount - 1
             For c = 0 To 3
                 For ch = 1 To SP.NumColsPerAppr
                     'Load data for each active class present in video headings
