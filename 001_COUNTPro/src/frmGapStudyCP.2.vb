@@ -228,6 +228,7 @@ Partial Public Class frmGapStudyCP
         sPCTASFile = sCurFilePath & modMain.SP.PCTASFilename
         FS = New FileStream(sPCTASFile, FileMode.Open)
         SR = New StreamReader(FS)
+        Try
 
         sTemp = SR.ReadLine
         ' The first line selects the layout. "1.0" gives a path and a name, and "1.2" gives a
@@ -334,10 +335,12 @@ Partial Public Class frmGapStudyCP
 
         sv_GridData = Nothing
 
+        Finally
         SR.Close()
         FS.Close()
         SR.Dispose()
         FS.Dispose()
+        End Try
 
         txtFileName.Text = modMain.SP.VideoFileFullPath
 
