@@ -174,7 +174,7 @@ Partial Public Class frmGapStudyCP
             Dim dabsolutetime As Long
             ' Big-endian 32-bit value from bytes 13 to 16. For example, bytes 0,0,3,232 give
             ' 3*256+232 = 1000.
-            dabsolutetime = CType(256 * 256 * 256 * data(13) + 256 * 256 * data(14) + 256 * data(15) + data(16), Long)
+            dabsolutetime = CType(256L * 256L * 256L * data(13) + 256L * 256L * data(14) + 256L * data(15) + data(16), Long)
 
             Dim xk80time As Long
             xk80time = CType(dabsolutetime / 1000, Long)
@@ -443,7 +443,9 @@ Partial Public Class frmGapStudyCP
         ' If these threads are different, it returns true.
         If Me.c.InvokeRequired Then
             Dim d As New ReadTextCallback(AddressOf ReadText)
-            Me.Invoke(d, New Object() {[text]})
+            Dim args As Object() = New Object() {[text]}
+            Me.Invoke(d, args)
+            [text] = CType(args(0), String)
         Else
             [text] = Me.c.Text
         End If
@@ -713,7 +715,7 @@ Partial Public Class frmGapStudyCP
     End Function
 
     Private Sub KeyPressHandler()
-        Dim gLastKeyPressed As Int16
+        Dim gLastKeyPressed As Int16 = Me.gLastKeyPressed
 
         ' Unlike ParseKeyPress, nothing here acts until gbStudyStarted is set.
         If Me.gbStudyStarted Then
