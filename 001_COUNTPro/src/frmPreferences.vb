@@ -120,6 +120,14 @@ Public Class frmPreferences
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         ' Controls are copied into SYS first so SaveSystemSettings writes the edited values.
+        Try
+            Dim iWidth As Integer = CInt(txtScreenWidth.Text)
+            Dim iHeight As Integer = CInt(txtScreenHeight.Text)
+            Dim dRatio As Double = CDbl(txtVideoAspectRatio.Text)
+        Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+            MsgBox("Screen width, screen height and video aspect ratio must be valid numbers.")
+            Exit Sub
+        End Try
         Call SavePreferences()
         Call SaveSystemSettings()
         Me.Close()
