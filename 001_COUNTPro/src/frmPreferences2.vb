@@ -125,6 +125,10 @@ Public Class frmPreferences2
         txtCurDefaultTemplate.Text = SYS.CurrentTemplateName
     End Sub
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
+        If Not ScreenValuesValid() Then
+            MsgBox("Please enter numeric values for the screen width, height and video aspect ratio.")
+            Exit Sub
+        End If
         SavePreferences()
         SaveSystemSettings()
         Me.Close()
@@ -133,6 +137,18 @@ Public Class frmPreferences2
         ' it closes.
         frmStartupCP.ShowDialog()
     End Sub
+    Private Function ScreenValuesValid() As Boolean
+        Try
+            Dim w As Integer = CInt(txtScreenWidth.Text)
+            Dim h As Integer = CInt(txtScreenHeight.Text)
+            Dim r As Double = CDbl(txtVideoAspectRatio.Text)
+            Return True
+        Catch ex As InvalidCastException
+            Return False
+        Catch ex As OverflowException
+            Return False
+        End Try
+    End Function
     Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.Close()
         Me.Dispose()
