@@ -346,7 +346,7 @@ Partial Public Class frmReportOptions
                 End If
             Loop While NumRows <= 4
 
-            If SumLast3 >= 0 Then
+            If SumLast3 > 0 Then
                 Cell = .Cells(LoRow, CType(Col, Short))
                 Cell.Text = fnPeakHourStartStop(StartRow)
                 Cell = .Cells(LoRow + 1, CType(Col, Short))
@@ -681,6 +681,7 @@ NextRow:
             If SP.NumBanks > 2 Then UpdateGridStartTime(vaTurnReportData_Bank3)
             If SP.NumBanks > 3 Then UpdateGridStartTime(vaTurnReportData_Bank4)
             UpdateGridStartTime(vaTurnReportData_All)
+            FindPeakHrStartAndEndRows()
         End If
 
     End Sub
