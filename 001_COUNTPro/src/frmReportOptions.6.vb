@@ -24,6 +24,7 @@ Partial Public Class frmReportOptions
 
         iFile = New System.IO.FileStream(sFullPathAndFilename, IO.FileMode.Open)
         iReader = New System.IO.StreamReader(iFile)
+        Try
 
         iLine = iReader.ReadLine
 
@@ -193,10 +194,12 @@ Partial Public Class frmReportOptions
             iSheet = Nothing
         End If
 
+        Finally
         iReader.Close()
         iFile.Close()
         iReader.Dispose()
         iFile.Dispose()
+        End Try
 
         gdOrigStartTime = SP.StartTime
         ' VideoDuration is in seconds; a 07:00:00 start with 3600 gives 08:00:00.
@@ -233,7 +236,7 @@ Partial Public Class frmReportOptions
 
         c = 0
         ' Merges column 0 across each interval's NumBanks rows so one time label covers them.
-        For r = SP.NumBanks To iGrid.RowCount Step SP.NumBanks
+        For r = SP.NumBanks To iGrid.RowCount - 1 Step SP.NumBanks
             iGrid.AddSpanCell(r, c, SP.NumBanks, 1)
         Next r
 
