@@ -28,6 +28,7 @@ Partial Public Class frmReportOptions
 
         FileHandle = New FileStream(fullPCTASFileSpec, FileMode.Open)
         sr = New StreamReader(FileHandle)
+        Try
 
         pctVersion = sr.ReadLine
 
@@ -168,12 +169,14 @@ Partial Public Class frmReportOptions
             Next bankcol
 
             row += 1
-        Loop While row <= (SP.NumIntervals - 1) * 2
+        Loop While row <= SP.NumIntervals
 
+        Finally
         sr.Close()
         FileHandle.Close()
         sr.Dispose()
         FileHandle.Dispose()
+        End Try
 
         'set endtime in form data variable
 
@@ -187,6 +190,8 @@ Partial Public Class frmReportOptions
         SP.EndTime = DateAdd("s", SP.VideoDuration, SP.StartTime)
 
         'add times in time column of grid
+        NumLines = SP.NumIntervals
+        MinuteIncrement = SP.Interval
         ff = 0
         ln = 0
         For row = 1 To NumLines
