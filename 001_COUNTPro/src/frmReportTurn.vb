@@ -64,7 +64,7 @@ Public Class frmReportTurn
     ''' Rebuilds the whole document on every call. Sections come in a fixed order, each switched by
     ''' Rep.PrintRep(1..6). A section adds a page break before itself only when an earlier section
     ''' was printed, so the first printed section opens page 1. Inside sections 1 and 6, banks 2 to
-    ''' 4 always start with a break.
+    ''' 4 start with a break only when an earlier bank of that section was printed.
     ''' </summary>
     Private Sub PrintTM1Report(ByVal doc As C1PrintDocument)
 
@@ -108,7 +108,7 @@ Public Class frmReportTurn
             End If
 
             If Rep.PrintBank2 = True Then
-                GoToNewPage(doc)
+                If Rep.PrintBank1 = True Then GoToNewPage(doc)
                 Rep.CurBankName = "Trucks and Bikes"
                 RenderReportTitle(doc)
                 RenderReportHeader(doc)
@@ -116,7 +116,7 @@ Public Class frmReportTurn
             End If
 
             If Rep.PrintBank3 = True Then
-                GoToNewPage(doc)
+                If Rep.PrintBank1 = True Or Rep.PrintBank2 = True Then GoToNewPage(doc)
                 Rep.CurBankName = "Bank 3"
                 RenderReportTitle(doc)
                 RenderReportHeader(doc)
@@ -124,7 +124,7 @@ Public Class frmReportTurn
             End If
 
             If Rep.PrintBank4 = True Then
-                GoToNewPage(doc)
+                If Rep.PrintBank1 = True Or Rep.PrintBank2 = True Or Rep.PrintBank3 = True Then GoToNewPage(doc)
                 Rep.CurBankName = "Bank 4"
                 RenderReportTitle(doc)
                 RenderReportHeader(doc)
@@ -191,21 +191,21 @@ Public Class frmReportTurn
             End If
 
             If Rep.PrintBank2 = True Then
-                GoToNewPage(doc)
+                If Rep.PrintBank1 = True Then GoToNewPage(doc)
                 Rep.CurBankName = "Trucks"
                 RenderReportTitle(doc)
                 RenderReportHeader(doc)
                 RenderTurnPlotVols1(doc, frmReportOptions.vaTurnReportData_Trucks, 0)
             End If
             If Rep.PrintBank3 = True Then
-                GoToNewPage(doc)
+                If Rep.PrintBank1 = True Or Rep.PrintBank2 = True Then GoToNewPage(doc)
                 Rep.CurBankName = "Bank 3"
                 RenderReportTitle(doc)
                 RenderReportHeader(doc)
                 RenderTurnPlotVols1(doc, frmReportOptions.vaTurnReportData_Bank3, 0)
             End If
             If Rep.PrintBank4 = True Then
-                GoToNewPage(doc)
+                If Rep.PrintBank1 = True Or Rep.PrintBank2 = True Or Rep.PrintBank3 = True Then GoToNewPage(doc)
                 Rep.CurBankName = "Bank 4"
                 RenderReportTitle(doc)
                 RenderReportHeader(doc)
@@ -563,10 +563,10 @@ Public Class frmReportTurn
                 cData = 25
                 CurCell = .Cells(CurDataRow + 1, cData)
                 CurTime = CurCell.Text
-                t.Cells(nData, cData).Text = CurTime
                 If CurTime = "-1" Then
                     CurTime = "-"
                 End If
+                t.Cells(nData, cData).Text = CurTime
                 t.Cells(nData, cData).CellStyle.TextAlignVert = AlignVertEnum.Center
 
                 nData += 1
@@ -627,10 +627,10 @@ Public Class frmReportTurn
                 cData = 25
                 CurCell = .Cells(CurDataRow + 1, cData)
                 CurTime = CurCell.Text
-                t.Cells(nData, cData).Text = CurTime
                 If CurTime = "-1" Then
                     CurTime = "-"
                 End If
+                t.Cells(nData, cData).Text = CurTime
                 t.Cells(nData, cData).CellStyle.TextAlignVert = AlignVertEnum.Center
 
             End If
@@ -662,10 +662,10 @@ Public Class frmReportTurn
                 cData = 25
                 CurCell = .Cells(CurDataRow, cData)
                 CurTime = CurCell.Text
-                t.Cells(nData, cData).Text = CurTime
                 If CurTime = "-1" Then
                     CurTime = "-"
                 End If
+                t.Cells(nData, cData).Text = CurTime
                 t.Cells(nData, cData).CellStyle.TextAlignVert = AlignVertEnum.Center
 
                 nData = nData + 1
@@ -722,10 +722,10 @@ Public Class frmReportTurn
                 cData = 25
                 CurCell = .Cells(CurDataRow, cData)
                 CurTime = CurCell.Text
-                t.Cells(nData, cData).Text = CurTime
                 If CurTime = "-1" Then
                     CurTime = "-"
                 End If
+                t.Cells(nData, cData).Text = CurTime
                 t.Cells(nData, cData).CellStyle.TextAlignVert = AlignVertEnum.Center
             End If
 
@@ -934,14 +934,13 @@ Public Class frmReportTurn
 
         ' The percentage base is the four movements of each approach, columns g * 6 + 2 to g * 6 +
         ' 5, taken from the Grand Total row just written rather than from the sheet's Appr Total.
-        ' CarTot is the same sum over all four approaches. These cells must hold whole numbers for
-        ' CInt.
+        ' CarTot is the same sum over all four approaches. A dash in these cells counts as 0.
         For aData As Short = 0 To 3
             For c As Short = 2 To 5   'add across the appr for percentage basis
                 cData = CShort(aData * 6 + c)
                 strTemp = t.Cells(rRep, cData).Text
 
-                intTemp = CInt(strTemp)
+                If strTemp = "-" Then intTemp = 0 Else intTemp = CInt(strTemp)
                 VolTot(aData) = VolTot(aData) + intTemp
                 CarTot = CarTot + intTemp
 
@@ -955,7 +954,7 @@ Public Class frmReportTurn
 
                 strTemp = t.Cells(rRep, cData).Text
 
-                intTemp = CInt(strTemp)
+                If strTemp = "-" Then intTemp = 0 Else intTemp = CInt(strTemp)
 
                 If VolTot(aData) = 0 Then
                     t.Cells(rRep + 1, cData).Text = "-"
@@ -2620,7 +2619,7 @@ Public Class frmReportTurn
 
         xa.Thickness = 1
         xa.AnnoFormat = C1.Win.C1Chart.FormatEnum.DateManual
-        xa.AnnoFormatString = "hh:mm"
+        xa.AnnoFormatString = "HH:mm"
 
         xa.GridMajor.AutoSpace = True
         xa.GridMajor.Color = Color.DimGray
