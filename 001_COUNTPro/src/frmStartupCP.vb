@@ -428,8 +428,8 @@ Public Class frmStartupCP
 
                 SYS.VideoFilePath = fnPathName(fileName)
                 SP.VideoFileFullPath = fileName
-                ' The last four characters are dropped. Example: "clip.avi" becomes "clip", while
-                ' "clip.mpeg" becomes "clip.".
+                ' The extension is dropped. Example: "clip.avi" becomes "clip", and
+                ' "clip.mpeg" becomes "clip".
                 SP.VideoFileName = fnFileName2(fileName)
 
                 gbVideoSelected = True
@@ -506,13 +506,10 @@ Public Class frmStartupCP
 
     Private Function fnFileName2(ByVal sFullPath As String) As String
         Dim sFileNameExt As String
-        Dim iLen As Int16
 
         sFileNameExt = System.IO.Path.GetFileName(sFullPath)
 
-        iLen = Len(sFileNameExt)
-
-        Return Mid(sFileNameExt, 1, iLen - 4)
+        Return System.IO.Path.GetFileNameWithoutExtension(sFileNameExt)
 
     End Function
 
