@@ -12,6 +12,8 @@ Partial Public Class frmTurnCPErgo
         ' ReDim without Preserve clears all nine start columns on every read, so an approach
         ' disabled in this template keeps 0 rather than a value from an earlier template.
         ReDim TP.StartCol(8)        'for Exit Mode AX
+        Dim fstr As FileStream = Nothing
+        Dim stb As StreamReader = Nothing
 
         Try
             Dim ky As Short     'key value as  a short
@@ -37,8 +39,6 @@ Partial Public Class frmTurnCPErgo
             TP.bEnableEB = False
             TP.bEnableSEB = False
 
-            Dim fstr As FileStream
-            Dim stb As StreamReader
             fstr = New FileStream(sFileNameAndPath, FileMode.Open)
             stb = New StreamReader(fstr)
 
@@ -181,6 +181,9 @@ Partial Public Class frmTurnCPErgo
             ' Any failure ends the read where it happened. TP keeps the values set so far, and
             ' grid rows and keys loaded before the failure stay in place.
             MsgBox(Err.Description)
+        Finally
+            If stb IsNot Nothing Then stb.Dispose()
+            If fstr IsNot Nothing Then fstr.Dispose()
         End Try
 
     End Sub
@@ -196,6 +199,8 @@ Partial Public Class frmTurnCPErgo
     Private Sub ReadKBErgoKPTFile()
 
         ReDim TP.StartCol(8)        'for Exit Mode AX
+        Dim fstr As FileStream = Nothing
+        Dim stb As StreamReader = Nothing
 
         Try
             Dim ky As Short     'key value as  a short
@@ -219,8 +224,6 @@ Partial Public Class frmTurnCPErgo
             TP.bEnableEB = False
             TP.bEnableSEB = False
 
-            Dim fstr As FileStream
-            Dim stb As StreamReader
             fstr = New FileStream(sFileNameAndPath, FileMode.Open)
             stb = New StreamReader(fstr)
 
@@ -342,6 +345,9 @@ Partial Public Class frmTurnCPErgo
 
         Catch exErr As Exception
             MsgBox(Err.Description)
+        Finally
+            If stb IsNot Nothing Then stb.Dispose()
+            If fstr IsNot Nothing Then fstr.Dispose()
         End Try
 
     End Sub
