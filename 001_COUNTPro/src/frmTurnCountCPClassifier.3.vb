@@ -192,7 +192,7 @@ Partial Public Class frmTurnCountCPClassifier
             ' When a study is selected, the existing counts are kept. Otherwise every data cell is
             ' blanked, leaving the column 0 labels.
             If Not SP.PCTASStudySelected Then
-                For IntCls = 1 To .RowCount - 1
+                For IntCls = 0 To .RowCount - 1
                     For IntCol = 1 To .ColumnCount - 1
                         .Cells(IntCls, IntCol).Text = ""
                     Next IntCol
@@ -294,7 +294,7 @@ Partial Public Class frmTurnCountCPClassifier
                 IntAppr = Appr + 5
 
                 With .Cells(Row - 1, IntAppr)
-                    .Text = "0"
+                    If .Text = "" Then .Text = "0"
                 End With
 
             End If
@@ -507,6 +507,8 @@ Partial Public Class frmTurnCountCPClassifier
                             End With
 
                             gBankKeyEnabled = 0
+                            gbLastKeyWasBankKey = False
+                            gLastBankKey = 0
 
                         Case Else
 
