@@ -71,7 +71,7 @@ Partial Public Class frmTurnCountPad2
             Else
                 LoadSelectedPCTASStudy()
                 InitVideoParms(bOk)
-                ' Closes the form when a playlist file is missing. bOk is False only on that path.
+                ' Closes the form when a video file is missing. bOk is False only on that path.
                 If bOk = False Then Close()
             End If
             ' ###########################################################
@@ -175,7 +175,7 @@ Partial Public Class frmTurnCountPad2
             btnExit.Left = lblStatus.Left + lblStatus.Width - btnExit.Width
             ' Shrinks the grid so it ends before the Exit button.
             If vaTurn2Data.Left + vaTurn2Data.Width > btnExit.Left Then
-                vaTurn2Data.Width = btnExit.Left - 10
+                vaTurn2Data.Width = btnExit.Left - vaTurn2Data.Left - 10
             End If
 
             ' Add any extra space into height of grid
@@ -235,6 +235,7 @@ Partial Public Class frmTurnCountPad2
         sTempFile = sTempDir & SP.PCTASFilename
         FS = New System.IO.FileStream(sTempFile, IO.FileMode.Open)
         SR = New System.IO.StreamReader(FS)
+        Try
         iVersionCheck = SR.ReadLine
         If iVersionCheck = "1.0" Then                  ' Original version
             SP.PCTVersion = iVersionCheck
@@ -346,11 +347,13 @@ Partial Public Class frmTurnCountPad2
             Next
         Next
         SheetView = Nothing
+        Finally
         SR.Close()
         FS.Close()
 
         SR.Dispose()
         FS.Dispose()
+        End Try
 
         txtFileName.Text = SP.VideoFileFullPath
         DateTimePicker1.Value = SP.StartDate     ' Fill in Study Start Date
@@ -478,7 +481,10 @@ Partial Public Class frmTurnCountPad2
                 MuteAudio()
                 bOk = True   ' All is well
             Else
-                bOk = True
+                gbVideoIsPlaying = False
+                Timer1.Enabled = False
+                MsgBox("Cannot find video file. Please check Videos folder.")
+                bOk = False
             End If
         End If
 
