@@ -170,7 +170,7 @@ Partial Public Class frmTurnCountPad2
 
                 ' Calc num millisecs to set current position
 
-                If lOffsetForNewSetStudyTime > 0 Then
+                If lOffsetForNewSetStudyTime >= 0 Then
                     SetCurVideoPosition(lOffsetForNewSetStudyTime)
                     ' Waits half a second before reading the time back, so the slider shows the
                     ' position after the seek.
@@ -190,7 +190,7 @@ Partial Public Class frmTurnCountPad2
                     Else
                         ' When Interval is zero, lCurrentInterval stays 0 and the grid scrolls to
                         ' the top row.
-                        Debugger.Break()
+                        If Debugger.IsAttached Then Debugger.Break()
                     End If
 
                     shNewRow = CInt(lCurrentInterval * SP.NumBanks)
