@@ -168,6 +168,7 @@ Partial Public Class frmTurnCountPad3
                         Call StopVideo()
                         MsgBox("Can't find length of video. Can't proceed. Contact Tech Support.")
                         Me.Close()
+                        Exit Sub
                     End If
                 End If
 
@@ -338,6 +339,7 @@ Partial Public Class frmTurnCountPad3
 
         FS = New FileStream(pctFile, FileMode.Open)
         sr = New StreamReader(FS)
+        Try
 
         sFileVersion = sr.ReadLine
         ' The first line selects the layout. "1.0" sets bIsPCT12, "1.2" sets bIsPCT13, and any
@@ -506,10 +508,12 @@ Partial Public Class frmTurnCountPad3
         End With
 
 
-        sr.Close()
-        FS.Close()
-        sr.Dispose()
-        FS.Dispose()
+        Finally
+            sr.Close()
+            FS.Close()
+            sr.Dispose()
+            FS.Dispose()
+        End Try
 
         ' Show Other Titles
         ' ------------------
