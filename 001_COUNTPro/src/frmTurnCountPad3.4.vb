@@ -774,7 +774,8 @@ Partial Public Class frmTurnCountPad3
         fnToDate2 = Date.Parse(sD)
         Exit Function
 
-L0:     On Error GoTo L1
+L0:     On Error GoTo -1
+        On Error GoTo L1
         fnToDate2 = Date.ParseExact(sD, "MM/dd/yy", cInfo1)
         Exit Function
 
