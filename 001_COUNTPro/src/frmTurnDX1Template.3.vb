@@ -486,9 +486,9 @@ Partial Public Class frmTurnDX1Template
         TP.bEnableEB = False
         TP.bEnableSEB = False
 
+        Dim inFile As FileStream = Nothing
+        Dim inStream As StreamReader = Nothing
         Try
-            Dim inFile As FileStream
-            Dim inStream As StreamReader
             Dim sInputFileName As String = ""
             Dim sTemplateFilePath As String = ""
             Dim sNextItem As String
@@ -587,6 +587,8 @@ Partial Public Class frmTurnDX1Template
             inStream.Dispose()
         Catch
             MsgBox(Err.Description)
+            If inStream IsNot Nothing Then inStream.Dispose()
+            If inFile IsNot Nothing Then inFile.Dispose()
             Exit Sub
         End Try
     End Sub
