@@ -152,7 +152,7 @@ Partial Public Class frmTurnDX1Template
             If TP.NumBanks > 1 Then
                 ' When there is more than one bank, the time cell in column 0 spans all the bank
                 ' rows of its interval.
-                For row = TP.NumBanks To .RowCount Step TP.NumBanks
+                For row = TP.NumBanks To .RowCount - 1 Step TP.NumBanks
                     .AddSpanCell(row, col, TP.NumBanks, 1)
                 Next row
             End If
