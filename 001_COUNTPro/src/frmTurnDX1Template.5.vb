@@ -87,7 +87,7 @@ Partial Public Class frmTurnDX1Template
         If chkApprOpt1.Text = "Peds" Then SP.PedsSelected = chkApprOpt1.Checked
         If chkApprOpt2.Text = "Bikes" Then SP.BikesSelected = chkApprOpt2.Checked
 
-        vaFile = New FileStream(sPath, FileMode.OpenOrCreate)
+        vaFile = New FileStream(sPath, FileMode.Create)
         objStreamWriter = New StreamWriter(vaFile)
 
         objStreamWriter.Write(CStr(SP.PCTVersion) + vbCrLf)
@@ -203,6 +203,7 @@ Partial Public Class frmTurnDX1Template
 
         vaFile = New FileStream(sVidFileName, FileMode.Open)
         Dim objStreamReader As New StreamReader(vaFile)
+        Try
 
         ' The first line tells the formats apart: "1.0" and "1.2" are version tags, and anything
         ' else is an older file whose first line is the video path.
@@ -326,10 +327,12 @@ Partial Public Class frmTurnDX1Template
 
         vaStudy1 = Nothing
 
+        Finally
         objStreamReader.Close()
         vaFile.Close()
         objStreamReader.Dispose()
         vaFile.Dispose()
+        End Try
 
         txtFileName.Text = SP.VideoFileFullPath
         DateTimePicker1.Value = SP.StartDate
