@@ -178,7 +178,7 @@ Partial Public Class frmTurnDX1Template
         End If
 
         If lblStatus.Left + lblStatus.Width > btnExit.Left Then
-            lblStatus.Width = lblStatus.Width - (lblStatus.Width - btnExit.Width + 4)
+            lblStatus.Width = lblStatus.Width - (lblStatus.Left + lblStatus.Width - btnExit.Left + 4)
         End If
 
         ' This is set after the fit checks so the grid width follows the final frame width.
