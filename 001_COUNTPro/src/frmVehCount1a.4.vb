@@ -234,6 +234,8 @@ Partial Public Class frmVehCount1a
         TP.bEnableNB = False
         TP.bEnableEB = False
 
+        Dim aFile As System.IO.FileStream = Nothing
+        Dim sr As System.IO.StreamReader = Nothing
         Try
             Dim sTempVar As String
             Dim iVal As Short
@@ -253,8 +255,8 @@ Partial Public Class frmVehCount1a
                 sComboFile = SYS.TemplateFilePath & SYS.CurrentTemplateName & sFileExt
             End If
 
-            Dim aFile As New System.IO.FileStream(sComboFile, System.IO.FileMode.Open)
-            Dim sr As New System.IO.StreamReader(aFile)  'create a stream reader
+            aFile = New System.IO.FileStream(sComboFile, System.IO.FileMode.Open)
+            sr = New System.IO.StreamReader(aFile)  'create a stream reader
 
             TP.sTemplateName = sr.ReadLine
             TP.sTemplateNotes = sr.ReadLine
@@ -366,6 +368,8 @@ Partial Public Class frmVehCount1a
             ' Any open, read or parse failure lands here. The message is shown and TP keeps
             ' whatever was filled in before the failure.
             MsgBox(Err.Description)
+            If sr IsNot Nothing Then sr.Close()
+            If aFile IsNot Nothing Then aFile.Close()
         End Try
     End Sub
 
@@ -736,7 +740,7 @@ Partial Public Class frmVehCount1a
 
         ' Each step covers one block of NumVehClasses rows, starting with the first interval at
         ' row NumVehClasses + 1, so a class is shown or hidden in every interval alike.
-        For HourCnt = TP.NumVehClasses To NumRows Step TP.NumVehClasses
+        For HourCnt = TP.NumVehClasses To NumRows - TP.NumVehClasses Step TP.NumVehClasses
             For RowCnt = 1 To TP.NumVehClasses
                 If lstVehClasses.GetSelected(RowCnt - 1) Then
                     shtPreview.SetRowVisible(HourCnt + RowCnt, True)
