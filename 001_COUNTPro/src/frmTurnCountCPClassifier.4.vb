@@ -194,6 +194,7 @@ Partial Public Class frmTurnCountCPClassifier
 
         FS = New FileStream(SYS.PCTASFilePath & SP.PCTASFilename, FileMode.Open)
         SR = New StreamReader(FS)
+        Try
         SP.PCTVersion = SR.ReadLine
         sDir = SR.ReadLine
         ' Playlist: count, names, current index (a single file is count 1, its name, 1).
@@ -255,10 +256,12 @@ Partial Public Class frmTurnCountCPClassifier
                 Next
             Next
         End With
+        Finally
         SR.Close()
         FS.Close()
         SR.Dispose()
         FS.Dispose()
+        End Try
 
         txtFileName.Text = SP.VideoFileFullPath
         DateTimePicker1.Value = SP.StartDate

@@ -269,6 +269,7 @@ Partial Public Class frmVehCount1a
         'open count file and create input stream
         FS = New System.IO.FileStream(CountFileName, IO.FileMode.Open)
         FR = New System.IO.StreamReader(FS)
+        Try
 
         'read and perform version checks
         SP.PCTVersion = FR.ReadLine()
@@ -359,12 +360,14 @@ Partial Public Class frmVehCount1a
         End With
 
         'close ASCII data file
+        Finally
         FR.Close()
         FS.Close()
 
         'dispose of class handles
         FR.Dispose()
         FS.Dispose()
+        End Try
 
         'set video path name in app
         txtFileName.Text = SP.VideoFileFullPath

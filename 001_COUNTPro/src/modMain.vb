@@ -835,6 +835,7 @@ Module modMain
         ' from the file corresponding to the specified stream
 
         Dim oStreamReader As New System.IO.StreamReader(oFileStream)
+        Try
 
         ' The first line is either a version tag, "1.0" or "1.2", or, in the oldest format, the
         ' full video path itself.
@@ -979,11 +980,13 @@ Module modMain
 
         End If
 
+        Finally
         oStreamReader.Close()
         oFileStream.Close()
 
         oStreamReader.Dispose()
         oFileStream.Dispose()
+        End Try
 
     End Sub
 
