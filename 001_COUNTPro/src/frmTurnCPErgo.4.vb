@@ -122,7 +122,7 @@ Partial Public Class frmTurnCPErgo
             lblStatus.Left = frVideoControls.Left + frVideoControls.Width + 4
         End If
         If lblStatus.Left + lblStatus.Width > btnExit.Left Then
-            lblStatus.Width = lblStatus.Width - (lblStatus.Width - btnExit.Width + 4)
+            lblStatus.Width = lblStatus.Width - (lblStatus.Left + lblStatus.Width - btnExit.Left + 4)
         End If
 
         txtStartHr.Text = ""

@@ -121,7 +121,7 @@ Partial Public Class frmVehCount1a
         If (frVideoControls.Left + frVideoControls.Width) > lblStatus.Left Then
             lblStatus.Left = (frVideoControls.Left + frVideoControls.Width) + 4
         End If
-        If (lblStatus.Left + lblStatus.Width) > btnExit.Left Then lblStatus.Width = lblStatus.Width - ((lblStatus.Width - btnExit.Width) + 4)
+        If (lblStatus.Left + lblStatus.Width) > btnExit.Left Then lblStatus.Width = lblStatus.Width - ((lblStatus.Left + lblStatus.Width - btnExit.Left) + 4)
         txtStartHr.Text = ""
         txtStartMin.Text = ""
         txtStartSec.Text = ""
