@@ -678,10 +678,10 @@ Partial Public Class frmGapStudyCP
         End If
 
         Dim lSecsPastStartOfVid As Long
-        ' The result is in milliseconds, despite the variable name. An offset of zero or less
-        ' leaves the video position unchanged.
+        ' The result is in milliseconds, despite the variable name. An offset of zero is the
+        ' start of the video.
         lSecsPastStartOfVid = (fnNumSecsFromOrigTime(sTimeToSet)) * 1000
-        If lSecsPastStartOfVid > 0 Then
+        If lSecsPastStartOfVid >= 0 Then
             SetCurVideoPosition(lSecsPastStartOfVid)
             ' The pause gives the player time to settle before its time is read back for the
             ' slider.
@@ -696,7 +696,7 @@ Partial Public Class frmGapStudyCP
                 ' 0 and the top row is 0.
                 lSecsTime = lNumMins \ SP.Interval
             Else
-                Debugger.Break()
+                If Debugger.IsAttached Then Debugger.Break()
             End If
             Row = (lSecsTime * SP.NumBanks)
             vaGapData.SetViewportTopRow(0, Row)

@@ -282,8 +282,8 @@ Partial Public Class frmTurnCountPad3
         ' compute number of seconds from original lower bound for start time
         newPos = fnNumSecsFromOrigTime(sTimeToSet) * 1000   ' get number of seconds from original start time, convert to miliseconds
 
-        ' A time equal to the study start gives 0, and nothing is moved.
-        If newPos > 0 Then
+        ' A time equal to the study start gives 0, the start of the video.
+        If newPos >= 0 Then
             ' set the new current position
             SetCurVideoPosition(newPos)
             ' fnVideoTime is read only after the wait so the slider shows the position after the
@@ -298,7 +298,7 @@ Partial Public Class frmTurnCountPad3
             If Not SP.Interval = 0 Then
                 NumSecsFromOrigTime = IntervalsSinceStart \ SP.Interval        ' # seconds from original start time
             Else
-                Stop
+                If Debugger.IsAttached Then Stop
             End If
             Dim i As Integer
             i = NumSecsFromOrigTime * SP.NumBanks
