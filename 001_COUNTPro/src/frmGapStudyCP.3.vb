@@ -575,7 +575,7 @@ Partial Public Class frmGapStudyCP
 
         ' Column 0 is merged over each four-row interval block, so one start time labels all four
         ' approach rows.
-        For I3 = SP.NumBanks To (MySheetView.RowCount) Step SP.NumBanks
+        For I3 = SP.NumBanks To (MySheetView.RowCount - 1) Step SP.NumBanks
             MySheetView.AddSpanCell(I3, j, SP.NumBanks, 1)
         Next
 

@@ -234,7 +234,7 @@ Partial Public Class frmReportOptions
             RNEND = .RowCount
             ' Column 0 is spanned over four rows per group starting at row 4, so one time cell
             ' covers the four approach rows.
-            For RN = EC To RNEND Step EC
+            For RN = EC To RNEND - 1 Step EC
                 .AddSpanCell(RN, CV, 4, 1)
             Next RN
 
@@ -295,7 +295,7 @@ Partial Public Class frmReportOptions
             CV = 0
             EC = 4
             RNEND = .RowCount
-            For RN = EC To RNEND Step EC
+            For RN = EC To RNEND - 1 Step EC
                 .AddSpanCell(RN, CV, 4, 1)
             Next RN
 

@@ -341,7 +341,7 @@ Partial Public Class frmTurnCountPad2
 
         ' add the interval starting time in the left 2-5 column of each interval
         iColumnNum = 0
-        For I = SP.NumBanks To shS.RowCount Step SP.NumBanks
+        For I = SP.NumBanks To shS.RowCount - 1 Step SP.NumBanks
             shS.AddSpanCell(I, iColumnNum, SP.NumBanks, 1)
         Next
 
@@ -539,7 +539,7 @@ Partial Public Class frmTurnCountPad2
 
         ' add the interval starting time in the left 2-5 column of each interval
         iColumnNum = 0
-        For I = SP.NumBanks To shS.RowCount Step SP.NumBanks
+        For I = SP.NumBanks To shS.RowCount - 1 Step SP.NumBanks
             shS.AddSpanCell(I, iColumnNum, SP.NumBanks, 1)
         Next
 

@@ -591,7 +591,7 @@ Partial Public Class frmTurnCountPad3
         'add col headers ...
         colNum = 0
         ' Merge column 0 across each bank block so one time label covers all its rows.
-        For iRowNum = SP.NumBanks To mySheet.RowCount Step SP.NumBanks
+        For iRowNum = SP.NumBanks To mySheet.RowCount - 1 Step SP.NumBanks
             mySheet.AddSpanCell(iRowNum, colNum, SP.NumBanks, 1)
         Next
 
