@@ -457,7 +457,7 @@ Partial Public Class frmReportOptions
             Next row
 
 NextRow:
-            If gPkHrIntVol(XM, Col) >= 0 Then
+            If gPkHrIntVol(XM, Col) > 0 Then
                 Cell = .Cells(LoRow, CType(Col, Short))
                 Cell.Text = fnPeakHourStartStop(gPkHrStartRow(XM, Col))
                 Cell = .Cells(LoRow + 1, CType(Col, Short))

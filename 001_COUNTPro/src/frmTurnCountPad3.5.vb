@@ -834,7 +834,9 @@ Partial Public Class frmTurnCountPad3
         ' If these threads are different, it returns true.
         If c.InvokeRequired Then
             Dim d As New ReadTextCallback(AddressOf ReadText)
-            Me.Invoke(d, New Object() {[text]})
+            Dim args As Object() = New Object() {[text]}
+            Me.Invoke(d, args)
+            [text] = CType(args(0), String)
         Else
             [text] = c.Text
         End If
