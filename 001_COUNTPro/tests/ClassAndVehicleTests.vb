@@ -105,6 +105,8 @@ Public Class ClassAndVehicleTests
         ' 07:05:10 is interval 2, rows 15 to 29: peds on its header row, class n on row 15 + n.
         ' SB Right (class 2 by default), class 3 then SB Thru, NB Right, SB and NB peds, SB Left undone.
         Type(f, "1m2a5e3'")
+        ' Back into interval 1 and on into 2 again: the counts of interval 2 stay.
+        PlayTo(5) : PlayTo(40)
         f.btnStartStudy.PerformClick()
 
         Dim sh = f.vaTurnClassData_Sheet1

@@ -204,6 +204,18 @@ Public Class ContinueAndReportTests
                     End Function)
         ' Interval 07:15 cars SB Thru 80, 08:00 trucks NB Right 20; the video stands at 07:10:00.
         Assert.Equal({"07:00", "80", "20", "07:10:00"}, cells)
+
+        ' Without its video the study form says so and closes; one still open after 5 s is closed here.
+        File.Delete(dir & "site.avi")
+        Dim opened = Date.Now, leftOpen = False
+        SelectStudy(Function(f)
+                        Dim t = TryCast(f, frmTurnCountPad2)
+                        If t Is Nothing Then Return CloseStartScreen(f)
+                        If Date.Now < opened.AddSeconds(5) Then Return False
+                        leftOpen = True
+                        Return Later(f, AddressOf t.Close)
+                    End Function)
+        Assert.False(leftOpen)
     End Sub
 
     <Fact>

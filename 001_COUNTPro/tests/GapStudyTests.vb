@@ -82,7 +82,7 @@ Public Class GapStudyTests
     End Function
 
     ''' <summary>Answers the study's Save dialog with this file (and OK to replacing it and to other messages).</summary>
-    Private Shared Function SaveAs(file As String) As Func(Of Form, Boolean)
+    Friend Shared Function SaveAs(file As String) As Func(Of Form, Boolean)
         Return Function(d)
                    Dim all = Descendants(d).ToList()
                    Dim yes = all.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes" OrElse b.Text = "OK")

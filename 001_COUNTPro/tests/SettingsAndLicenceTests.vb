@@ -37,6 +37,14 @@ Public Class SettingsAndLicenceTests
         Assert.True(SYS.TemCPLiteEnabled)
         Assert.Equal(1.78, SYS.VideoAspectRatio, 3)
         Assert.Equal("DD/MM/YY", SYS.DateFormat)
+
+        ' Preferences with a blank screen width say so and stay open.
+        Dim p = COUNTPro.My.MyProject.Forms.frmPreferences2
+        p.Show()
+        p.txtScreenWidth.Text = ""
+        Assert.NotEmpty(Answering(Sub() p.btnOk.PerformClick()))
+        Assert.True(p.Visible)
+        p.Dispose()
         File.Delete(BinPath)
     End Sub
 

@@ -103,6 +103,10 @@ Public Class TemplateStudyTests
         Dim firstData = lines.Length - (sh.RowCount - 4)
         Assert.Equal("4", lines(firstData - 1))
         Assert.Equal("2", lines(firstData).Split(","c)(0))
+        ' Save over a longer study file: it holds what Temp.pct holds and nothing of the old file.
+        File.WriteAllLines(dir & "study.pct", Enumerable.Repeat("9", 20000))
+        Answering(Sub() f.btnSave.PerformClick(), GapStudyTests.SaveAs(dir & "study.pct"))
+        Assert.Equal(lines, File.ReadAllLines(dir & "study.pct"))
 
         ' The export form (what Export opens without the NORLAVEX licence) loads its grid a second
         ' after it opens.
