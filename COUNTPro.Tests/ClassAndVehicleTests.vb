@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports NPOI.HSSF.UserModel
 
-' J8 to J10: the 14-class turn count (frmTurnCountCPClassifier), the ergonomic template turn count
+' The 14-class turn count (frmTurnCountCPClassifier), the ergonomic template turn count
 ' (frmTurnCPErgo) and the vehicle count by lane and class (frmVehCount1a), each started as the
 ' template choice starts it, with their .pct files and exports.
 Public Class ClassAndVehicleTests

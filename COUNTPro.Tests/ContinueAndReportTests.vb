@@ -1,4 +1,4 @@
-' J12, J13: continue a saved study (frmSelectStudy, then the study's form) and reports on a saved
+' Continue a saved study (frmSelectStudy, then the study's form) and reports on a saved
 ' study (frmSelectStudy, frmReportOptions, frmReportTurn / frmReportGapStudy1).
 Public Class ContinueAndReportTests
 

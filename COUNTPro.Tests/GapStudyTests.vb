@@ -1,7 +1,7 @@
 Imports NPOI.HSSF.UserModel
 Imports PIEHid32Net
 
-' J6, J11, J13: the gap study with the XK-80 keypad (frmGapStudyCP), its .pct study file, its
+' The gap study with the XK-80 keypad (frmGapStudyCP), its .pct study file, its
 ' export (frmExportGapStudy) and its report (frmReportOptions, frmReportGapStudy1).
 Public Class GapStudyTests
 

@@ -1,4 +1,4 @@
-' J1: the settings file COUNTpro.bin, the licence check and the study file header.
+' The settings file COUNTpro.bin, the licence check and the study file header.
 Public Class SettingsAndLicenceTests
 
     ' The program keeps COUNTpro.bin in its own application folder on an unknown OS.

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports NPOI.HSSF.UserModel
 
-' J7: template studies chosen at the start (frmStartup2Old), the template turn count
+' Template studies chosen at the start (frmStartup2Old), the template turn count
 ' (frmTurnDX1Template with a shipped template file), its .pct and its export (frmExportTurnDX1Template).
 Public Class TemplateStudyTests
 

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports NPOI.HSSF.UserModel
 Imports PIEHid32Net
 
-' J4, J5, J11: the turn count with typed keys (frmTurnCountPad2) and with the XK-80 keypad
+' The turn count with typed keys (frmTurnCountPad2) and with the XK-80 keypad
 ' (frmTurnCountPad3), its .pct study file, and its export (frmExportTurnCountPad).
 Public Class TurnCountTests
 
