@@ -651,7 +651,7 @@ Partial Public Class frmGapStudyCP
 
     Private Sub SetCurPosition(ByVal sTimeToSet As String)
         Dim dTime As Date
-        Dim lSecsTime As Long
+        Dim lIntervalNum As Long
         Dim lNumMins As Long
         Dim Row As Integer
         Dim lValidStartTime As Long
@@ -677,12 +677,11 @@ Partial Public Class frmGapStudyCP
             Exit Sub
         End If
 
-        Dim lSecsPastStartOfVid As Long
-        ' The result is in milliseconds, despite the variable name. An offset of zero is the
-        ' start of the video.
-        lSecsPastStartOfVid = (fnNumSecsFromOrigTime(sTimeToSet)) * 1000
-        If lSecsPastStartOfVid >= 0 Then
-            SetCurVideoPosition(lSecsPastStartOfVid)
+        Dim lMSecsPastStartOfVid As Long
+        ' The offset in milliseconds. An offset of zero is the start of the video.
+        lMSecsPastStartOfVid = (fnNumSecsFromOrigTime(sTimeToSet)) * 1000
+        If lMSecsPastStartOfVid >= 0 Then
+            SetCurVideoPosition(lMSecsPastStartOfVid)
             ' The pause gives the player time to settle before its time is read back for the
             ' slider.
             DelayXSec(0.5)
@@ -694,11 +693,11 @@ Partial Public Class frmGapStudyCP
                 ' Example: 35 minutes after gdIntStartTime with a 15-minute interval gives
                 ' interval 2, which scrolls to row 2 * 4 = 8. When Interval is 0, the index stays
                 ' 0 and the top row is 0.
-                lSecsTime = lNumMins \ SP.Interval
+                lIntervalNum = lNumMins \ SP.Interval
             Else
                 If Debugger.IsAttached Then Debugger.Break()
             End If
-            Row = (lSecsTime * SP.NumBanks)
+            Row = (lIntervalNum * SP.NumBanks)
             vaGapData.SetViewportTopRow(0, Row)
         End If
     End Sub

@@ -358,7 +358,7 @@ Partial Public Class frmTurnCountCPClassifier
         Dim s As String
         Dim nRec As Integer
         Dim gCurIntSeq As Short
-        Dim nDiffSeconds As Short
+        Dim nDiffMinutes As Short
         Dim j As Short
         Dim H1 As Date
         Dim H2 As Date
@@ -366,12 +366,12 @@ Partial Public Class frmTurnCountCPClassifier
 
         'Check to see if interval has changed
         'is there a new time??
-        nDiffSeconds = DateDiff(DateInterval.Minute, gdIntStartTime, dTime)
+        nDiffMinutes = DateDiff(DateInterval.Minute, gdIntStartTime, dTime)
         'Convert to an interval number
-        gCurIntSeq = nDiffSeconds \ CInt(cmbStudyInterval.Text) + 1
+        gCurIntSeq = nDiffMinutes \ CInt(cmbStudyInterval.Text) + 1
         Dim nRowInts As Short = gNumClasses + 1
 
-        ' nDiffSeconds holds whole minutes, since DateDiff uses DateInterval.Minute. Integer
+        ' nDiffMinutes holds whole minutes, since DateDiff uses DateInterval.Minute. Integer
         ' division turns it into a 1-based interval, e.g. 37 minutes with 15-minute intervals
         ' gives 37 \ 15 + 1 = 3. The work below runs only when that interval changes, not on every
         ' key.

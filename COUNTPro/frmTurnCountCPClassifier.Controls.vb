@@ -454,8 +454,8 @@ Partial Public Class frmTurnCountCPClassifier
         Dim lEndNumSecsInStudy As Long
         Dim lNumSecsFromOrigTime As Long
         Dim dEnteredTime As Date
-        Dim lNumSecsFromStudytime As Long
-        Dim lSecsInStudy As Long
+        Dim lNumMinsFromStudyTime As Long
+        Dim lIntervalNum As Long
 
         lNumSecsSinceMidnite = fnNumSecsSinceMidnite(sTimeToSet)
         ' -1 is the helper's signal that the text is not a valid time.
@@ -489,11 +489,11 @@ Partial Public Class frmTurnCountCPClassifier
         ' This is a difference in minutes from the grid start. Dividing it by the interval length
         ' gives the interval index. For example, a grid start of 7:30, an entered time of 8:10 and
         ' a 15-minute interval give 40 \ 15 = 2.
-        lNumSecsFromStudytime = DateDiff(DateInterval.Minute, gdIntStartTime, dEnteredTime)
-        lSecsInStudy = lNumSecsFromStudytime \ CInt(cmbStudyInterval.Text)
+        lNumMinsFromStudyTime = DateDiff(DateInterval.Minute, gdIntStartTime, dEnteredTime)
+        lIntervalNum = lNumMinsFromStudyTime \ CInt(cmbStudyInterval.Text)
         ' Each interval occupies gNumClasses + 1 rows (header plus classes), so this scrolls that
         ' interval's header row to the top.
-        Dim topRow As Integer = lSecsInStudy * (gNumClasses + 1)
+        Dim topRow As Integer = lIntervalNum * (gNumClasses + 1)
         vaTurnClassData.SetViewportTopRow(0, topRow)
     End Sub
     Private Sub btnStartStudy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStartStudy.Click

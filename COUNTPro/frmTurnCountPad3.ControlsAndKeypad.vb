@@ -250,7 +250,7 @@ Partial Public Class frmTurnCountPad3
     End Sub
     Private Sub SetCurPosition(ByVal sTimeToSet As String)
         Dim numSecs As Long
-        Dim NumSecsFromOrigTime As Long
+        Dim IntervalNum As Long
         Dim newPos As Long
         Dim TimeProper As Date
         Dim OrigBeginProper As Long
@@ -265,7 +265,7 @@ Partial Public Class frmTurnCountPad3
 
         Dim EndProper As Date
         Dim EndSecs As Long
-        Dim IntervalsSinceStart As Long
+        Dim MinutesSinceStart As Long
 
         ' verify if time entered is in the range the video is in
         EndProper = DateAdd("s", gNumSecsInStudy, gdOrigStartTime)
@@ -294,14 +294,14 @@ Partial Public Class frmTurnCountPad3
             ' Minutes since the interval start, divided with integer division by the interval
             ' length, give whole intervals, and each interval spans NumBanks rows. For example, 37
             ' minutes with a 15-minute interval is 2 intervals, and with 2 banks the top row is 4.
-            IntervalsSinceStart = DateDiff(DateInterval.Minute, gdIntStartTime, TimeProper)
+            MinutesSinceStart = DateDiff(DateInterval.Minute, gdIntStartTime, TimeProper)
             If Not SP.Interval = 0 Then
-                NumSecsFromOrigTime = IntervalsSinceStart \ SP.Interval        ' # seconds from original start time
+                IntervalNum = MinutesSinceStart \ SP.Interval
             Else
                 If Debugger.IsAttached Then Stop
             End If
             Dim i As Integer
-            i = NumSecsFromOrigTime * SP.NumBanks
+            i = IntervalNum * SP.NumBanks
 
             vaTurn2Data.SetViewportTopRow(0, i)
 
