@@ -1282,14 +1282,9 @@ Module modMain
     End Sub
     Public Sub DelayXSec(ByVal x As Single)
         ' after calling this subroutine a specified number of seconds, the app execution will pause
-        Dim j As Single
-        Dim i As Single
-        i = Microsoft.VisualBasic.DateAndTime.Timer
-        j = i + x
-        ' This busy-waits on the calling thread and keeps it occupied for the whole delay. Timer
-        ' counts seconds since midnight.
-        Do While Microsoft.VisualBasic.DateAndTime.Timer < j
-        Loop
+        ' The calling thread sleeps for the whole delay; unlike the seconds-since-midnight Timer,
+        ' this does not depend on the time of day.
+        Threading.Thread.Sleep(CInt(x * 1000))
 
     End Sub
 
