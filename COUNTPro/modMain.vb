@@ -493,6 +493,7 @@ Module modMain
     End Sub
 
     Public Sub ReadSystemSettings()
+        Dim oFileStream As System.IO.FileStream = Nothing
 
         Try
 
@@ -507,12 +508,11 @@ Module modMain
                 sPath = My.Application.Info.DirectoryPath & "\COUNTpro.bin"
             End If
 
-            Dim oFileStream As System.IO.FileStream
             Dim oStreamReader As System.IO.StreamReader
 
             ' Any failure here, such as a missing file or a line that CBool, CInt or CDbl cannot
-            ' convert, goes to the Catch block. That block replaces every setting with the
-            ' defaults, not just the bad one.
+            ' convert, goes to the Catch block. That block closes the file and replaces every
+            ' setting with the defaults, not just the bad one.
             oFileStream = New System.IO.FileStream(sPath, System.IO.FileMode.Open)  ' Open file to be read
 
             'create an instance of the StreamReader class to read 
@@ -562,6 +562,7 @@ Module modMain
             oFileStream.Dispose()
 
         Catch
+            If oFileStream IsNot Nothing Then oFileStream.Close()
             ' This test lists the same three systems that the >= cOSIsWin7 check above selects, so
             ' the folders created here match the path the file was read from.
             If gUserOs = cOSIsWin7 Or gUserOs = cOSIsWin8 Or gUserOs = cOSIsWin10 Then
