@@ -76,7 +76,10 @@ Public Class TemplateStudyTests
         f.Show()
         PumpUntil(Function() f.frStartTime.Visible)
         Assert.Empty(Answering(Sub()
-                                   f.txtStartHr.Text = "7" : f.txtStartMin.Text = "04" : f.txtStartSec.Text = "30"
+                                   ' An hour with a letter after it is not yet a time.
+                                   f.txtStartMin.Text = "04" : f.txtStartSec.Text = "30" : f.txtStartHr.Text = "7a"
+                                   Assert.False(f.frVideoControls.Visible)
+                                   f.txtStartHr.Text = "7"
                                End Sub))
         f.cmbStudyInterval.Text = "5"
         f.chkSB.Checked = True

@@ -351,11 +351,11 @@ Partial Public Class frmGapStudyCP
         Dim iMin As Int16
         Dim iSec As Int16
 
-        ' Each box must be non-blank and below 24 hours, 60 minutes or 60 seconds before the grid
+        ' Each box must hold a number below 24 hours, 60 minutes or 60 seconds before the grid
         ' frame is shown.
-        If txtStartHr.Text <> "" And Val(txtStartHr.Text) < 24 Then bOk1 = True
-        If txtStartMin.Text <> "" And Val(txtStartMin.Text) < 60 Then bOk2 = True
-        If txtStartSec.Text <> "" And Val(txtStartSec.Text) < 60 Then bOk3 = True
+        If IsNumeric(txtStartHr.Text) And Val(txtStartHr.Text) < 24 Then bOk1 = True
+        If IsNumeric(txtStartMin.Text) And Val(txtStartMin.Text) < 60 Then bOk2 = True
+        If IsNumeric(txtStartSec.Text) And Val(txtStartSec.Text) < 60 Then bOk3 = True
 
         If bOk1 And bOk2 And bOk3 Then
 

@@ -363,9 +363,9 @@ Partial Public Class frmTurnCPErgo
         Dim bSecOK As Boolean
         Dim TimeStr As String
 
-        If txtStartHr.Text <> "" And Val(txtStartHr.Text) < 24 Then bHourOK = True
-        If txtStartMin.Text <> "" And Val(txtStartMin.Text) < 60 Then bMinOK = True
-        If txtStartSec.Text <> "" And Val(txtStartSec.Text) < 60 Then bSecOK = True
+        If IsNumeric(txtStartHr.Text) And Val(txtStartHr.Text) < 24 Then bHourOK = True
+        If IsNumeric(txtStartMin.Text) And Val(txtStartMin.Text) < 60 Then bMinOK = True
+        If IsNumeric(txtStartSec.Text) And Val(txtStartSec.Text) < 60 Then bSecOK = True
         If bHourOK And bMinOK And bSecOK Then
             Call ShowStatusMessage(3)
             TimeStr = Trim(Str(CShort(txtStartHr.Text))) & ":" & Trim(Str(CShort(txtStartMin.Text))) & ":" & Trim(Str(CShort(txtStartSec.Text)))

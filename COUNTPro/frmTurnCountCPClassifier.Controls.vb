@@ -23,11 +23,11 @@ Partial Public Class frmTurnCountCPClassifier
         Dim iMin As Short
         Dim iSec As Short
 
-        ' All three boxes must be filled, with the hour below 24 and the minute and second below
+        ' All three boxes must hold numbers, with the hour below 24 and the minute and second below
         ' 60, before the counting controls appear.
-        If txtStartHr.Text <> "" And Val(txtStartHr.Text) < 24 Then bStHrEntered = True
-        If txtStartMin.Text <> "" And Val(txtStartMin.Text) < 60 Then bStMinEntered = True
-        If txtStartSec.Text <> "" And Val(txtStartSec.Text) < 60 Then bStSecEntered = True
+        If IsNumeric(txtStartHr.Text) And Val(txtStartHr.Text) < 24 Then bStHrEntered = True
+        If IsNumeric(txtStartMin.Text) And Val(txtStartMin.Text) < 60 Then bStMinEntered = True
+        If IsNumeric(txtStartSec.Text) And Val(txtStartSec.Text) < 60 Then bStSecEntered = True
         If bStHrEntered And bStMinEntered And bStSecEntered Then
             ShowStatusMessage(3)
             frTurnData.Visible = True

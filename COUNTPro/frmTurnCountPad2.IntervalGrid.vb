@@ -133,9 +133,9 @@ Partial Public Class frmTurnCountPad2
         Dim iStartHr As Int16, iStartMin As Int16, iStartSec As Int16
 
         ' check to see if they entered valid time for the hour, min and seconds
-        If txtStartHr.Text <> "" And Val(txtStartHr.Text) < 24 Then bHour = True
-        If txtStartMin.Text <> "" And Val(txtStartMin.Text) < 60 Then bMin = True
-        If txtStartSec.Text <> "" And Val(txtStartSec.Text) < 60 Then bSec = True
+        If IsNumeric(txtStartHr.Text) And Val(txtStartHr.Text) < 24 Then bHour = True
+        If IsNumeric(txtStartMin.Text) And Val(txtStartMin.Text) < 60 Then bMin = True
+        If IsNumeric(txtStartSec.Text) And Val(txtStartSec.Text) < 60 Then bSec = True
 
         ' if all values are fine, continue in the setup process
         If bHour And bMin And bSec Then

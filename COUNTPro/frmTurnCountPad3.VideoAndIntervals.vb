@@ -401,15 +401,15 @@ Partial Public Class frmTurnCountPad3
         Dim bHaveStartHr, bHaveStartMin, bHaveStartSec As Boolean
         Dim uStartHr, uStartMin, uStartSec As Short
 
-        ' An empty text box equals Nothing in VB, so it fails. Val gives 0 for text that is not
-        ' numeric. The hour must be below 24.
-        If Not (txtStartHr.Text = Nothing) And Val(txtStartHr.Text) < 24 Then
+        ' Each box must hold a number, as the CShort conversions below need. The hour must be
+        ' below 24.
+        If IsNumeric(txtStartHr.Text) And Val(txtStartHr.Text) < 24 Then
             bHaveStartHr = True
         End If
-        If Not (txtStartMin.Text = Nothing) And Val(txtStartMin.Text) < 60 Then
+        If IsNumeric(txtStartMin.Text) And Val(txtStartMin.Text) < 60 Then
             bHaveStartMin = True
         End If
-        If Not (txtStartSec.Text = Nothing) And Val(txtStartSec.Text) < 60 Then
+        If IsNumeric(txtStartSec.Text) And Val(txtStartSec.Text) < 60 Then
             bHaveStartSec = True
         End If
 

@@ -435,11 +435,11 @@ Partial Public Class frmTurnDX1Template
         Dim SecNum As Short
         Dim TimeStr As String
 
-        ' Each field must be non-empty and in range. Val reads only the leading number, so the
-        ' text is checked before the CShort conversions.
-        If txtStartHr.Text <> "" And Val(txtStartHr.Text) < 24 Then bHourOK = True
-        If txtStartMin.Text <> "" And Val(txtStartMin.Text) < 60 Then bMinOK = True
-        If txtStartSec.Text <> "" And Val(txtStartSec.Text) < 60 Then bSecOK = True
+        ' Each field must be a number and in range. Val reads only the leading number, so the
+        ' whole text is checked as numeric before the CShort conversions.
+        If IsNumeric(txtStartHr.Text) And Val(txtStartHr.Text) < 24 Then bHourOK = True
+        If IsNumeric(txtStartMin.Text) And Val(txtStartMin.Text) < 60 Then bMinOK = True
+        If IsNumeric(txtStartSec.Text) And Val(txtStartSec.Text) < 60 Then bSecOK = True
         bTimeOK = bHourOK And bMinOK And bSecOK
         If bTimeOK = True Then
             Call ShowStatusMessage(3)

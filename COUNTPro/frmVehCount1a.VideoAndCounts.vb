@@ -374,9 +374,9 @@ Partial Public Class frmVehCount1a
         Dim nM As Short
         Dim nS As Short
         Dim ArSDate(4) As String
-        If txtStartHr.Text <> "" And Val(txtStartHr.Text) < 24 Then bH = True
-        If txtStartMin.Text <> "" And Val(txtStartMin.Text) < 60 Then bM = True
-        If txtStartSec.Text <> "" And Val(txtStartSec.Text) < 60 Then bS = True
+        If IsNumeric(txtStartHr.Text) And Val(txtStartHr.Text) < 24 Then bH = True
+        If IsNumeric(txtStartMin.Text) And Val(txtStartMin.Text) < 60 Then bM = True
+        If IsNumeric(txtStartSec.Text) And Val(txtStartSec.Text) < 60 Then bS = True
         If bH And bM And bS Then
             ShowStatusMessage(3) 'Processing Data
             nH = txtStartHr.Text
