@@ -283,4 +283,19 @@ Public Class TurnCountTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub SeekTakesATimeAfterMidnightInAStudyThatRunsPastIt()
+        Dim f = StartPad2(NewFolder(), 1800, "23", "50", "00", "15")
+        Try
+            PlayTo(5)
+            ' 23:50:00 to 00:20:00, grid from 23:45: 00:16:00 is 1560 s in, in the third interval (00:15).
+            f.txtSetCurPos.Text = "00:16:00"
+            Assert.Empty(Answering(Sub() f.btnSetCurPos.PerformClick()))
+            Assert.Equal(1560, f.sldrVideo.Value)
+            Assert.Equal(2 * SP.NumBanks, f.vaTurn2Data.GetViewportTopRow(0))
+        Finally
+            CloseStudy(f)
+        End Try
+    End Sub
+
 End Class

@@ -668,6 +668,8 @@ Partial Public Class frmGapStudyCP
         Dim dValidEndTime As Date = DateAdd("s", CDbl(gNumSecsInStudy), gdOrigStartTime) 'end of study time
         lValidStartTime = fnNumSecsSinceMidnite(gdOrigStartTime)
         lValidEndTime = fnNumSecsSinceMidnite(dValidEndTime)
+        ' In a study that runs past midnight, a time before its start is on the next day.
+        If lNumSecsToSet < lValidStartTime Then lNumSecsToSet = lNumSecsToSet + 86400
 
         ' Both bounds are seconds since midnight, taken from the original start time and from
         ' start plus gNumSecsInStudy.
@@ -689,6 +691,7 @@ Partial Public Class frmGapStudyCP
             ' display grid at starting position
             dTime = CDate(sTimeToSet)
             lNumMins = DateDiff(DateInterval.Minute, gdIntStartTime, dTime)
+            If lNumMins < 0 Then lNumMins = lNumMins + 1440 ' after midnight
             If (SP.Interval <> 0) Then
                 ' Example: 35 minutes after gdIntStartTime with a 15-minute interval gives
                 ' interval 2, which scrolls to row 2 * 4 = 8. When Interval is 0, the index stays

@@ -305,6 +305,8 @@ Partial Public Class frmTurnCPErgo
         dEndTime = DateAdd("s", gNumSecsInStudy, gdOrigStartTime)
         lSecsStartVid = fnNumSecsSinceMidnite(gdOrigStartTime)
         lSecsEndVid = fnNumSecsSinceMidnite(dEndTime)
+        ' In a study that runs past midnight, a time before its start is on the next day.
+        If lSecs < lSecsStartVid Then lSecs = lSecs + 86400
         If lSecs < lSecsStartVid Or lSecs > lSecsEndVid Then Beep() : MsgBox("Time must be between start and end of video") : Exit Sub
         ' The player is positioned by offset from the original start time, not by time of day.
         lMilisecs = fnNumSecsFromOrigTime(sTimeToSet)

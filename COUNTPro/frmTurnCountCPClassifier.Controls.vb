@@ -468,6 +468,8 @@ Partial Public Class frmTurnCountCPClassifier
         dVideoEndTime = DateAdd("s", gNumSecsInStudy, gdOrigStartTime)
         lStartNumSecsInStudy = fnNumSecsSinceMidnite(CStr(gdOrigStartTime))
         lEndNumSecsInStudy = fnNumSecsSinceMidnite(CStr(dVideoEndTime))
+        ' In a study that runs past midnight, a time before its start is on the next day.
+        If lNumSecsSinceMidnite < lStartNumSecsInStudy Then lNumSecsSinceMidnite = lNumSecsSinceMidnite + 86400
         ' The requested time must lie between the original start and the start plus
         ' gNumSecsInStudy.
         If (lNumSecsSinceMidnite < lStartNumSecsInStudy Or lNumSecsSinceMidnite > lEndNumSecsInStudy) Then
@@ -490,6 +492,7 @@ Partial Public Class frmTurnCountCPClassifier
         ' gives the interval index. For example, a grid start of 7:30, an entered time of 8:10 and
         ' a 15-minute interval give 40 \ 15 = 2.
         lNumMinsFromStudyTime = DateDiff(DateInterval.Minute, gdIntStartTime, dEnteredTime)
+        If lNumMinsFromStudyTime < 0 Then lNumMinsFromStudyTime = lNumMinsFromStudyTime + 1440 ' after midnight
         lIntervalNum = lNumMinsFromStudyTime \ CInt(cmbStudyInterval.Text)
         ' Each interval occupies gNumClasses + 1 rows (header plus classes), so this scrolls that
         ' interval's header row to the top.

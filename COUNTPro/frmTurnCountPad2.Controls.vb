@@ -154,6 +154,8 @@ Partial Public Class frmTurnCountPad2
             dNewAdjTime = DateAdd("s", gNumSecsInStudy, gdOrigStartTime)
             lNumSecsAtOrigStartingTime = fnNumSecsSinceMidnite(gdOrigStartTime)
             lNumSecsAfterAdjTime = fnNumSecsSinceMidnite(dNewAdjTime)
+            ' In a study that runs past midnight, a time before its start is on the next day.
+            If lNumSecsSinceMidnite < lNumSecsAtOrigStartingTime Then lNumSecsSinceMidnite = lNumSecsSinceMidnite + 86400
 
             ' The accepted range runs from the video's start time to that time plus
             ' gNumSecsInStudy seconds. For example, a start of 08:00:00 and 3600 seconds accepts
@@ -184,6 +186,7 @@ Partial Public Class frmTurnCountPad2
                     ' minute interval gives 37 \ 15 = 2, so with four banks the top row is 8.
                     ' Integer division drops the partial interval.
                     lIntervalMinutes = DateDiff(DateInterval.Minute, gdIntStartTime, dSetInterval)
+                    If lIntervalMinutes < 0 Then lIntervalMinutes = lIntervalMinutes + 1440 ' after midnight
                     If SP.Interval <> 0 Then
                         ' Calc row val with 1 based array
                         lCurrentInterval = lIntervalMinutes \ (SP.Interval)

@@ -271,6 +271,8 @@ Partial Public Class frmTurnCountPad3
         EndProper = DateAdd("s", gNumSecsInStudy, gdOrigStartTime)
         OrigBeginProper = fnNumSecsSinceMidnite(gdOrigStartTime)          ' number of seconds since midnite for the start of study
         EndSecs = fnNumSecsSinceMidnite(EndProper)                          ' Number of seconds since midnite for the end time
+        ' In a study that runs past midnight, a time before its start is on the next day.
+        If numSecs < OrigBeginProper Then numSecs = numSecs + 86400
         ' Both bounds are seconds since midnight. For example, a 07:00:00 start is 25200, and a
         ' 3600-second study ends at 28800, so 07:30:00 (27000) is accepted.
         If (numSecs < OrigBeginProper) Or (numSecs > EndSecs) Then
@@ -295,6 +297,7 @@ Partial Public Class frmTurnCountPad3
             ' length, give whole intervals, and each interval spans NumBanks rows. For example, 37
             ' minutes with a 15-minute interval is 2 intervals, and with 2 banks the top row is 4.
             MinutesSinceStart = DateDiff(DateInterval.Minute, gdIntStartTime, TimeProper)
+            If MinutesSinceStart < 0 Then MinutesSinceStart = MinutesSinceStart + 1440 ' after midnight
             If Not SP.Interval = 0 Then
                 IntervalNum = MinutesSinceStart \ SP.Interval
             Else

@@ -201,6 +201,8 @@ Partial Public Class frmTurnDX1Template
             dVideoTime = DateAdd("s", gTotNumSecs, gdOrigStartTime)
             nSec0 = fnNumSecsSinceMidnite(CStr(gdOrigStartTime))
             nSec1 = fnNumSecsSinceMidnite(CStr(dVideoTime))
+            ' In a study that runs past midnight, a time before its start is on the next day.
+            If NumSecsSinceMidnite < nSec0 Then NumSecsSinceMidnite = NumSecsSinceMidnite + 86400
 
 
             ' The target must lie between the video start and the start plus the total length of
@@ -274,6 +276,8 @@ Partial Public Class frmTurnDX1Template
             dVideoTime = DateAdd("s", gTotNumSecs, gdOrigStartTime)
             nSec0 = fnNumSecsSinceMidnite(CStr(gdOrigStartTime))
             nSec1 = fnNumSecsSinceMidnite(CStr(dVideoTime))
+            ' In a study that runs past midnight, a time before its start is on the next day.
+            If NumSecsSinceMidnite < nSec0 Then NumSecsSinceMidnite = NumSecsSinceMidnite + 86400
 
 
             If NumSecsSinceMidnite < nSec0 Or NumSecsSinceMidnite > nSec1 Then

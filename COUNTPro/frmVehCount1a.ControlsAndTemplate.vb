@@ -23,6 +23,8 @@ Partial Public Class frmVehCount1a
         Dim nOrigTime As Long = fnNumSecsSinceMidnite(gdOrigStartTime)
 
         Dim nLastVideoTime As Long = fnNumSecsSinceMidnite(dLastVideoTime)
+        ' In a study that runs past midnight, a time before its start is on the next day.
+        If dmsTime < nOrigTime Then dmsTime = dmsTime + 86400
         ' The allowed range runs from the video start to start plus gNumSecsInStudy seconds, both
         ' as seconds since midnight.
         If dmsTime < nOrigTime Or dmsTime > nLastVideoTime Then
@@ -44,6 +46,7 @@ Partial Public Class frmVehCount1a
         Dim nTimeDiff As Long
         ' The grid row comes from minutes since gdIntStartTime, not since the video start.
         nTimeDiff = DateDiff(DateInterval.Minute, gdIntStartTime, dSetTime)
+        If nTimeDiff < 0 Then nTimeDiff = nTimeDiff + 1440 ' after midnight
 
         Dim nNumIntsDiff As Long
         ' Integer division drops partial intervals, so 37 minutes with a 15-minute interval gives

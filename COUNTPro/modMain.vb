@@ -1045,6 +1045,7 @@ Module modMain
         Try
             dt = CDate(sT)
             Dim lTemp As Long = DateDiff(DateInterval.Second, gdOrigStartTime, dt)
+            If lTemp < 0 Then lTemp = lTemp + 86400 ' past midnight: the time is on the next day
             If lTemp > 0 Then
                 lNumSecs = lTemp
             End If
