@@ -1262,7 +1262,7 @@ Module modMain
         ' stay ascending, because the path checks use >= cOSIsWin7.
         If sOSName.Contains("Windows 8") Then
             gUserOs = cOSIsWin8
-        ElseIf sOSName.Contains("Windows 10") Then
+        ElseIf sOSName.Contains("Windows 10") Or sOSName.Contains("Windows 11") Then
             gUserOs = cOSIsWin10
         ElseIf sOSName.Contains("Windows 7") Then
             gUserOs = cOSIsWin7
