@@ -123,6 +123,8 @@ Public Class GapStudyTests
             Gap(pad, SBGap, 70, 2)
             Count(pad, NBCount, 3)
             Count(pad, SBCount, 1)
+            ' The EB gap key, EB not being checked, tallies nothing.
+            Gap(pad, 12, 100, 5)
             f.btnStartStudy.PerformClick()
             Dim sh = f.vaGapData.ActiveSheet
             ' Columns: 1 vehicles, 2 gap total, 3 "2 - 4", 4 "4 - 6", ... 18 "32+".

@@ -11,8 +11,9 @@ Partial Public Class frmGapStudyCP
         Dim sv As FarPoint.Win.Spread.SheetView = vaGapData.ActiveSheet
         ' for the button that was pressed, get the approach and column that corresponds to it
         Dim Appr As Short 'of the button pushed
-        Dim Col As Short 'column for the approach
+        Dim Col As Short = -1 'column for the approach, left at -1 for a key of no checked approach
         GridRowCol(KeyVal, Appr, Col)  'for the key pressed get approach and col
+        If Col < 0 Then Exit Sub
         ' Each interval takes SP.NumBanks rows, one per approach, and Appr (0 to 3) picks the row
         ' within the interval.
         Dim Row As Short = gCurIntNum * SP.NumBanks + Appr
