@@ -107,7 +107,10 @@ Public Class ClassAndVehicleTests
         Type(f, "1m2a5e3'")
         ' Back into interval 1 and on into 2 again: the counts of interval 2 stay.
         PlayTo(5) : PlayTo(40)
+        ' Paused, then stopped: the video stays paused.
+        f.btnPlayPause.PerformClick()
         f.btnStartStudy.PerformClick()
+        Assert.False(f.AxVLC.playlist.isPlaying)
 
         Dim sh = f.vaTurnClassData_Sheet1
         Assert.Equal("1", sh.Cells(17, 1).Text)

@@ -256,7 +256,7 @@ Partial Public Class frmTurnCPErgo
         Else
             ' Stopping pauses before writing Temp.pct, and every stop replaces the previous
             ' Temp.pct.
-            TogglePauseVideo()
+            If AxVLC.playlist.isPlaying Then TogglePauseVideo()
             btnExport.Visible = True : btnReport.Visible = False : btnSave.Visible = True
             btnStartStudy.Text = "Start"
             btnStartStudy.BackColor = Color.LightGreen

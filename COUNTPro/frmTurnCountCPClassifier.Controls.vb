@@ -407,7 +407,7 @@ Partial Public Class frmTurnCountCPClassifier
             ResumeVideo()
         Else    'study has started and now is stopping
             ' Stopping pauses playback, resets the play state and then writes Temp.pct.
-            TogglePauseVideo()
+            If AxVLC.playlist.isPlaying Then TogglePauseVideo()
             btnExport.Visible = True
             btnSave.Visible = True
             btnStartStudy.Text = "Start"    'Instruct user to press Start to begin study

@@ -831,7 +831,7 @@ Partial Public Class frmTurnCountPad2
             ResumeVideo()
         Else
             'stopping study, so show the buttons again
-            TogglePauseVideo()
+            If AxVLC1.playlist.isPlaying Then TogglePauseVideo()
             btnExport.Visible = True
             ' The report button comes back only when reports are enabled.
             If gbEnableReports = True Then btnReport.Visible = True

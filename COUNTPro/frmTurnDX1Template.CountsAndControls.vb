@@ -155,7 +155,7 @@ Partial Public Class frmTurnDX1Template
             gbStudyStarted = True
             Call ResumeVideo()
         Else
-            Call TogglePauseVideo()
+            If AxVLC.playlist.isPlaying Then Call TogglePauseVideo()
             btnExport.Visible = True
             btnSave.Visible = True
             btnStartStudy.Text = "Start"

@@ -702,7 +702,7 @@ Partial Public Class frmVehCount1a
             gbStudyStarted = True
             ResumeVideo()
         Else
-            TogglePauseVideo()
+            If AxVLC.playlist.isPlaying Then TogglePauseVideo()
             btnExport.Visible = True
             btnSave.Visible = True
             btnStartStudy.Text = "Start"
