@@ -142,8 +142,8 @@ Partial Public Class frmGapStudyCP
     End Sub
 
     ''' <summary>
-    ''' Callback from PIEHid32Net, which may run off the UI thread. That is why UI updates further
-    ''' down go through SetText and not directly through the controls.
+    ''' Callback from PIEHid32Net, which may run off the UI thread. That is why the key handling
+    ''' further down is handed to the form's thread.
     ''' </summary>
     Public Sub HandlePIEHidData(ByVal data() As Byte, ByVal sourceDevice As PIEHid32Net.PIEDevice, ByVal perror As Integer) Implements PIEHid32Net.PIEDataHandler.HandlePIEHidData
 
@@ -191,7 +191,12 @@ Partial Public Class frmGapStudyCP
             s1 = s1 + BinToHex(data(i)).ToString + " "
         Next
 
-        ParseKeyPress(data)
+        ' Reports come on the library's thread; the grid, the buttons and the video are the form's.
+        If Me.InvokeRequired Then
+            Me.Invoke(New Action(Of Byte())(AddressOf ParseKeyPress), data)
+        Else
+            ParseKeyPress(data)
+        End If
 
 
     End Sub
